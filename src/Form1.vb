@@ -4,6 +4,15 @@
 ''' </summary>
 Public Class Form1
 
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ' The saved settings and the texts are loaded before the start window is used.
+        READ_SETTINGS()
+        READLANGUAGE()
+        TEXTLABELS()
+
+    End Sub
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
 

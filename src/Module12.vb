@@ -636,6 +636,26 @@ Module Module12
         Form7.ComboBox4.SelectedItem = languages(56)
 
     End Sub
+    ''' <summary>
+    ''' Takes a selection form's operating point into the values the modules read, converting US
+    ''' units to metric. Must run before READCOEFFICIENTS and FILLDATAPOINTS.
+    ''' </summary>
+    Public Sub READINPUTS(ByVal refrigerant As String, ByVal cap As String, ByVal t_evap As String, ByVal t_cond As String, ByVal subcooling As String, ByVal superheat As String)
+        fluid = refrigerant
+        capacity = INCHTOMETRIC(DECIMAL_CONVERSION(cap), 0)
+        Indata(0) = INCHTOMETRIC(DECIMAL_CONVERSION(t_evap), 2)
+        Indata(1) = INCHTOMETRIC(DECIMAL_CONVERSION(t_cond), 2)
+        Indata(2) = INCHTOMETRIC(DECIMAL_CONVERSION(superheat), 3)
+        Indata(3) = INCHTOMETRIC(DECIMAL_CONVERSION(subcooling), 3)
+        ' No field for these: no pressure drops along the lines (4 to 11), an ideal compressor (12)
+        ' and no liquid height (13).
+        For i = 4 To 11
+            Indata(i) = 0
+        Next
+        Indata(12) = 1
+        Indata(13) = 0
+    End Sub
+
 #Region "CONVERT"
 
     'Convertissement si le units sellect sont les units imperial

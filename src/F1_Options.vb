@@ -1,0 +1,3 @@
+Public Class F1_Options
+
+End Class

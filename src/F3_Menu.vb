@@ -1,0 +1,3 @@
+Public Class F3_Menu
+
+End Class

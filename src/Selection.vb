@@ -1,0 +1,3 @@
+Public Class Selection
+
+End Class
