@@ -656,6 +656,17 @@ Module Module12
         Indata(13) = 0
     End Sub
 
+    ''' <summary>
+    ''' Computes the cycle of the values READINPUTS took and shows it in Form3.
+    ''' </summary>
+    Public Sub SHOWCYCLE()
+        READCOEFFICIENTS()
+        FILLDATAPOINTS()
+        Form3.DataGridView1.Rows.Clear()
+        FILLPOINTS_TABLE()
+        Form3.Show()
+    End Sub
+
 #Region "CONVERT"
 
     'Convertissement si le units sellect sont les units imperial

@@ -1,1671 +1,1239 @@
 CREATE TABLE "LANGUAGES" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT);
-INSERT INTO "LANGUAGES" VALUES ('0', 'Menu', 'Menü', 'Menu', 'Menu', 'Menú', '選單', 'Меню', 'メニュー', '메뉴');
-INSERT INTO "LANGUAGES" VALUES ('1', 'Options', 'Optionen', 'Options', 'Opzioni', 'Opciones', '選項', 'Параметры', 'オプション', '옵션');
-INSERT INTO "LANGUAGES" VALUES ('2', 'Language', 'Sprache', 'Langue', 'Lingua', 'Idioma', '語言', 'Язык', '言語', '언어');
-INSERT INTO "LANGUAGES" VALUES ('3', 'Exit', 'Beenden', 'Quitter', 'Esci', 'Salir', '結束', 'Выход', '終了', '종료');
-INSERT INTO "LANGUAGES" VALUES ('4', 'Selection Software', 'Auswahlsoftware', 'Logiciel de sélection', 'Software di selezione', 'Software de selección', '選型軟體', 'Программа подбора', '選定ソフトウェア', '선정 소프트웨어');
-INSERT INTO "LANGUAGES" VALUES ('5', 'Electronic Expansion Valve', 'Elektronisches Expansionsventil', 'Détendeur électronique', 'Valvola di espansione elettronica', 'Válvula de expansión electrónica', '電子膨脹閥', 'Электронный расширительный вентиль', '電子膨張弁', '전자 팽창 밸브');
-INSERT INTO "LANGUAGES" VALUES ('6', 'Thermostatic Expansion Valve', 'Thermostatisches Expansionsventil', 'Détendeur thermostatique', 'Valvola di espansione termostatica', 'Válvula de expansión termostática', '熱力膨脹閥', 'Терморегулирующий вентиль', '温度膨張弁', '온도식 팽창 밸브');
-INSERT INTO "LANGUAGES" VALUES ('7', 'Solenoid Valve MDF', 'Magnetventil MDF', 'Électrovanne MDF', 'Elettrovalvola MDF', 'Válvula solenoide MDF', '電磁閥 MDF', 'Соленоидный вентиль MDF', '電磁弁 MDF', '솔레노이드 밸브 MDF');
-INSERT INTO "LANGUAGES" VALUES ('8', 'Reversing Valve', 'Vierwege-Umschaltventil', 'Vanne d''inversion de cycle', 'Valvola di inversione a 4 vie', 'Válvula inversora de 4 vías', '四通換向閥', 'Четырёхходовой реверсивный клапан', '四方切換弁', '사방 밸브');
-INSERT INTO "LANGUAGES" VALUES ('9', 'Ball Valve', 'Kugelhahn', 'Vanne à bille', 'Valvola a sfera', 'Válvula de bola', '球閥', 'Шаровой кран', 'ボールバルブ', '볼 밸브');
-INSERT INTO "LANGUAGES" VALUES ('10', 'Filter Drier', 'Filtertrockner', 'Filtre déshydrateur', 'Filtro disidratatore', 'Filtro deshidratador', '乾燥過濾器', 'Фильтр-осушитель', 'フィルタドライヤ', '필터 드라이어');
-INSERT INTO "LANGUAGES" VALUES ('11', 'Solenoid Valve FDF', 'Magnetventil FDF', 'Électrovanne FDF', 'Elettrovalvola FDF', 'Válvula solenoide FDF', '電磁閥 FDF', 'Соленоидный вентиль FDF', '電磁弁 FDF', '솔레노이드 밸브 FDF');
-INSERT INTO "LANGUAGES" VALUES ('12', 'Check Valve', 'Rückschlagventil', 'Clapet anti-retour', 'Valvola di ritegno', 'Válvula de retención', '單向閥', 'Обратный клапан', '逆止弁', '체크 밸브');
-INSERT INTO "LANGUAGES" VALUES ('13', 'Liquid Receiver', 'Flüssigkeitssammler', 'Réservoir de liquide', 'Ricevitore di liquido', 'Recipiente de líquido', '儲液器', 'Ресивер жидкости', '受液器', '수액기');
-INSERT INTO "LANGUAGES" VALUES ('14', 'Muffler', 'Schalldämpfer', 'Silencieux', 'Silenziatore', 'Silenciador', '消音器', 'Глушитель', 'マフラー', '머플러');
-INSERT INTO "LANGUAGES" VALUES ('15', 'Sight Glass', 'Schauglas', 'Voyant liquide', 'Spia di flusso', 'Visor de líquido', '視液鏡', 'Смотровое стекло', 'サイトグラス', '사이트 글라스');
-INSERT INTO "LANGUAGES" VALUES ('16', 'Filter Drier (Replaceable Core)', 'Filtertrockner (austauschbarer Einsatz)', 'Filtre déshydrateur (cartouche remplaçable)', 'Filtro disidratatore (cartuccia sostituibile)', 'Filtro deshidratador (núcleo recambiable)', '乾燥過濾器（可換濾芯）', 'Фильтр-осушитель (сменный сердечник)', 'フィルタドライヤ（交換式コア）', '필터 드라이어 (교체형 코어)');
-INSERT INTO "LANGUAGES" VALUES ('17', 'Valve selection', 'Ventilauswahl', 'Sélection de vanne', 'Selezione valvola', 'Selección de válvula', '閥門選型', 'Подбор клапана', 'バルブ選定', '밸브 선정');
-INSERT INTO "LANGUAGES" VALUES ('18', 'Operating conditions', 'Betriebsbedingungen', 'Conditions de fonctionnement', 'Condizioni di funzionamento', 'Condiciones de funcionamiento', '運行工況', 'Рабочие условия', '運転条件', '운전 조건');
-INSERT INTO "LANGUAGES" VALUES ('19', 'Refrigerant', 'Kältemittel', 'Fluide frigorigène', 'Refrigerante', 'Refrigerante', '冷媒', 'Хладагент', '冷媒', '냉매');
-INSERT INTO "LANGUAGES" VALUES ('20', 'Capacity', 'Leistung', 'Puissance', 'Potenza', 'Capacidad', '製冷量', 'Производительность', '能力', '용량');
-INSERT INTO "LANGUAGES" VALUES ('21', 'Evaporating temperature', 'Verdampfungstemperatur', 'Température d''évaporation', 'Temperatura di evaporazione', 'Temperatura de evaporación', '蒸發溫度', 'Температура кипения', '蒸発温度', '증발 온도');
-INSERT INTO "LANGUAGES" VALUES ('22', 'Condensing temperature', 'Verflüssigungstemperatur', 'Température de condensation', 'Temperatura di condensazione', 'Temperatura de condensación', '冷凝溫度', 'Температура конденсации', '凝縮温度', '응축 온도');
-INSERT INTO "LANGUAGES" VALUES ('23', 'Subcooling', 'Unterkühlung', 'Sous-refroidissement', 'Sottoraffreddamento', 'Subenfriamiento', '過冷度', 'Переохлаждение', '過冷却度', '과냉각도');
-INSERT INTO "LANGUAGES" VALUES ('24', 'Superheat', 'Überhitzung', 'Surchauffe', 'Surriscaldamento', 'Recalentamiento', '過熱度', 'Перегрев', '過熱度', '과열도');
-INSERT INTO "LANGUAGES" VALUES ('25', 'Suggested pressure drop', 'Empfohlener Druckabfall', 'Perte de charge conseillée', 'Perdita di carico consigliata', 'Caída de presión recomendada', '建議壓降', 'Рекомендуемый перепад давления', '推奨圧力損失', '권장 압력 강하');
-INSERT INTO "LANGUAGES" VALUES ('26', 'Voltage (V)', 'Spannung (V)', 'Tension (V)', 'Tensione (V)', 'Tensión (V)', '電壓 (V)', 'Напряжение (V)', '電圧 (V)', '전압 (V)');
-INSERT INTO "LANGUAGES" VALUES ('27', 'Type', 'Typ', 'Type', 'Tipo', 'Tipo', '類型', 'Тип', 'タイプ', '유형');
-INSERT INTO "LANGUAGES" VALUES ('28', 'Connection', 'Anschluss', 'Raccordement', 'Attacco', 'Conexión', '連接', 'Присоединение', '接続', '연결');
-INSERT INTO "LANGUAGES" VALUES ('29', 'Suggested model', 'Empfohlenes Modell', 'Modèle conseillé', 'Modello consigliato', 'Modelo recomendado', '建議型號', 'Рекомендуемая модель', '推奨型式', '권장 모델');
-INSERT INTO "LANGUAGES" VALUES ('30', 'Suggested coil', 'Empfohlene Spule', 'Bobine conseillée', 'Bobina consigliata', 'Bobina recomendada', '建議線圈', 'Рекомендуемая катушка', '推奨コイル', '권장 코일');
-INSERT INTO "LANGUAGES" VALUES ('31', 'Installation', 'Einbau', 'Installation', 'Installazione', 'Instalación', '安裝', 'Монтаж', '取付', '설치');
-INSERT INTO "LANGUAGES" VALUES ('32', 'Product options', 'Produktoptionen', 'Options du produit', 'Opzioni prodotto', 'Opciones de producto', '產品選項', 'Опции изделия', '製品オプション', '제품 옵션');
-INSERT INTO "LANGUAGES" VALUES ('33', 'Back', 'Zurück', 'Retour', 'Indietro', 'Atrás', '返回', 'Назад', '戻る', '뒤로');
-INSERT INTO "LANGUAGES" VALUES ('34', 'Cycle', 'Kreislauf', 'Cycle', 'Ciclo', 'Ciclo', '循環', 'Цикл', 'サイクル', '사이클');
-INSERT INTO "LANGUAGES" VALUES ('35', 'Calculate', 'Berechnen', 'Calculer', 'Calcola', 'Calcular', '計算', 'Рассчитать', '計算', '계산');
-INSERT INTO "LANGUAGES" VALUES ('36', 'Refrigeration cycle', 'Kältekreislauf', 'Cycle frigorifique', 'Ciclo frigorifero', 'Ciclo de refrigeración', '製冷循環', 'Холодильный цикл', '冷凍サイクル', '냉동 사이클');
-INSERT INTO "LANGUAGES" VALUES ('37', 'Thermostatic expansion valve selection', 'Auswahl thermostatisches Expansionsventil', 'Sélection du détendeur thermostatique', 'Selezione valvola di espansione termostatica', 'Selección de válvula de expansión termostática', '熱力膨脹閥選型', 'Подбор терморегулирующего вентиля', '温度膨張弁の選定', '온도식 팽창 밸브 선정');
-INSERT INTO "LANGUAGES" VALUES ('38', 'All sizes', 'Alle Größen', 'Toutes les dimensions', 'Tutte le dimensioni', 'Todos los tamaños', '所有尺寸', 'Все размеры', '全サイズ', '모든 크기');
-INSERT INTO "LANGUAGES" VALUES ('39', 'Discharge line pressure drop', 'Druckabfall Druckleitung', 'Perte de charge ligne de refoulement', 'Perdita di carico linea di mandata', 'Caída de presión en línea de descarga', '排氣管壓降', 'Потери давления в нагнетательной линии', '吐出管圧力損失', '토출 배관 압력 강하');
-INSERT INTO "LANGUAGES" VALUES ('40', 'Suction line pressure drop', 'Druckabfall Saugleitung', 'Perte de charge ligne d''aspiration', 'Perdita di carico linea di aspirazione', 'Caída de presión en línea de aspiración', '吸氣管壓降', 'Потери давления во всасывающей линии', '吸入管圧力損失', '흡입 배관 압력 강하');
-INSERT INTO "LANGUAGES" VALUES ('41', '(41)', '(41)', '(41)', '(41)', '(41)', '(41)', '(41)', '(41)', '(41)');
-INSERT INTO "LANGUAGES" VALUES ('42', 'Evaporator pressure drop', 'Druckabfall Verdampfer', 'Perte de charge évaporateur', 'Perdita di carico evaporatore', 'Caída de presión en el evaporador', '蒸發器壓降', 'Потери давления в испарителе', '蒸発器圧力損失', '증발기 압력 강하');
-INSERT INTO "LANGUAGES" VALUES ('43', '(43)', '(43)', '(43)', '(43)', '(43)', '(43)', '(43)', '(43)', '(43)');
-INSERT INTO "LANGUAGES" VALUES ('44', '(44)', '(44)', '(44)', '(44)', '(44)', '(44)', '(44)', '(44)', '(44)');
-INSERT INTO "LANGUAGES" VALUES ('45', '(45)', '(45)', '(45)', '(45)', '(45)', '(45)', '(45)', '(45)', '(45)');
-INSERT INTO "LANGUAGES" VALUES ('46', '(46)', '(46)', '(46)', '(46)', '(46)', '(46)', '(46)', '(46)', '(46)');
-INSERT INTO "LANGUAGES" VALUES ('47', '(47)', '(47)', '(47)', '(47)', '(47)', '(47)', '(47)', '(47)', '(47)');
-INSERT INTO "LANGUAGES" VALUES ('48', '(48)', '(48)', '(48)', '(48)', '(48)', '(48)', '(48)', '(48)', '(48)');
-INSERT INTO "LANGUAGES" VALUES ('49', '(49)', '(49)', '(49)', '(49)', '(49)', '(49)', '(49)', '(49)', '(49)');
-INSERT INTO "LANGUAGES" VALUES ('50', '(50)', '(50)', '(50)', '(50)', '(50)', '(50)', '(50)', '(50)', '(50)');
-INSERT INTO "LANGUAGES" VALUES ('51', 'No suitable product', 'Kein passendes Produkt', 'Aucun produit adapté', 'Nessun prodotto adatto', 'Ningún producto adecuado', '無合適產品', 'Нет подходящего изделия', '該当製品なし', '적합한 제품 없음');
-INSERT INTO "LANGUAGES" VALUES ('52', 'The fluid cannot be throttled: flash gas at the valve inlet', 'Drosselung nicht möglich: Flashgas am Ventileintritt', 'Détente impossible : vapeur flash à l''entrée de la vanne', 'Laminazione impossibile: flash gas all''ingresso della valvola', 'Expansión imposible: gas flash a la entrada de la válvula', '無法節流：閥門入口有閃發氣體', 'Дросселирование невозможно: пар на входе в клапан', '絞り不可：弁入口でフラッシュガス発生', '교축 불가: 밸브 입구에 플래시 가스 발생');
-INSERT INTO "LANGUAGES" VALUES ('53', 'Coil', 'Spule', 'Bobine', 'Bobina', 'Bobina', '線圈', 'Катушка', 'コイル', '코일');
-INSERT INTO "LANGUAGES" VALUES ('54', 'n.a.', 'n. v.', 'n.d.', 'n.d.', 'n.d.', '不適用', 'н/д', '該当なし', '해당 없음');
-INSERT INTO "LANGUAGES" VALUES ('55', '(55)', '(55)', '(55)', '(55)', '(55)', '(55)', '(55)', '(55)', '(55)');
-INSERT INTO "LANGUAGES" VALUES ('56', 'Flare SAE', 'Bördel SAE', 'Flare SAE', 'Flare SAE', 'Abocardado SAE', '擴口 SAE', 'Развальцовка SAE', 'フレア SAE', '플레어 SAE');
-INSERT INTO "LANGUAGES" VALUES ('57', 'Solder ODF (mm)', 'Löt ODF (mm)', 'À braser ODF (mm)', 'A saldare ODF (mm)', 'Para soldar ODF (mm)', '焊接 ODF (mm)', 'Пайка ODF (mm)', 'ろう付け ODF (mm)', '브레이징 ODF (mm)');
-INSERT INTO "LANGUAGES" VALUES ('58', 'Solder ODF (inch)', 'Löt ODF (inch)', 'À braser ODF (inch)', 'A saldare ODF (inch)', 'Para soldar ODF (inch)', '焊接 ODF (inch)', 'Пайка ODF (inch)', 'ろう付け ODF (inch)', '브레이징 ODF (inch)');
-INSERT INTO "LANGUAGES" VALUES ('59', 'Standard', 'Standard', 'Standard', 'Standard', 'Estándar', '標準', 'Стандарт', '標準', '표준');
-INSERT INTO "LANGUAGES" VALUES ('60', 'Heat pump', 'Wärmepumpe', 'Pompe à chaleur', 'Pompa di calore', 'Bomba de calor', '熱泵', 'Тепловой насос', 'ヒートポンプ', '히트 펌프');
-INSERT INTO "LANGUAGES" VALUES ('61', 'Version', 'Ausführung', 'Version', 'Versione', 'Versión', '版本', 'Исполнение', '仕様', '버전');
-INSERT INTO "LANGUAGES" VALUES ('62', 'Coil connection', 'Spulenanschluss', 'Raccordement bobine', 'Connessione bobina', 'Conexión de la bobina', '線圈接線', 'Подключение катушки', 'コイル接続', '코일 연결');
-INSERT INTO "LANGUAGES" VALUES ('63', 'DIN plug', 'DIN-Stecker', 'Connecteur DIN', 'Connettore DIN', 'Conector DIN', 'DIN 插頭', 'Разъём DIN', 'DIN プラグ', 'DIN 플러그');
-INSERT INTO "LANGUAGES" VALUES ('64', 'Cable', 'Kabel', 'Câble', 'Cavo', 'Cable', '電纜', 'Кабель', 'ケーブル', '케이블');
-INSERT INTO "LANGUAGES" VALUES ('65', 'Junction box', 'Anschlussdose', 'Boîte de jonction', 'Scatola di giunzione', 'Caja de conexiones', '接線盒', 'Клеммная коробка', '端子箱', '정션 박스');
-INSERT INTO "LANGUAGES" VALUES ('66', 'Valve type', 'Ventiltyp', 'Type de vanne', 'Tipo di valvola', 'Tipo de válvula', '閥門類型', 'Тип клапана', 'バルブタイプ', '밸브 유형');
-INSERT INTO "LANGUAGES" VALUES ('67', 'Standard', 'Standard', 'Standard', 'Standard', 'Estándar', '標準', 'Стандарт', '標準', '표준');
-INSERT INTO "LANGUAGES" VALUES ('68', 'With access valve', 'Mit Schraderventil', 'Avec prise de pression', 'Con presa di servizio', 'Con toma de servicio', '帶檢修閥', 'С сервисным портом', 'アクセスバルブ付き', '액세스 밸브 포함');
-INSERT INTO "LANGUAGES" VALUES ('69', 'Bi-flow', 'Bidirektional', 'Bidirectionnel', 'Bidirezionale', 'Bidireccional', '雙向', 'Двунаправленный', '双方向', '양방향');
-INSERT INTO "LANGUAGES" VALUES ('70', 'One-way', 'Unidirektional', 'Unidirectionnel', 'Unidirezionale', 'Unidireccional', '單向', 'Однонаправленный', '一方向', '단방향');
-INSERT INTO "LANGUAGES" VALUES ('71', 'Any', 'Beliebig', 'Indifférent', 'Qualsiasi', 'Cualquiera', '任意', 'Любой', '任意', '상관없음');
-INSERT INTO "LANGUAGES" VALUES ('72', 'Normal position', 'Grundstellung', 'Position de repos', 'Posizione a riposo', 'Posición de reposo', '常態位置', 'Исходное положение', '通常位置', '상시 위치');
-INSERT INTO "LANGUAGES" VALUES ('73', 'Normally closed (NC)', 'Stromlos geschlossen (NC)', 'Normalement fermée (NC)', 'Normalmente chiusa (NC)', 'Normalmente cerrada (NC)', '常閉 (NC)', 'Нормально закрытый (NC)', 'ノーマルクローズ (NC)', '상시 폐쇄 (NC)');
-INSERT INTO "LANGUAGES" VALUES ('74', 'Normally open (NO)', 'Stromlos offen (NO)', 'Normalement ouverte (NO)', 'Normalmente aperta (NO)', 'Normalmente abierta (NO)', '常開 (NO)', 'Нормально открытый (NO)', 'ノーマルオープン (NO)', '상시 개방 (NO)');
-INSERT INTO "LANGUAGES" VALUES ('75', 'Model', 'Modell', 'Modèle', 'Modello', 'Modelo', '型號', 'Модель', '型式', '모델');
-INSERT INTO "LANGUAGES" VALUES ('76', 'Description', 'Beschreibung', 'Description', 'Descrizione', 'Descripción', '說明', 'Описание', '説明', '설명');
-INSERT INTO "LANGUAGES" VALUES ('77', 'Connection type', 'Anschlussart', 'Type de raccordement', 'Tipo di attacco', 'Tipo de conexión', '連接類型', 'Тип присоединения', '接続タイプ', '연결 유형');
-INSERT INTO "LANGUAGES" VALUES ('78', 'Operation', 'Funktionsweise', 'Fonctionnement', 'Funzionamento', 'Funcionamiento', '動作方式', 'Принцип действия', '作動方式', '작동 방식');
-INSERT INTO "LANGUAGES" VALUES ('79', 'Filter type', 'Filtertyp', 'Type de filtre', 'Tipo di filtro', 'Tipo de filtro', '過濾器類型', 'Тип фильтра', 'フィルタタイプ', '필터 유형');
-INSERT INTO "LANGUAGES" VALUES ('80', 'Desiccant', 'Trockenmittel', 'Déshydratant', 'Disidratante', 'Desecante', '乾燥劑', 'Адсорбент', '乾燥剤', '건조제');
-INSERT INTO "LANGUAGES" VALUES ('81', '1. Choose a product family on the start window.', '1. Wählen Sie im Startfenster eine Produktfamilie.', '1. Choisissez une famille de produits dans la fenêtre d''accueil.', '1. Scegliere una famiglia di prodotti nella finestra iniziale.', '1. Elija una familia de productos en la ventana de inicio.', '1. 在起始視窗中選擇產品系列。', '1. Выберите семейство изделий в стартовом окне.', '1. スタート画面で製品ファミリーを選択します。', '1. 시작 창에서 제품군을 선택합니다.');
-INSERT INTO "LANGUAGES" VALUES ('82', '2. Enter the refrigerant and the operating point.', '2. Geben Sie Kältemittel und Betriebspunkt ein.', '2. Saisissez le fluide frigorigène et le point de fonctionnement.', '2. Inserire il refrigerante e il punto di funzionamento.', '2. Introduzca el refrigerante y el punto de funcionamiento.', '2. 輸入冷媒及運行工況點。', '2. Введите хладагент и рабочую точку.', '2. 冷媒と運転点を入力します。', '2. 냉매와 운전점을 입력합니다.');
-INSERT INTO "LANGUAGES" VALUES ('83', '3. Choose the product options.', '3. Wählen Sie die Produktoptionen.', '3. Choisissez les options du produit.', '3. Scegliere le opzioni del prodotto.', '3. Elija las opciones del producto.', '3. 選擇產品選項。', '3. Выберите опции изделия.', '3. 製品オプションを選択します。', '3. 제품 옵션을 선택합니다.');
-INSERT INTO "LANGUAGES" VALUES ('84', '4. Press Calculate: the grid lists the products and the suggested model.', '4. Klicken Sie auf Berechnen: Die Tabelle listet die Produkte und das empfohlene Modell auf.', '4. Cliquez sur Calculer : le tableau affiche les produits et le modèle conseillé.', '4. Premere Calcola: la tabella elenca i prodotti e il modello consigliato.', '4. Pulse Calcular: la tabla muestra los productos y el modelo recomendado.', '4. 按「計算」：表格列出產品及建議型號。', '4. Нажмите «Рассчитать»: в таблице появятся изделия и рекомендуемая модель.', '4. 「計算」を押すと、表に製品と推奨型式が表示されます。', '4. [계산]을 누르면 표에 제품과 권장 모델이 표시됩니다.');
-INSERT INTO "LANGUAGES" VALUES ('85', '5. Cycle shows the refrigeration cycle of the inputs.', '5. Kreislauf zeigt den Kältekreislauf der Eingaben.', '5. Cycle affiche le cycle frigorifique des données saisies.', '5. Ciclo mostra il ciclo frigorifero dei dati inseriti.', '5. Ciclo muestra el ciclo de refrigeración de los datos introducidos.', '5. 「循環」顯示輸入條件的製冷循環。', '5. «Цикл» показывает холодильный цикл для введённых данных.', '5. 「サイクル」で入力条件の冷凍サイクルを表示します。', '5. [사이클]은 입력 조건의 냉동 사이클을 표시합니다.');
-INSERT INTO "LANGUAGES" VALUES ('86', '6. Options sets the language, the units and the input check.', '6. Unter Optionen werden Sprache, Einheiten und Eingabeprüfung eingestellt.', '6. Options règle la langue, les unités et le contrôle de saisie.', '6. Opzioni imposta la lingua, le unità e il controllo dei dati.', '6. Opciones configura el idioma, las unidades y la comprobación de datos.', '6. 「選項」設定語言、單位及輸入檢查。', '6. В «Параметрах» задаются язык, единицы и проверка ввода.', '6. 「オプション」で言語、単位、入力チェックを設定します。', '6. [옵션]에서 언어, 단위, 입력 검사를 설정합니다.');
-INSERT INTO "LANGUAGES" VALUES ('87', '7. Exit closes the program.', '7. Beenden schließt das Programm.', '7. Quitter ferme le programme.', '7. Esci chiude il programma.', '7. Salir cierra el programa.', '7. 「結束」關閉程式。', '7. «Выход» закрывает программу.', '7. 「終了」でプログラムを閉じます。', '7. [종료]는 프로그램을 닫습니다.');
-INSERT INTO "LANGUAGES" VALUES ('88', 'How to use the program', 'Bedienung des Programms', 'Mode d''emploi du programme', 'Come usare il programma', 'Cómo usar el programa', '程式使用說明', 'Как пользоваться программой', 'プログラムの使い方', '프로그램 사용 방법');
-INSERT INTO "LANGUAGES" VALUES ('89', 'Design pressure drop', 'Auslegungsdruckabfall', 'Perte de charge de calcul', 'Perdita di carico di progetto', 'Caída de presión de diseño', '設計壓降', 'Расчётный перепад давления', '設計圧力損失', '설계 압력 강하');
-INSERT INTO "LANGUAGES" VALUES ('90', '(90)', '(90)', '(90)', '(90)', '(90)', '(90)', '(90)', '(90)', '(90)');
-INSERT INTO "LANGUAGES" VALUES ('91', 'Pressure drop', 'Druckabfall', 'Perte de charge', 'Perdita di carico', 'Caída de presión', '壓降', 'Перепад давления', '圧力損失', '압력 강하');
-INSERT INTO "LANGUAGES" VALUES ('92', 'Water capacity (g)', 'Wasseraufnahme (g)', 'Capacité en eau (g)', 'Capacità acqua (g)', 'Capacidad de agua (g)', '吸水量 (g)', 'Влагоёмкость (g)', '吸水量 (g)', '수분 흡수량 (g)');
-INSERT INTO "LANGUAGES" VALUES ('93', 'Seat', 'Sitz', 'Siège', 'Sede', 'Asiento', '閥座', 'Седло', '弁座', '밸브 시트');
-INSERT INTO "LANGUAGES" VALUES ('94', 'Soft seat', 'Weicher Sitz', 'Siège souple', 'Sede morbida', 'Asiento blando', '軟密封閥座', 'Мягкое седло', 'ソフトシート', '소프트 시트');
-INSERT INTO "LANGUAGES" VALUES ('95', 'Metal seat', 'Metallsitz', 'Siège métallique', 'Sede metallica', 'Asiento metálico', '金屬閥座', 'Металлическое седло', 'メタルシート', '메탈 시트');
-INSERT INTO "LANGUAGES" VALUES ('96', 'Liquid velocity', 'Flüssigkeitsgeschwindigkeit', 'Vitesse du liquide', 'Velocità liquido', 'Velocidad del líquido', '液體流速', 'Скорость жидкости', '液流速', '액체 유속');
-INSERT INTO "LANGUAGES" VALUES ('97', 'Gas velocity', 'Gasgeschwindigkeit', 'Vitesse du gaz', 'Velocità gas', 'Velocidad del gas', '氣體流速', 'Скорость газа', 'ガス流速', '가스 유속');
-INSERT INTO "LANGUAGES" VALUES ('98', 'Connections', 'Anschlüsse', 'Raccordements', 'Attacchi', 'Conexiones', '接口', 'Присоединения', '接続口', '연결부');
-INSERT INTO "LANGUAGES" VALUES ('99', 'Load (%)', 'Last (%)', 'Charge (%)', 'Carico (%)', 'Carga (%)', '負載 (%)', 'Нагрузка (%)', '負荷 (%)', '부하 (%)');
-INSERT INTO "LANGUAGES" VALUES ('100', 'Stepper motor', 'Schrittmotor', 'Moteur pas à pas', 'Motore passo-passo', 'Motor paso a paso', '步進馬達', 'Шаговый двигатель', 'ステッピングモーター', '스테핑 모터');
-INSERT INTO "LANGUAGES" VALUES ('101', 'MOP', 'MOP', 'MOP', 'MOP', 'MOP', 'MOP', 'MOP', 'MOP', 'MOP');
-INSERT INTO "LANGUAGES" VALUES ('102', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD');
-INSERT INTO "LANGUAGES" VALUES ('103', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD');
-INSERT INTO "LANGUAGES" VALUES ('104', 'Internal equalizer', 'Innerer Druckausgleich', 'Égalisation interne', 'Equalizzazione interna', 'Igualación interna', '內平衡', 'Внутреннее уравнивание', '内部均圧', '내부 균압');
-INSERT INTO "LANGUAGES" VALUES ('105', 'External equalizer', 'Äußerer Druckausgleich', 'Égalisation externe', 'Equalizzazione esterna', 'Igualación externa', '外平衡', 'Внешнее уравнивание', '外部均圧', '외부 균압');
-INSERT INTO "LANGUAGES" VALUES ('106', 'Flare (inch)', 'Bördel (inch)', 'Flare (inch)', 'Flare (inch)', 'Abocardado (inch)', '擴口 (inch)', 'Развальцовка (inch)', 'フレア (inch)', '플레어 (inch)');
-INSERT INTO "LANGUAGES" VALUES ('107', 'Equalizer', 'Druckausgleich', 'Égalisation', 'Equalizzazione', 'Igualación', '平衡方式', 'Уравнивание', '均圧方式', '균압 방식');
-INSERT INTO "LANGUAGES" VALUES ('108', 'Inlet connection', 'Eintrittsanschluss', 'Raccord d''entrée', 'Attacco ingresso', 'Conexión de entrada', '入口接口', 'Входное присоединение', '入口接続', '입구 연결');
-INSERT INTO "LANGUAGES" VALUES ('109', 'Inlet size', 'Eintrittsgröße', 'Dimension entrée', 'Dimensione ingresso', 'Tamaño de entrada', '入口尺寸', 'Размер входа', '入口サイズ', '입구 크기');
-INSERT INTO "LANGUAGES" VALUES ('110', 'Outlet connection', 'Austrittsanschluss', 'Raccord de sortie', 'Attacco uscita', 'Conexión de salida', '出口接口', 'Выходное присоединение', '出口接続', '출구 연결');
-INSERT INTO "LANGUAGES" VALUES ('111', 'Outlet size', 'Austrittsgröße', 'Dimension sortie', 'Dimensione uscita', 'Tamaño de salida', '出口尺寸', 'Размер выхода', '出口サイズ', '출구 크기');
-INSERT INTO "LANGUAGES" VALUES ('112', 'Equalizer connection', 'Ausgleichsanschluss', 'Raccord d''égalisation', 'Attacco equalizzatore', 'Conexión del igualador', '平衡管接口', 'Присоединение уравнительной линии', '均圧管接続', '균압관 연결');
-INSERT INTO "LANGUAGES" VALUES ('113', 'Equalizer size', 'Größe Ausgleichsanschluss', 'Dimension égalisation', 'Dimensione equalizzatore', 'Tamaño del igualador', '平衡管尺寸', 'Размер уравнительной линии', '均圧管サイズ', '균압관 크기');
-INSERT INTO "LANGUAGES" VALUES ('114', 'Evaporating temperature range', 'Verdampfungstemperaturbereich', 'Plage de température d''évaporation', 'Campo temperatura di evaporazione', 'Rango de temperatura de evaporación', '蒸發溫度範圍', 'Диапазон температур кипения', '蒸発温度範囲', '증발 온도 범위');
-INSERT INTO "LANGUAGES" VALUES ('115', 'Straight-through', 'Durchgangsform', 'Droit', 'Diritta', 'Recta', '直通式', 'Проходной', 'ストレート形', '직선형');
-INSERT INTO "LANGUAGES" VALUES ('116', 'Angle', 'Eckform', 'Équerre', 'Ad angolo', 'Angular', '角式', 'Угловой', 'アングル形', '앵글형');
-INSERT INTO "LANGUAGES" VALUES ('117', 'Body type', 'Gehäuseform', 'Type de corps', 'Tipo di corpo', 'Tipo de cuerpo', '閥體類型', 'Тип корпуса', 'ボディ形式', '바디 형식');
-INSERT INTO "LANGUAGES" VALUES ('118', 'Current type', 'Stromart', 'Type de courant', 'Tipo di corrente', 'Tipo de corriente', '電流類型', 'Род тока', '電流種別', '전류 종류');
-INSERT INTO "LANGUAGES" VALUES ('119', 'Notes', 'Hinweise', 'Remarques', 'Note', 'Notas', '備註', 'Примечания', '備考', '비고');
-INSERT INTO "LANGUAGES" VALUES ('120', 'Desiccant volume', 'Trockenmittelvolumen', 'Volume de déshydratant', 'Volume disidratante', 'Volumen de desecante', '乾燥劑容積', 'Объём адсорбента', '乾燥剤容積', '건조제 용적');
-INSERT INTO "LANGUAGES" VALUES ('121', 'Allowed range:', 'Zulässiger Bereich:', 'Plage admise :', 'Campo ammesso:', 'Rango permitido:', '允許範圍：', 'Допустимый диапазон:', '許容範囲：', '허용 범위:');
-INSERT INTO "LANGUAGES" VALUES ('122', 'Orifice', 'Düse', 'Orifice', 'Orifizio', 'Orificio', '節流孔', 'Дюза', 'オリフィス', '오리피스');
-INSERT INTO "LANGUAGES" VALUES ('123', 'Capacity', 'Leistung', 'Puissance', 'Potenza', 'Capacidad', '製冷量', 'Производительность', '能力', '용량');
-INSERT INTO "LANGUAGES" VALUES ('124', 'Orifice code', 'Düsencode', 'Code orifice', 'Codice orifizio', 'Código de orificio', '節流孔代碼', 'Код дюзы', 'オリフィスコード', '오리피스 코드');
-INSERT INTO "LANGUAGES" VALUES ('125', 'Orifice diameter (mm)', 'Düsendurchmesser (mm)', 'Diamètre orifice (mm)', 'Diametro orifizio (mm)', 'Diámetro de orificio (mm)', '節流孔直徑 (mm)', 'Диаметр дюзы (mm)', 'オリフィス径 (mm)', '오리피스 직경 (mm)');
-INSERT INTO "LANGUAGES" VALUES ('126', '(126)', '(126)', '(126)', '(126)', '(126)', '(126)', '(126)', '(126)', '(126)');
-INSERT INTO "LANGUAGES" VALUES ('127', 'Settings', 'Einstellungen', 'Paramètres', 'Impostazioni', 'Configuración', '設定', 'Настройки', '設定', '설정');
-INSERT INTO "LANGUAGES" VALUES ('128', 'Language', 'Sprache', 'Langue', 'Lingua', 'Idioma', '語言', 'Язык', '言語', '언어');
-INSERT INTO "LANGUAGES" VALUES ('129', 'Units', 'Einheiten', 'Unités', 'Unità', 'Unidades', '單位', 'Единицы', '単位', '단위');
-INSERT INTO "LANGUAGES" VALUES ('130', 'Input check', 'Eingabeprüfung', 'Contrôle de saisie', 'Controllo dati', 'Comprobación de datos', '輸入檢查', 'Проверка ввода', '入力チェック', '입력 검사');
-INSERT INTO "LANGUAGES" VALUES ('131', 'Optional products', 'Optionale Produkte', 'Produits optionnels', 'Prodotti opzionali', 'Productos opcionales', '選配產品', 'Дополнительные изделия', 'オプション製品', '선택 제품');
-INSERT INTO "LANGUAGES" VALUES ('132', 'Cancel', 'Abbrechen', 'Annuler', 'Annulla', 'Cancelar', '取消', 'Отмена', 'キャンセル', '취소');
-INSERT INTO "LANGUAGES" VALUES ('133', 'Save', 'Speichern', 'Enregistrer', 'Salva', 'Guardar', '儲存', 'Сохранить', '保存', '저장');
-INSERT INTO "LANGUAGES" VALUES ('134', 'On', 'Ein', 'Activé', 'Attivo', 'Activado', '開啟', 'Вкл.', 'オン', '켜짐');
-INSERT INTO "LANGUAGES" VALUES ('135', 'Off', 'Aus', 'Désactivé', 'Disattivo', 'Desactivado', '關閉', 'Выкл.', 'オフ', '꺼짐');
-INSERT INTO "LANGUAGES" VALUES ('136', 'Metric', 'Metrisch', 'Métrique', 'Metrico', 'Métrico', '公制', 'Метрическая', 'メートル法', '미터법');
-INSERT INTO "LANGUAGES" VALUES ('137', 'US', 'US', 'US', 'US', 'EE. UU.', '美制', 'США', '米国単位', '미국 단위');
-INSERT INTO "LANGUAGES" VALUES ('138', 'Coil', 'Spule', 'Bobine', 'Bobina', 'Bobina', '線圈', 'Катушка', 'コイル', '코일');
-INSERT INTO "LANGUAGES" VALUES ('139', 'Voltage', 'Spannung', 'Tension', 'Tensione', 'Tensión', '電壓', 'Напряжение', '電圧', '전압');
-INSERT INTO "LANGUAGES" VALUES ('140', '(140)', '(140)', '(140)', '(140)', '(140)', '(140)', '(140)', '(140)', '(140)');
-INSERT INTO "LANGUAGES" VALUES ('141', 'Power (VA)', 'Leistungsaufnahme (VA)', 'Puissance (VA)', 'Assorbimento (VA)', 'Potencia (VA)', '功率 (VA)', 'Мощность (VA)', '消費電力 (VA)', '소비 전력 (VA)');
-INSERT INTO "LANGUAGES" VALUES ('142', '(142)', '(142)', '(142)', '(142)', '(142)', '(142)', '(142)', '(142)', '(142)');
-INSERT INTO "LANGUAGES" VALUES ('143', '(143)', '(143)', '(143)', '(143)', '(143)', '(143)', '(143)', '(143)', '(143)');
-INSERT INTO "LANGUAGES" VALUES ('144', 'Direct acting', 'Direktgesteuert', 'Action directe', 'Azione diretta', 'Acción directa', '直動式', 'Прямого действия', '直動式', '직동식');
-INSERT INTO "LANGUAGES" VALUES ('145', 'Servo operated', 'Servogesteuert', 'Servocommandée', 'Servocomandata', 'Servoaccionada', '先導式', 'С сервоуправлением', 'パイロット式', '파일럿식');
-INSERT INTO "LANGUAGES" VALUES ('146', 'Assisted lift', 'Zwangsgesteuert', 'Levée assistée', 'Sollevamento assistito', 'Elevación asistida', '輔助提升式', 'С принудительным подъёмом', '補助リフト式', '보조 리프트식');
-INSERT INTO "LANGUAGES" VALUES ('147', '(147)', '(147)', '(147)', '(147)', '(147)', '(147)', '(147)', '(147)', '(147)');
-INSERT INTO "LANGUAGES" VALUES ('148', '(148)', '(148)', '(148)', '(148)', '(148)', '(148)', '(148)', '(148)', '(148)');
-INSERT INTO "LANGUAGES" VALUES ('149', 'Connections (inch)', 'Anschlüsse (inch)', 'Raccordements (inch)', 'Attacchi (inch)', 'Conexiones (inch)', '接口 (inch)', 'Присоединения (inch)', '接続口 (inch)', '연결부 (inch)');
-INSERT INTO "LANGUAGES" VALUES ('150', 'Nominal capacity (kW)', 'Nennleistung (kW)', 'Puissance nominale (kW)', 'Potenza nominale (kW)', 'Capacidad nominal (kW)', '額定製冷量 (kW)', 'Номинальная производительность (kW)', '定格能力 (kW)', '정격 용량 (kW)');
-INSERT INTO "LANGUAGES" VALUES ('151', 'Protection', 'Schutzart', 'Indice de protection', 'Grado di protezione', 'Grado de protección', '防護等級', 'Степень защиты', '保護等級', '보호 등급');
-INSERT INTO "LANGUAGES" VALUES ('152', 'Size', 'Größe', 'Dimension', 'Dimensione', 'Tamaño', '尺寸', 'Размер', 'サイズ', '크기');
-INSERT INTO "LANGUAGES" VALUES ('153', 'Approval', 'Zulassung', 'Homologation', 'Omologazione', 'Homologación', '認證', 'Сертификат', '認証', '인증');
-INSERT INTO "LANGUAGES" VALUES ('154', 'Standard', 'Standard', 'Standard', 'Standard', 'Estándar', '標準', 'Стандарт', '標準', '표준');
-INSERT INTO "LANGUAGES" VALUES ('155', 'Electronic expansion valve selection', 'Auswahl elektronisches Expansionsventil', 'Sélection du détendeur électronique', 'Selezione valvola di espansione elettronica', 'Selección de válvula de expansión electrónica', '電子膨脹閥選型', 'Подбор электронного расширительного вентиля', '電子膨張弁の選定', '전자 팽창 밸브 선정');
-INSERT INTO "LANGUAGES" VALUES ('156', 'Distributor pressure drop', 'Druckabfall Verteiler', 'Perte de charge distributeur', 'Perdita di carico distributore', 'Caída de presión en el distribuidor', '分液器壓降', 'Потери давления в распределителе', '分配器圧力損失', '분배기 압력 강하');
-INSERT INTO "LANGUAGES" VALUES ('157', 'Liquid line pressure drop', 'Druckabfall Flüssigkeitsleitung', 'Perte de charge ligne liquide', 'Perdita di carico linea del liquido', 'Caída de presión en línea de líquido', '液管壓降', 'Потери давления в жидкостной линии', '液管圧力損失', '액관 압력 강하');
-INSERT INTO "LANGUAGES" VALUES ('158', 'Equivalent RANCO model', 'Entsprechendes RANCO-Modell', 'Modèle RANCO équivalent', 'Modello RANCO equivalente', 'Modelo RANCO equivalente', '對應 RANCO 型號', 'Аналог модели RANCO', '相当 RANCO 型式', '해당 RANCO 모델');
-INSERT INTO "LANGUAGES" VALUES ('159', '(159)', '(159)', '(159)', '(159)', '(159)', '(159)', '(159)', '(159)', '(159)');
-INSERT INTO "LANGUAGES" VALUES ('160', 'Core type', 'Einsatztyp', 'Type de cartouche', 'Tipo di cartuccia', 'Tipo de núcleo', '濾芯類型', 'Тип сердечника', 'コアタイプ', '코어 유형');
-INSERT INTO "LANGUAGES" VALUES ('161', 'Number of cores', 'Anzahl Einsätze', 'Nombre de cartouches', 'Numero di cartucce', 'Número de núcleos', '濾芯數量', 'Количество сердечников', 'コア数', '코어 수');
-INSERT INTO "LANGUAGES" VALUES ('162', 'Core water capacity (g)', 'Wasseraufnahme Einsatz (g)', 'Capacité en eau cartouche (g)', 'Capacità acqua cartuccia (g)', 'Capacidad de agua del núcleo (g)', '濾芯吸水量 (g)', 'Влагоёмкость сердечника (g)', 'コア吸水量 (g)', '코어 수분 흡수량 (g)');
-INSERT INTO "LANGUAGES" VALUES ('163', 'Valve options', 'Ventiloptionen', 'Options de la vanne', 'Opzioni valvola', 'Opciones de válvula', '閥門選項', 'Опции клапана', 'バルブオプション', '밸브 옵션');
-INSERT INTO "LANGUAGES" VALUES ('164', 'Product', 'Produkt', 'Produit', 'Prodotto', 'Producto', '產品', 'Изделие', '製品', '제품');
-INSERT INTO "LANGUAGES" VALUES ('165', 'Size', 'Größe', 'Dimension', 'Dimensione', 'Tamaño', '尺寸', 'Размер', 'サイズ', '크기');
-INSERT INTO "LANGUAGES" VALUES ('166', '(166)', '(166)', '(166)', '(166)', '(166)', '(166)', '(166)', '(166)', '(166)');
-INSERT INTO "LANGUAGES" VALUES ('167', '(167)', '(167)', '(167)', '(167)', '(167)', '(167)', '(167)', '(167)', '(167)');
-INSERT INTO "LANGUAGES" VALUES ('168', '(168)', '(168)', '(168)', '(168)', '(168)', '(168)', '(168)', '(168)', '(168)');
-INSERT INTO "LANGUAGES" VALUES ('169', '(169)', '(169)', '(169)', '(169)', '(169)', '(169)', '(169)', '(169)', '(169)');
+INSERT INTO "LANGUAGES" VALUES
+('0', 'Menu', 'Menü', 'Menu', 'Menu', 'Menú', '選單', 'Меню', 'メニュー', '메뉴'),
+('1', 'Options', 'Optionen', 'Options', 'Opzioni', 'Opciones', '選項', 'Параметры', 'オプション', '옵션'),
+('2', 'Language', 'Sprache', 'Langue', 'Lingua', 'Idioma', '語言', 'Язык', '言語', '언어'),
+('3', 'Exit', 'Beenden', 'Quitter', 'Esci', 'Salir', '結束', 'Выход', '終了', '종료'),
+('4', 'Selection Software', 'Auswahlsoftware', 'Logiciel de sélection', 'Software di selezione', 'Software de selección', '選型軟體', 'Программа подбора', '選定ソフトウェア', '선정 소프트웨어'),
+('5', 'Electronic Expansion Valve', 'Elektronisches Expansionsventil', 'Détendeur électronique', 'Valvola di espansione elettronica', 'Válvula de expansión electrónica', '電子膨脹閥', 'Электронный расширительный вентиль', '電子膨張弁', '전자 팽창 밸브'),
+('6', 'Thermostatic Expansion Valve', 'Thermostatisches Expansionsventil', 'Détendeur thermostatique', 'Valvola di espansione termostatica', 'Válvula de expansión termostática', '熱力膨脹閥', 'Терморегулирующий вентиль', '温度膨張弁', '온도식 팽창 밸브'),
+('7', 'Solenoid Valve MDF', 'Magnetventil MDF', 'Électrovanne MDF', 'Elettrovalvola MDF', 'Válvula solenoide MDF', '電磁閥 MDF', 'Соленоидный вентиль MDF', '電磁弁 MDF', '솔레노이드 밸브 MDF'),
+('8', 'Reversing Valve', 'Vierwege-Umschaltventil', 'Vanne d''inversion de cycle', 'Valvola di inversione a 4 vie', 'Válvula inversora de 4 vías', '四通換向閥', 'Четырёхходовой реверсивный клапан', '四方切換弁', '사방 밸브'),
+('9', 'Ball Valve', 'Kugelhahn', 'Vanne à bille', 'Valvola a sfera', 'Válvula de bola', '球閥', 'Шаровой кран', 'ボールバルブ', '볼 밸브'),
+('10', 'Filter Drier', 'Filtertrockner', 'Filtre déshydrateur', 'Filtro disidratatore', 'Filtro deshidratador', '乾燥過濾器', 'Фильтр-осушитель', 'フィルタドライヤ', '필터 드라이어'),
+('11', 'Solenoid Valve FDF', 'Magnetventil FDF', 'Électrovanne FDF', 'Elettrovalvola FDF', 'Válvula solenoide FDF', '電磁閥 FDF', 'Соленоидный вентиль FDF', '電磁弁 FDF', '솔레노이드 밸브 FDF'),
+('12', 'Check Valve', 'Rückschlagventil', 'Clapet anti-retour', 'Valvola di ritegno', 'Válvula de retención', '單向閥', 'Обратный клапан', '逆止弁', '체크 밸브'),
+('13', 'Liquid Receiver', 'Flüssigkeitssammler', 'Réservoir de liquide', 'Ricevitore di liquido', 'Recipiente de líquido', '儲液器', 'Ресивер жидкости', '受液器', '수액기'),
+('14', 'Muffler', 'Schalldämpfer', 'Silencieux', 'Silenziatore', 'Silenciador', '消音器', 'Глушитель', 'マフラー', '머플러'),
+('15', 'Sight Glass', 'Schauglas', 'Voyant liquide', 'Spia di flusso', 'Visor de líquido', '視液鏡', 'Смотровое стекло', 'サイトグラス', '사이트 글라스'),
+('16', 'Filter Drier (Replaceable Core)', 'Filtertrockner (austauschbarer Einsatz)', 'Filtre déshydrateur (cartouche remplaçable)', 'Filtro disidratatore (cartuccia sostituibile)', 'Filtro deshidratador (núcleo recambiable)', '乾燥過濾器（可換濾芯）', 'Фильтр-осушитель (сменный сердечник)', 'フィルタドライヤ（交換式コア）', '필터 드라이어 (교체형 코어)'),
+('17', 'Valve selection', 'Ventilauswahl', 'Sélection de vanne', 'Selezione valvola', 'Selección de válvula', '閥門選型', 'Подбор клапана', 'バルブ選定', '밸브 선정'),
+('18', 'Operating conditions', 'Betriebsbedingungen', 'Conditions de fonctionnement', 'Condizioni di funzionamento', 'Condiciones de funcionamiento', '運行工況', 'Рабочие условия', '運転条件', '운전 조건'),
+('19', 'Refrigerant', 'Kältemittel', 'Fluide frigorigène', 'Refrigerante', 'Refrigerante', '冷媒', 'Хладагент', '冷媒', '냉매'),
+('20', 'Capacity', 'Leistung', 'Puissance', 'Potenza', 'Capacidad', '製冷量', 'Производительность', '能力', '용량'),
+('21', 'Evaporating temperature', 'Verdampfungstemperatur', 'Température d''évaporation', 'Temperatura di evaporazione', 'Temperatura de evaporación', '蒸發溫度', 'Температура кипения', '蒸発温度', '증발 온도'),
+('22', 'Condensing temperature', 'Verflüssigungstemperatur', 'Température de condensation', 'Temperatura di condensazione', 'Temperatura de condensación', '冷凝溫度', 'Температура конденсации', '凝縮温度', '응축 온도'),
+('23', 'Subcooling', 'Unterkühlung', 'Sous-refroidissement', 'Sottoraffreddamento', 'Subenfriamiento', '過冷度', 'Переохлаждение', '過冷却度', '과냉각도'),
+('24', 'Superheat', 'Überhitzung', 'Surchauffe', 'Surriscaldamento', 'Recalentamiento', '過熱度', 'Перегрев', '過熱度', '과열도'),
+('25', 'Suggested pressure drop', 'Empfohlener Druckabfall', 'Perte de charge conseillée', 'Perdita di carico consigliata', 'Caída de presión recomendada', '建議壓降', 'Рекомендуемый перепад давления', '推奨圧力損失', '권장 압력 강하'),
+('26', 'Voltage (V)', 'Spannung (V)', 'Tension (V)', 'Tensione (V)', 'Tensión (V)', '電壓 (V)', 'Напряжение (V)', '電圧 (V)', '전압 (V)'),
+('27', 'Type', 'Typ', 'Type', 'Tipo', 'Tipo', '類型', 'Тип', 'タイプ', '유형'),
+('28', 'Connection', 'Anschluss', 'Raccordement', 'Attacco', 'Conexión', '連接', 'Присоединение', '接続', '연결'),
+('29', 'Suggested model', 'Empfohlenes Modell', 'Modèle conseillé', 'Modello consigliato', 'Modelo recomendado', '建議型號', 'Рекомендуемая модель', '推奨型式', '권장 모델'),
+('30', 'Suggested coil', 'Empfohlene Spule', 'Bobine conseillée', 'Bobina consigliata', 'Bobina recomendada', '建議線圈', 'Рекомендуемая катушка', '推奨コイル', '권장 코일'),
+('31', 'Installation', 'Einbau', 'Installation', 'Installazione', 'Instalación', '安裝', 'Монтаж', '取付', '설치'),
+('32', 'Product options', 'Produktoptionen', 'Options du produit', 'Opzioni prodotto', 'Opciones de producto', '產品選項', 'Опции изделия', '製品オプション', '제품 옵션'),
+('33', 'Back', 'Zurück', 'Retour', 'Indietro', 'Atrás', '返回', 'Назад', '戻る', '뒤로'),
+('34', 'Cycle', 'Kreislauf', 'Cycle', 'Ciclo', 'Ciclo', '循環', 'Цикл', 'サイクル', '사이클'),
+('35', 'Calculate', 'Berechnen', 'Calculer', 'Calcola', 'Calcular', '計算', 'Рассчитать', '計算', '계산'),
+('36', 'Refrigeration cycle', 'Kältekreislauf', 'Cycle frigorifique', 'Ciclo frigorifero', 'Ciclo de refrigeración', '製冷循環', 'Холодильный цикл', '冷凍サイクル', '냉동 사이클'),
+('37', 'Thermostatic expansion valve selection', 'Auswahl thermostatisches Expansionsventil', 'Sélection du détendeur thermostatique', 'Selezione valvola di espansione termostatica', 'Selección de válvula de expansión termostática', '熱力膨脹閥選型', 'Подбор терморегулирующего вентиля', '温度膨張弁の選定', '온도식 팽창 밸브 선정'),
+('38', 'All sizes', 'Alle Größen', 'Toutes les dimensions', 'Tutte le dimensioni', 'Todos los tamaños', '所有尺寸', 'Все размеры', '全サイズ', '모든 크기'),
+('39', 'Discharge line pressure drop', 'Druckabfall Druckleitung', 'Perte de charge ligne de refoulement', 'Perdita di carico linea di mandata', 'Caída de presión en línea de descarga', '排氣管壓降', 'Потери давления в нагнетательной линии', '吐出管圧力損失', '토출 배관 압력 강하'),
+('40', 'Suction line pressure drop', 'Druckabfall Saugleitung', 'Perte de charge ligne d''aspiration', 'Perdita di carico linea di aspirazione', 'Caída de presión en línea de aspiración', '吸氣管壓降', 'Потери давления во всасывающей линии', '吸入管圧力損失', '흡입 배관 압력 강하'),
+('41', '(41)', '(41)', '(41)', '(41)', '(41)', '(41)', '(41)', '(41)', '(41)'),
+('42', 'Evaporator pressure drop', 'Druckabfall Verdampfer', 'Perte de charge évaporateur', 'Perdita di carico evaporatore', 'Caída de presión en el evaporador', '蒸發器壓降', 'Потери давления в испарителе', '蒸発器圧力損失', '증발기 압력 강하'),
+('43', '(43)', '(43)', '(43)', '(43)', '(43)', '(43)', '(43)', '(43)', '(43)'),
+('44', '(44)', '(44)', '(44)', '(44)', '(44)', '(44)', '(44)', '(44)', '(44)'),
+('45', '(45)', '(45)', '(45)', '(45)', '(45)', '(45)', '(45)', '(45)', '(45)'),
+('46', '(46)', '(46)', '(46)', '(46)', '(46)', '(46)', '(46)', '(46)', '(46)'),
+('47', '(47)', '(47)', '(47)', '(47)', '(47)', '(47)', '(47)', '(47)', '(47)'),
+('48', '(48)', '(48)', '(48)', '(48)', '(48)', '(48)', '(48)', '(48)', '(48)'),
+('49', '(49)', '(49)', '(49)', '(49)', '(49)', '(49)', '(49)', '(49)', '(49)'),
+('50', '(50)', '(50)', '(50)', '(50)', '(50)', '(50)', '(50)', '(50)', '(50)'),
+('51', 'No suitable product', 'Kein passendes Produkt', 'Aucun produit adapté', 'Nessun prodotto adatto', 'Ningún producto adecuado', '無合適產品', 'Нет подходящего изделия', '該当製品なし', '적합한 제품 없음'),
+('52', 'The fluid cannot be throttled: flash gas at the valve inlet', 'Drosselung nicht möglich: Flashgas am Ventileintritt', 'Détente impossible : vapeur flash à l''entrée de la vanne', 'Laminazione impossibile: flash gas all''ingresso della valvola', 'Expansión imposible: gas flash a la entrada de la válvula', '無法節流：閥門入口有閃發氣體', 'Дросселирование невозможно: пар на входе в клапан', '絞り不可：弁入口でフラッシュガス発生', '교축 불가: 밸브 입구에 플래시 가스 발생'),
+('53', 'Coil', 'Spule', 'Bobine', 'Bobina', 'Bobina', '線圈', 'Катушка', 'コイル', '코일'),
+('54', 'n.a.', 'n. v.', 'n.d.', 'n.d.', 'n.d.', '不適用', 'н/д', '該当なし', '해당 없음'),
+('55', '(55)', '(55)', '(55)', '(55)', '(55)', '(55)', '(55)', '(55)', '(55)'),
+('56', 'Flare SAE', 'Bördel SAE', 'Flare SAE', 'Flare SAE', 'Abocardado SAE', '擴口 SAE', 'Развальцовка SAE', 'フレア SAE', '플레어 SAE'),
+('57', 'Solder ODF (mm)', 'Löt ODF (mm)', 'À braser ODF (mm)', 'A saldare ODF (mm)', 'Para soldar ODF (mm)', '焊接 ODF (mm)', 'Пайка ODF (mm)', 'ろう付け ODF (mm)', '브레이징 ODF (mm)'),
+('58', 'Solder ODF (inch)', 'Löt ODF (inch)', 'À braser ODF (inch)', 'A saldare ODF (inch)', 'Para soldar ODF (inch)', '焊接 ODF (inch)', 'Пайка ODF (inch)', 'ろう付け ODF (inch)', '브레이징 ODF (inch)'),
+('59', 'Standard', 'Standard', 'Standard', 'Standard', 'Estándar', '標準', 'Стандарт', '標準', '표준'),
+('60', 'Heat pump', 'Wärmepumpe', 'Pompe à chaleur', 'Pompa di calore', 'Bomba de calor', '熱泵', 'Тепловой насос', 'ヒートポンプ', '히트 펌프'),
+('61', 'Version', 'Ausführung', 'Version', 'Versione', 'Versión', '版本', 'Исполнение', '仕様', '버전'),
+('62', 'Coil connection', 'Spulenanschluss', 'Raccordement bobine', 'Connessione bobina', 'Conexión de la bobina', '線圈接線', 'Подключение катушки', 'コイル接続', '코일 연결'),
+('63', 'DIN plug', 'DIN-Stecker', 'Connecteur DIN', 'Connettore DIN', 'Conector DIN', 'DIN 插頭', 'Разъём DIN', 'DIN プラグ', 'DIN 플러그'),
+('64', 'Cable', 'Kabel', 'Câble', 'Cavo', 'Cable', '電纜', 'Кабель', 'ケーブル', '케이블'),
+('65', 'Junction box', 'Anschlussdose', 'Boîte de jonction', 'Scatola di giunzione', 'Caja de conexiones', '接線盒', 'Клеммная коробка', '端子箱', '정션 박스'),
+('66', 'Valve type', 'Ventiltyp', 'Type de vanne', 'Tipo di valvola', 'Tipo de válvula', '閥門類型', 'Тип клапана', 'バルブタイプ', '밸브 유형'),
+('67', 'Standard', 'Standard', 'Standard', 'Standard', 'Estándar', '標準', 'Стандарт', '標準', '표준'),
+('68', 'With access valve', 'Mit Schraderventil', 'Avec prise de pression', 'Con presa di servizio', 'Con toma de servicio', '帶檢修閥', 'С сервисным портом', 'アクセスバルブ付き', '액세스 밸브 포함'),
+('69', 'Bi-flow', 'Bidirektional', 'Bidirectionnel', 'Bidirezionale', 'Bidireccional', '雙向', 'Двунаправленный', '双方向', '양방향'),
+('70', 'One-way', 'Unidirektional', 'Unidirectionnel', 'Unidirezionale', 'Unidireccional', '單向', 'Однонаправленный', '一方向', '단방향'),
+('71', 'Any', 'Beliebig', 'Indifférent', 'Qualsiasi', 'Cualquiera', '任意', 'Любой', '任意', '상관없음'),
+('72', 'Normal position', 'Grundstellung', 'Position de repos', 'Posizione a riposo', 'Posición de reposo', '常態位置', 'Исходное положение', '通常位置', '상시 위치'),
+('73', 'Normally closed (NC)', 'Stromlos geschlossen (NC)', 'Normalement fermée (NC)', 'Normalmente chiusa (NC)', 'Normalmente cerrada (NC)', '常閉 (NC)', 'Нормально закрытый (NC)', 'ノーマルクローズ (NC)', '상시 폐쇄 (NC)'),
+('74', 'Normally open (NO)', 'Stromlos offen (NO)', 'Normalement ouverte (NO)', 'Normalmente aperta (NO)', 'Normalmente abierta (NO)', '常開 (NO)', 'Нормально открытый (NO)', 'ノーマルオープン (NO)', '상시 개방 (NO)'),
+('75', 'Model', 'Modell', 'Modèle', 'Modello', 'Modelo', '型號', 'Модель', '型式', '모델'),
+('76', 'Description', 'Beschreibung', 'Description', 'Descrizione', 'Descripción', '說明', 'Описание', '説明', '설명'),
+('77', 'Connection type', 'Anschlussart', 'Type de raccordement', 'Tipo di attacco', 'Tipo de conexión', '連接類型', 'Тип присоединения', '接続タイプ', '연결 유형'),
+('78', 'Operation', 'Funktionsweise', 'Fonctionnement', 'Funzionamento', 'Funcionamiento', '動作方式', 'Принцип действия', '作動方式', '작동 방식'),
+('79', 'Filter type', 'Filtertyp', 'Type de filtre', 'Tipo di filtro', 'Tipo de filtro', '過濾器類型', 'Тип фильтра', 'フィルタタイプ', '필터 유형'),
+('80', 'Desiccant', 'Trockenmittel', 'Déshydratant', 'Disidratante', 'Desecante', '乾燥劑', 'Адсорбент', '乾燥剤', '건조제'),
+('81', '1. Choose a product family on the start window.', '1. Wählen Sie im Startfenster eine Produktfamilie.', '1. Choisissez une famille de produits dans la fenêtre d''accueil.', '1. Scegliere una famiglia di prodotti nella finestra iniziale.', '1. Elija una familia de productos en la ventana de inicio.', '1. 在起始視窗中選擇產品系列。', '1. Выберите семейство изделий в стартовом окне.', '1. スタート画面で製品ファミリーを選択します。', '1. 시작 창에서 제품군을 선택합니다.'),
+('82', '2. Enter the refrigerant and the operating point.', '2. Geben Sie Kältemittel und Betriebspunkt ein.', '2. Saisissez le fluide frigorigène et le point de fonctionnement.', '2. Inserire il refrigerante e il punto di funzionamento.', '2. Introduzca el refrigerante y el punto de funcionamiento.', '2. 輸入冷媒及運行工況點。', '2. Введите хладагент и рабочую точку.', '2. 冷媒と運転点を入力します。', '2. 냉매와 운전점을 입력합니다.'),
+('83', '3. Choose the product options.', '3. Wählen Sie die Produktoptionen.', '3. Choisissez les options du produit.', '3. Scegliere le opzioni del prodotto.', '3. Elija las opciones del producto.', '3. 選擇產品選項。', '3. Выберите опции изделия.', '3. 製品オプションを選択します。', '3. 제품 옵션을 선택합니다.'),
+('84', '4. Press Calculate: the grid lists the products and the suggested model.', '4. Klicken Sie auf Berechnen: Die Tabelle listet die Produkte und das empfohlene Modell auf.', '4. Cliquez sur Calculer : le tableau affiche les produits et le modèle conseillé.', '4. Premere Calcola: la tabella elenca i prodotti e il modello consigliato.', '4. Pulse Calcular: la tabla muestra los productos y el modelo recomendado.', '4. 按「計算」：表格列出產品及建議型號。', '4. Нажмите «Рассчитать»: в таблице появятся изделия и рекомендуемая модель.', '4. 「計算」を押すと、表に製品と推奨型式が表示されます。', '4. [계산]을 누르면 표에 제품과 권장 모델이 표시됩니다.'),
+('85', '5. Cycle shows the refrigeration cycle of the inputs.', '5. Kreislauf zeigt den Kältekreislauf der Eingaben.', '5. Cycle affiche le cycle frigorifique des données saisies.', '5. Ciclo mostra il ciclo frigorifero dei dati inseriti.', '5. Ciclo muestra el ciclo de refrigeración de los datos introducidos.', '5. 「循環」顯示輸入條件的製冷循環。', '5. «Цикл» показывает холодильный цикл для введённых данных.', '5. 「サイクル」で入力条件の冷凍サイクルを表示します。', '5. [사이클]은 입력 조건의 냉동 사이클을 표시합니다.'),
+('86', '6. Options sets the language, the units and the input check.', '6. Unter Optionen werden Sprache, Einheiten und Eingabeprüfung eingestellt.', '6. Options règle la langue, les unités et le contrôle de saisie.', '6. Opzioni imposta la lingua, le unità e il controllo dei dati.', '6. Opciones configura el idioma, las unidades y la comprobación de datos.', '6. 「選項」設定語言、單位及輸入檢查。', '6. В «Параметрах» задаются язык, единицы и проверка ввода.', '6. 「オプション」で言語、単位、入力チェックを設定します。', '6. [옵션]에서 언어, 단위, 입력 검사를 설정합니다.'),
+('87', '7. Exit closes the program.', '7. Beenden schließt das Programm.', '7. Quitter ferme le programme.', '7. Esci chiude il programma.', '7. Salir cierra el programa.', '7. 「結束」關閉程式。', '7. «Выход» закрывает программу.', '7. 「終了」でプログラムを閉じます。', '7. [종료]는 프로그램을 닫습니다.'),
+('88', 'How to use the program', 'Bedienung des Programms', 'Mode d''emploi du programme', 'Come usare il programma', 'Cómo usar el programa', '程式使用說明', 'Как пользоваться программой', 'プログラムの使い方', '프로그램 사용 방법'),
+('89', 'Design pressure drop', 'Auslegungsdruckabfall', 'Perte de charge de calcul', 'Perdita di carico di progetto', 'Caída de presión de diseño', '設計壓降', 'Расчётный перепад давления', '設計圧力損失', '설계 압력 강하'),
+('90', '(90)', '(90)', '(90)', '(90)', '(90)', '(90)', '(90)', '(90)', '(90)'),
+('91', 'Pressure drop', 'Druckabfall', 'Perte de charge', 'Perdita di carico', 'Caída de presión', '壓降', 'Перепад давления', '圧力損失', '압력 강하'),
+('92', 'Water capacity (g)', 'Wasseraufnahme (g)', 'Capacité en eau (g)', 'Capacità acqua (g)', 'Capacidad de agua (g)', '吸水量 (g)', 'Влагоёмкость (g)', '吸水量 (g)', '수분 흡수량 (g)'),
+('93', 'Seat', 'Sitz', 'Siège', 'Sede', 'Asiento', '閥座', 'Седло', '弁座', '밸브 시트'),
+('94', 'Soft seat', 'Weicher Sitz', 'Siège souple', 'Sede morbida', 'Asiento blando', '軟密封閥座', 'Мягкое седло', 'ソフトシート', '소프트 시트'),
+('95', 'Metal seat', 'Metallsitz', 'Siège métallique', 'Sede metallica', 'Asiento metálico', '金屬閥座', 'Металлическое седло', 'メタルシート', '메탈 시트'),
+('96', 'Liquid velocity', 'Flüssigkeitsgeschwindigkeit', 'Vitesse du liquide', 'Velocità liquido', 'Velocidad del líquido', '液體流速', 'Скорость жидкости', '液流速', '액체 유속'),
+('97', 'Gas velocity', 'Gasgeschwindigkeit', 'Vitesse du gaz', 'Velocità gas', 'Velocidad del gas', '氣體流速', 'Скорость газа', 'ガス流速', '가스 유속'),
+('98', 'Connections', 'Anschlüsse', 'Raccordements', 'Attacchi', 'Conexiones', '接口', 'Присоединения', '接続口', '연결부'),
+('99', 'Load (%)', 'Last (%)', 'Charge (%)', 'Carico (%)', 'Carga (%)', '負載 (%)', 'Нагрузка (%)', '負荷 (%)', '부하 (%)'),
+('100', 'Stepper motor', 'Schrittmotor', 'Moteur pas à pas', 'Motore passo-passo', 'Motor paso a paso', '步進馬達', 'Шаговый двигатель', 'ステッピングモーター', '스테핑 모터'),
+('101', 'MOP', 'MOP', 'MOP', 'MOP', 'MOP', 'MOP', 'MOP', 'MOP', 'MOP'),
+('102', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD', 'Max. OPD'),
+('103', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD', 'Min. OPD'),
+('104', 'Internal equalizer', 'Innerer Druckausgleich', 'Égalisation interne', 'Equalizzazione interna', 'Igualación interna', '內平衡', 'Внутреннее уравнивание', '内部均圧', '내부 균압'),
+('105', 'External equalizer', 'Äußerer Druckausgleich', 'Égalisation externe', 'Equalizzazione esterna', 'Igualación externa', '外平衡', 'Внешнее уравнивание', '外部均圧', '외부 균압'),
+('106', 'Flare (inch)', 'Bördel (inch)', 'Flare (inch)', 'Flare (inch)', 'Abocardado (inch)', '擴口 (inch)', 'Развальцовка (inch)', 'フレア (inch)', '플레어 (inch)'),
+('107', 'Equalizer', 'Druckausgleich', 'Égalisation', 'Equalizzazione', 'Igualación', '平衡方式', 'Уравнивание', '均圧方式', '균압 방식'),
+('108', 'Inlet connection', 'Eintrittsanschluss', 'Raccord d''entrée', 'Attacco ingresso', 'Conexión de entrada', '入口接口', 'Входное присоединение', '入口接続', '입구 연결'),
+('109', 'Inlet size', 'Eintrittsgröße', 'Dimension entrée', 'Dimensione ingresso', 'Tamaño de entrada', '入口尺寸', 'Размер входа', '入口サイズ', '입구 크기'),
+('110', 'Outlet connection', 'Austrittsanschluss', 'Raccord de sortie', 'Attacco uscita', 'Conexión de salida', '出口接口', 'Выходное присоединение', '出口接続', '출구 연결'),
+('111', 'Outlet size', 'Austrittsgröße', 'Dimension sortie', 'Dimensione uscita', 'Tamaño de salida', '出口尺寸', 'Размер выхода', '出口サイズ', '출구 크기'),
+('112', 'Equalizer connection', 'Ausgleichsanschluss', 'Raccord d''égalisation', 'Attacco equalizzatore', 'Conexión del igualador', '平衡管接口', 'Присоединение уравнительной линии', '均圧管接続', '균압관 연결'),
+('113', 'Equalizer size', 'Größe Ausgleichsanschluss', 'Dimension égalisation', 'Dimensione equalizzatore', 'Tamaño del igualador', '平衡管尺寸', 'Размер уравнительной линии', '均圧管サイズ', '균압관 크기'),
+('114', 'Evaporating temperature range', 'Verdampfungstemperaturbereich', 'Plage de température d''évaporation', 'Campo temperatura di evaporazione', 'Rango de temperatura de evaporación', '蒸發溫度範圍', 'Диапазон температур кипения', '蒸発温度範囲', '증발 온도 범위'),
+('115', 'Straight-through', 'Durchgangsform', 'Droit', 'Diritta', 'Recta', '直通式', 'Проходной', 'ストレート形', '직선형'),
+('116', 'Angle', 'Eckform', 'Équerre', 'Ad angolo', 'Angular', '角式', 'Угловой', 'アングル形', '앵글형'),
+('117', 'Body type', 'Gehäuseform', 'Type de corps', 'Tipo di corpo', 'Tipo de cuerpo', '閥體類型', 'Тип корпуса', 'ボディ形式', '바디 형식'),
+('118', 'Current type', 'Stromart', 'Type de courant', 'Tipo di corrente', 'Tipo de corriente', '電流類型', 'Род тока', '電流種別', '전류 종류'),
+('119', 'Notes', 'Hinweise', 'Remarques', 'Note', 'Notas', '備註', 'Примечания', '備考', '비고'),
+('120', 'Desiccant volume', 'Trockenmittelvolumen', 'Volume de déshydratant', 'Volume disidratante', 'Volumen de desecante', '乾燥劑容積', 'Объём адсорбента', '乾燥剤容積', '건조제 용적'),
+('121', 'Allowed range:', 'Zulässiger Bereich:', 'Plage admise :', 'Campo ammesso:', 'Rango permitido:', '允許範圍：', 'Допустимый диапазон:', '許容範囲：', '허용 범위:'),
+('122', 'Orifice', 'Düse', 'Orifice', 'Orifizio', 'Orificio', '節流孔', 'Дюза', 'オリフィス', '오리피스'),
+('123', 'Capacity', 'Leistung', 'Puissance', 'Potenza', 'Capacidad', '製冷量', 'Производительность', '能力', '용량'),
+('124', 'Orifice code', 'Düsencode', 'Code orifice', 'Codice orifizio', 'Código de orificio', '節流孔代碼', 'Код дюзы', 'オリフィスコード', '오리피스 코드'),
+('125', 'Orifice diameter (mm)', 'Düsendurchmesser (mm)', 'Diamètre orifice (mm)', 'Diametro orifizio (mm)', 'Diámetro de orificio (mm)', '節流孔直徑 (mm)', 'Диаметр дюзы (mm)', 'オリフィス径 (mm)', '오리피스 직경 (mm)'),
+('126', '(126)', '(126)', '(126)', '(126)', '(126)', '(126)', '(126)', '(126)', '(126)'),
+('127', 'Settings', 'Einstellungen', 'Paramètres', 'Impostazioni', 'Configuración', '設定', 'Настройки', '設定', '설정'),
+('128', 'Language', 'Sprache', 'Langue', 'Lingua', 'Idioma', '語言', 'Язык', '言語', '언어'),
+('129', 'Units', 'Einheiten', 'Unités', 'Unità', 'Unidades', '單位', 'Единицы', '単位', '단위'),
+('130', 'Input check', 'Eingabeprüfung', 'Contrôle de saisie', 'Controllo dati', 'Comprobación de datos', '輸入檢查', 'Проверка ввода', '入力チェック', '입력 검사'),
+('131', 'Optional products', 'Optionale Produkte', 'Produits optionnels', 'Prodotti opzionali', 'Productos opcionales', '選配產品', 'Дополнительные изделия', 'オプション製品', '선택 제품'),
+('132', 'Cancel', 'Abbrechen', 'Annuler', 'Annulla', 'Cancelar', '取消', 'Отмена', 'キャンセル', '취소'),
+('133', 'Save', 'Speichern', 'Enregistrer', 'Salva', 'Guardar', '儲存', 'Сохранить', '保存', '저장'),
+('134', 'On', 'Ein', 'Activé', 'Attivo', 'Activado', '開啟', 'Вкл.', 'オン', '켜짐'),
+('135', 'Off', 'Aus', 'Désactivé', 'Disattivo', 'Desactivado', '關閉', 'Выкл.', 'オフ', '꺼짐'),
+('136', 'Metric', 'Metrisch', 'Métrique', 'Metrico', 'Métrico', '公制', 'Метрическая', 'メートル法', '미터법'),
+('137', 'US', 'US', 'US', 'US', 'EE. UU.', '美制', 'США', '米国単位', '미국 단위'),
+('138', 'Coil', 'Spule', 'Bobine', 'Bobina', 'Bobina', '線圈', 'Катушка', 'コイル', '코일'),
+('139', 'Voltage', 'Spannung', 'Tension', 'Tensione', 'Tensión', '電壓', 'Напряжение', '電圧', '전압'),
+('140', '(140)', '(140)', '(140)', '(140)', '(140)', '(140)', '(140)', '(140)', '(140)'),
+('141', 'Power (VA)', 'Leistungsaufnahme (VA)', 'Puissance (VA)', 'Assorbimento (VA)', 'Potencia (VA)', '功率 (VA)', 'Мощность (VA)', '消費電力 (VA)', '소비 전력 (VA)'),
+('142', '(142)', '(142)', '(142)', '(142)', '(142)', '(142)', '(142)', '(142)', '(142)'),
+('143', '(143)', '(143)', '(143)', '(143)', '(143)', '(143)', '(143)', '(143)', '(143)'),
+('144', 'Direct acting', 'Direktgesteuert', 'Action directe', 'Azione diretta', 'Acción directa', '直動式', 'Прямого действия', '直動式', '직동식'),
+('145', 'Servo operated', 'Servogesteuert', 'Servocommandée', 'Servocomandata', 'Servoaccionada', '先導式', 'С сервоуправлением', 'パイロット式', '파일럿식'),
+('146', 'Assisted lift', 'Zwangsgesteuert', 'Levée assistée', 'Sollevamento assistito', 'Elevación asistida', '輔助提升式', 'С принудительным подъёмом', '補助リフト式', '보조 리프트식'),
+('147', '(147)', '(147)', '(147)', '(147)', '(147)', '(147)', '(147)', '(147)', '(147)'),
+('148', '(148)', '(148)', '(148)', '(148)', '(148)', '(148)', '(148)', '(148)', '(148)'),
+('149', 'Connections (inch)', 'Anschlüsse (inch)', 'Raccordements (inch)', 'Attacchi (inch)', 'Conexiones (inch)', '接口 (inch)', 'Присоединения (inch)', '接続口 (inch)', '연결부 (inch)'),
+('150', 'Nominal capacity (kW)', 'Nennleistung (kW)', 'Puissance nominale (kW)', 'Potenza nominale (kW)', 'Capacidad nominal (kW)', '額定製冷量 (kW)', 'Номинальная производительность (kW)', '定格能力 (kW)', '정격 용량 (kW)'),
+('151', 'Protection', 'Schutzart', 'Indice de protection', 'Grado di protezione', 'Grado de protección', '防護等級', 'Степень защиты', '保護等級', '보호 등급'),
+('152', 'Size', 'Größe', 'Dimension', 'Dimensione', 'Tamaño', '尺寸', 'Размер', 'サイズ', '크기'),
+('153', 'Approval', 'Zulassung', 'Homologation', 'Omologazione', 'Homologación', '認證', 'Сертификат', '認証', '인증'),
+('154', 'Standard', 'Standard', 'Standard', 'Standard', 'Estándar', '標準', 'Стандарт', '標準', '표준'),
+('155', 'Electronic expansion valve selection', 'Auswahl elektronisches Expansionsventil', 'Sélection du détendeur électronique', 'Selezione valvola di espansione elettronica', 'Selección de válvula de expansión electrónica', '電子膨脹閥選型', 'Подбор электронного расширительного вентиля', '電子膨張弁の選定', '전자 팽창 밸브 선정'),
+('156', 'Distributor pressure drop', 'Druckabfall Verteiler', 'Perte de charge distributeur', 'Perdita di carico distributore', 'Caída de presión en el distribuidor', '分液器壓降', 'Потери давления в распределителе', '分配器圧力損失', '분배기 압력 강하'),
+('157', 'Liquid line pressure drop', 'Druckabfall Flüssigkeitsleitung', 'Perte de charge ligne liquide', 'Perdita di carico linea del liquido', 'Caída de presión en línea de líquido', '液管壓降', 'Потери давления в жидкостной линии', '液管圧力損失', '액관 압력 강하'),
+('158', 'Equivalent RANCO model', 'Entsprechendes RANCO-Modell', 'Modèle RANCO équivalent', 'Modello RANCO equivalente', 'Modelo RANCO equivalente', '對應 RANCO 型號', 'Аналог модели RANCO', '相当 RANCO 型式', '해당 RANCO 모델'),
+('159', '(159)', '(159)', '(159)', '(159)', '(159)', '(159)', '(159)', '(159)', '(159)'),
+('160', 'Core type', 'Einsatztyp', 'Type de cartouche', 'Tipo di cartuccia', 'Tipo de núcleo', '濾芯類型', 'Тип сердечника', 'コアタイプ', '코어 유형'),
+('161', 'Number of cores', 'Anzahl Einsätze', 'Nombre de cartouches', 'Numero di cartucce', 'Número de núcleos', '濾芯數量', 'Количество сердечников', 'コア数', '코어 수'),
+('162', 'Core water capacity (g)', 'Wasseraufnahme Einsatz (g)', 'Capacité en eau cartouche (g)', 'Capacità acqua cartuccia (g)', 'Capacidad de agua del núcleo (g)', '濾芯吸水量 (g)', 'Влагоёмкость сердечника (g)', 'コア吸水量 (g)', '코어 수분 흡수량 (g)'),
+('163', 'Valve options', 'Ventiloptionen', 'Options de la vanne', 'Opzioni valvola', 'Opciones de válvula', '閥門選項', 'Опции клапана', 'バルブオプション', '밸브 옵션'),
+('164', 'Product', 'Produkt', 'Produit', 'Prodotto', 'Producto', '產品', 'Изделие', '製品', '제품'),
+('165', 'Size', 'Größe', 'Dimension', 'Dimensione', 'Tamaño', '尺寸', 'Размер', 'サイズ', '크기'),
+('166', '(166)', '(166)', '(166)', '(166)', '(166)', '(166)', '(166)', '(166)', '(166)'),
+('167', '(167)', '(167)', '(167)', '(167)', '(167)', '(167)', '(167)', '(167)', '(167)'),
+('168', '(168)', '(168)', '(168)', '(168)', '(168)', '(168)', '(168)', '(168)', '(168)'),
+('169', '(169)', '(169)', '(169)', '(169)', '(169)', '(169)', '(169)', '(169)', '(169)');
 CREATE TABLE "SETTING" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT);
-INSERT INTO "SETTING" VALUES ('On','English','Metric','Off');
+INSERT INTO "SETTING" VALUES
+('On','English','Metric','Off');
 CREATE TABLE "Refrigerants" (Fluids TEXT);
-INSERT INTO "Refrigerants" VALUES ('R134a');
-INSERT INTO "Refrigerants" VALUES ('R22');
-INSERT INTO "Refrigerants" VALUES ('R404A');
-INSERT INTO "Refrigerants" VALUES ('R407C');
-INSERT INTO "Refrigerants" VALUES ('R410A');
-INSERT INTO "Refrigerants" VALUES ('R507');
+INSERT INTO "Refrigerants" VALUES
+('R134a'),
+('R22'),
+('R404A'),
+('R407C'),
+('R410A'),
+('R507');
 CREATE TABLE "Refrigerants_Internal" (Fluids TEXT);
-INSERT INTO "Refrigerants_Internal" VALUES ('R134a');
-INSERT INTO "Refrigerants_Internal" VALUES ('R22');
-INSERT INTO "Refrigerants_Internal" VALUES ('R404A');
-INSERT INTO "Refrigerants_Internal" VALUES ('R407C');
-INSERT INTO "Refrigerants_Internal" VALUES ('R410A');
-INSERT INTO "Refrigerants_Internal" VALUES ('R507');
+INSERT INTO "Refrigerants_Internal" VALUES
+('R134a'),
+('R22'),
+('R404A'),
+('R407C'),
+('R410A'),
+('R507');
 CREATE TABLE "R134a" (campo1 REAL, campo2 REAL, campo3 REAL, campo4 REAL, campo5 REAL, campo6 REAL, campo7 REAL, campo8 REAL, campo9 REAL, campo10 REAL, campo11 REAL, campo12 REAL, campo13 REAL, campo14 REAL, campo15 REAL);
-INSERT INTO "R134a" VALUES (0.320066261857924, 0.0, 6311.41513842811, -214.903330489651, 0.240778189220173, 0.320066248626965, 3.52145220269836, -0.0033247874758337, 879.49772083774, 6.61594323696544, -52.1144129529793, -0.001535034171745, 86.7281764110124, 7.69806829657642, 1.2005678860449);
-INSERT INTO "R134a" VALUES (-0.0876762106810662, 0.0, -8722.24862366738, 643.218192775949, 0.385843114607913, -0.0876761121269624, -12.7124879304415, 123.378558366086, -1161.76210774449, -7.25487266460736, 104.479943271078, 123.082228326137, 347.019251979533, -6.28942144677402, 0.118240714360864);
-INSERT INTO "R134a" VALUES (-0.0028889915242784, 0.0, 6675.48269406078, -577.8390999154, -0.495495703575814, -0.00288845839352182, 16.0440077469128, 93.3207271504977, 917.233564092094, 4.52578067534338, -81.5849321134846, 65.8761207420281, -224.753183184594, 2.71853741494216, -0.186159238413459);
-INSERT INTO "R134a" VALUES (-0.000197001562982779, 0.0, -2620.96513457784, 260.723114571329, 0.352290682457848, -0.000196298972499446, -47.8552213266799, -43.834046925098, -345.609881517119, -1.48548141257281, 31.7193928082977, -62.4340436117491, 84.4576053889232, -0.590228458274307, 0.088975568511159);
-INSERT INTO "R134a" VALUES (0.00010113501153088, 0.0, 513.385693966211, -54.3048049643685, -0.0908651076103421, 0.000101476377995668, 50.12992603405, 118.389892267902, 66.2158913191933, 0.255682602840311, -6.14755391992893, 122.086146568029, -14.6997056691093, 0.0645337464372577, -0.0203330109732011);
-INSERT INTO "R134a" VALUES (0.0000166785863447717, 0.0, -40.4996192847191, 4.46396247293903, 0.00842348786860092, 0.0000167320434362231, -15.8363447841586, -27.7454228767774, -5.19887753241448, -0.0183293495824439, 0.475959419708429, -89.5724234070058, 0.957428398686882, -0.00282784151022423, 0.00197368190313041);
+INSERT INTO "R134a" VALUES
+(0.320066261857924, 0.0, 6311.41513842811, -214.903330489651, 0.240778189220173, 0.320066248626965, 3.52145220269836, -0.0033247874758337, 879.49772083774, 6.61594323696544, -52.1144129529793, -0.001535034171745, 86.7281764110124, 7.69806829657642, 1.2005678860449),
+(-0.0876762106810662, 0.0, -8722.24862366738, 643.218192775949, 0.385843114607913, -0.0876761121269624, -12.7124879304415, 123.378558366086, -1161.76210774449, -7.25487266460736, 104.479943271078, 123.082228326137, 347.019251979533, -6.28942144677402, 0.118240714360864),
+(-0.0028889915242784, 0.0, 6675.48269406078, -577.8390999154, -0.495495703575814, -0.00288845839352182, 16.0440077469128, 93.3207271504977, 917.233564092094, 4.52578067534338, -81.5849321134846, 65.8761207420281, -224.753183184594, 2.71853741494216, -0.186159238413459),
+(-0.000197001562982779, 0.0, -2620.96513457784, 260.723114571329, 0.352290682457848, -0.000196298972499446, -47.8552213266799, -43.834046925098, -345.609881517119, -1.48548141257281, 31.7193928082977, -62.4340436117491, 84.4576053889232, -0.590228458274307, 0.088975568511159),
+(0.00010113501153088, 0.0, 513.385693966211, -54.3048049643685, -0.0908651076103421, 0.000101476377995668, 50.12992603405, 118.389892267902, 66.2158913191933, 0.255682602840311, -6.14755391992893, 122.086146568029, -14.6997056691093, 0.0645337464372577, -0.0203330109732011),
+(0.0000166785863447717, 0.0, -40.4996192847191, 4.46396247293903, 0.00842348786860092, 0.0000167320434362231, -15.8363447841586, -27.7454228767774, -5.19887753241448, -0.0183293495824439, 0.475959419708429, -89.5724234070058, 0.957428398686882, -0.00282784151022423, 0.00197368190313041);
 CREATE TABLE "R22" (campo1 REAL, campo2 REAL, campo3 REAL, campo4 REAL, campo5 REAL, campo6 REAL, campo7 REAL, campo8 REAL, campo9 REAL, campo10 REAL, campo11 REAL, campo12 REAL, campo13 REAL, campo14 REAL, campo15 REAL);
-INSERT INTO "R22" VALUES (0.337244828531451, 0.0, 8037.91096688754, -721.298689069064, -2.49685657191108, 0.337244874385053, 4.78065194581837, -0.00783900117077057, 1348.18961341271, 8.82664038707116, -130.117166401957, -0.00327822722214709, 178.07413034392, 9.83279471445585, 0.901746753142436);
-INSERT INTO "R22" VALUES (-0.0958858046711371, 0.0, -12131.6321601454, 1455.16536968303, 4.65387099458162, -0.0958858147291532, -26.432132589784, 104.782745539055, -2030.73284673618, -10.9016973034304, 257.282469089144, 104.399629579302, 228.018497840195, -9.00201408661647, 0.978297846073266);
-INSERT INTO "R22" VALUES (-0.00169751440019288, 0.0, 9323.90661364544, -1118.75131818139, -3.18772690822768, -0.00169824842719668, 76.9810017349916, 59.1991815119269, 1596.69117925163, 7.12799790257691, -200.702626306837, 43.1109096342458, -140.271134351171, 4.20170024270738, -0.923323789484664);
-INSERT INTO "R22" VALUES (0.000955446565619576, 0.0, -3644.7150505956, 452.570543989339, 1.23232531687497, 0.000954690583612583, -175.69531909422, -8.81136614301447, -611.100151509486, -2.43929312636029, 77.9632405338845, -24.8033177521292, 53.8955854324566, -1.01054131838856, 0.390988112074776);
-INSERT INTO "R22" VALUES (0.000483805269491107, 0.0, 710.701878758142, -90.4685873666257, -0.241914832196797, 0.000484045422458424, 191.894233327085, 22.4697533393371, 117.450555851269, 0.431200258830166, -15.0920372581508, 33.5462419362445, -9.55266922719344, 0.124442091171749, -0.0812029647506426);
-INSERT INTO "R22" VALUES (0.0000850643978377265, 0.0, -55.6962542827279, 7.27659096159305, 0.019209272951305, 0.0000853651548855598, -83.7011483377534, 7.48933241880755, -9.14759550719706, -0.0313263857672944, 1.16615103120292, -17.663138515534, 0.61003819570067, -0.00627913336014823, 0.00693318730203334);
+INSERT INTO "R22" VALUES
+(0.337244828531451, 0.0, 8037.91096688754, -721.298689069064, -2.49685657191108, 0.337244874385053, 4.78065194581837, -0.00783900117077057, 1348.18961341271, 8.82664038707116, -130.117166401957, -0.00327822722214709, 178.07413034392, 9.83279471445585, 0.901746753142436),
+(-0.0958858046711371, 0.0, -12131.6321601454, 1455.16536968303, 4.65387099458162, -0.0958858147291532, -26.432132589784, 104.782745539055, -2030.73284673618, -10.9016973034304, 257.282469089144, 104.399629579302, 228.018497840195, -9.00201408661647, 0.978297846073266),
+(-0.00169751440019288, 0.0, 9323.90661364544, -1118.75131818139, -3.18772690822768, -0.00169824842719668, 76.9810017349916, 59.1991815119269, 1596.69117925163, 7.12799790257691, -200.702626306837, 43.1109096342458, -140.271134351171, 4.20170024270738, -0.923323789484664),
+(0.000955446565619576, 0.0, -3644.7150505956, 452.570543989339, 1.23232531687497, 0.000954690583612583, -175.69531909422, -8.81136614301447, -611.100151509486, -2.43929312636029, 77.9632405338845, -24.8033177521292, 53.8955854324566, -1.01054131838856, 0.390988112074776),
+(0.000483805269491107, 0.0, 710.701878758142, -90.4685873666257, -0.241914832196797, 0.000484045422458424, 191.894233327085, 22.4697533393371, 117.450555851269, 0.431200258830166, -15.0920372581508, 33.5462419362445, -9.55266922719344, 0.124442091171749, -0.0812029647506426),
+(0.0000850643978377265, 0.0, -55.6962542827279, 7.27659096159305, 0.019209272951305, 0.0000853651548855598, -83.7011483377534, 7.48933241880755, -9.14759550719706, -0.0313263857672944, 1.16615103120292, -17.663138515534, 0.61003819570067, -0.00627913336014823, 0.00693318730203334);
 CREATE TABLE "R404A" (campo1 REAL, campo2 REAL, campo3 REAL, campo4 REAL, campo5 REAL, campo6 REAL, campo7 REAL, campo8 REAL, campo9 REAL, campo10 REAL, campo11 REAL, campo12 REAL, campo13 REAL, campo14 REAL, campo15 REAL);
-INSERT INTO "R404A" VALUES (0.345214085953104, 0.0, 33438.1107420742, -2921.67282056355, -10.3450716138073, 0.345214151480592, 5.37489590550321, -0.0292833072391968, 4560.19630025804, 18.2704536413841, -707.51305716091, -0.00577558966933932, -154.948541604776, 9.24817964565166, 8.51772686976404);
-INSERT INTO "R404A" VALUES (-0.0994409173393855, 0.0, -62012.210589648, 5624.38972423848, 18.9017697239109, -0.0994408442365975, -33.426149412089, 119.432742148555, -8438.74933060173, -30.2306648755463, 1392.14717267883, 117.988535389546, 659.94103769245, -8.85503583262868, -11.4173905962463);
-INSERT INTO "R404A" VALUES (-0.00263583900683714, 0.0, 48218.5103381875, -4370.57239881647, -13.9485930057029, -0.00263690765186871, 109.303773078403, 68.5034998024503, 6590.73587841529, 22.266181382826, -1089.001993385, 57.4051321757731, -418.493342438099, 4.19891246358102, 7.01944651953868);
-INSERT INTO "R404A" VALUES (0.00163898311363105, 0.0, -18756.6354534823, 1733.93180475262, 5.3748448168402, 0.00163738346582436, -243.704573149562, 70.4976807205045, -2547.0516999116, -8.29477308050148, 424.06075835943, -29.4516503580149, 146.685247152619, -1.00066217342869, -2.13723488008175);
-INSERT INTO "R404A" VALUES (0.000824041687598418, 0.0, 3636.61846152154, -343.348361576384, -1.04527279703937, 0.000823985364416921, 262.480173215815, -123.461332490425, 491.776221492609, 1.55866426231656, -82.219592934336, 39.6914924457933, -24.907754415258, 0.120153430849091, 0.318774462867591);
-INSERT INTO "R404A" VALUES (0.00015513520767006, 0.0, -281.757560327218, 27.2525987888852, 0.0817833850411852, 0.000155546670388214, -114.933791281367, 142.063041728476, -38.0460070288001, -0.117969040678062, 6.3519934674871, -23.5774885745282, 1.62104367059785, -0.00582171304229138, -0.0182221555258582);
+INSERT INTO "R404A" VALUES
+(0.345214085953104, 0.0, 33438.1107420742, -2921.67282056355, -10.3450716138073, 0.345214151480592, 5.37489590550321, -0.0292833072391968, 4560.19630025804, 18.2704536413841, -707.51305716091, -0.00577558966933932, -154.948541604776, 9.24817964565166, 8.51772686976404),
+(-0.0994409173393855, 0.0, -62012.210589648, 5624.38972423848, 18.9017697239109, -0.0994408442365975, -33.426149412089, 119.432742148555, -8438.74933060173, -30.2306648755463, 1392.14717267883, 117.988535389546, 659.94103769245, -8.85503583262868, -11.4173905962463),
+(-0.00263583900683714, 0.0, 48218.5103381875, -4370.57239881647, -13.9485930057029, -0.00263690765186871, 109.303773078403, 68.5034998024503, 6590.73587841529, 22.266181382826, -1089.001993385, 57.4051321757731, -418.493342438099, 4.19891246358102, 7.01944651953868),
+(0.00163898311363105, 0.0, -18756.6354534823, 1733.93180475262, 5.3748448168402, 0.00163738346582436, -243.704573149562, 70.4976807205045, -2547.0516999116, -8.29477308050148, 424.06075835943, -29.4516503580149, 146.685247152619, -1.00066217342869, -2.13723488008175),
+(0.000824041687598418, 0.0, 3636.61846152154, -343.348361576384, -1.04527279703937, 0.000823985364416921, 262.480173215815, -123.461332490425, 491.776221492609, 1.55866426231656, -82.219592934336, 39.6914924457933, -24.907754415258, 0.120153430849091, 0.318774462867591),
+(0.00015513520767006, 0.0, -281.757560327218, 27.2525987888852, 0.0817833850411852, 0.000155546670388214, -114.933791281367, 142.063041728476, -38.0460070288001, -0.117969040678062, 6.3519934674871, -23.5774885745282, 1.62104367059785, -0.00582171304229138, -0.0182221555258582);
 CREATE TABLE "R407C" (campo1 REAL, campo2 REAL, campo3 REAL, campo4 REAL, campo5 REAL, campo6 REAL, campo7 REAL, campo8 REAL, campo9 REAL, campo10 REAL, campo11 REAL, campo12 REAL, campo13 REAL, campo14 REAL, campo15 REAL);
-INSERT INTO "R407C" VALUES (0.343215561060537, 0.0, 15882.1509639832, -1640.17100270876, -6.29994755892421, 0.33635929729085, 5.42766189707909, -0.00720279866674312, 2780.45918178492, 14.5769490889564, -297.182359849827, -0.00252037343993389, 43.627546621998, 12.7869271882769, 3.20504897908995);
-INSERT INTO "R407C" VALUES (-0.0979739644581333, 0.0, -27398.7423772984, 2977.74482844451, 10.6449706487464, -0.0907349311249711, -33.7505092447204, 104.531719245756, -4820.93139381115, -21.280680270156, 581.535284594996, 104.057762764444, 429.509692691715, -12.7130359038754, -2.69618117332353);
-INSERT INTO "R407C" VALUES (-0.00532515766304032, 0.0, 21092.8315154546, -2231.78706257885, -7.3141122406635, -0.00344648674108818, 111.277260602474, 63.9587611565816, 3738.78874674826, 14.6660467328328, -451.193483102302, 46.3953244454432, -276.053670669344, 6.06132438344499, 1.36649488909173);
-INSERT INTO "R407C" VALUES (-0.000289452799141269, 0.0, -8163.76318744769, 878.716837369862, 2.73262660519816, 0.00113667707609852, -252.992578622198, 1.84887042539893, -1428.49719339462, -5.19672263417616, 174.224314948613, -28.2371113285209, 101.021323997805, -1.47447606767796, -0.317143686414294);
-INSERT INTO "R407C" VALUES (-0.0000156393428441234, 0.0, 1575.1457101425, -173.110224268796, -0.521495939930765, 0.000652900016639009, 270.641387603774, 2.43483841085605, 273.283519345137, 0.939584877525555, -33.4960626198834, 37.7809898999271, -17.3942004482537, 0.182725323357797, 0.027351642797067);
-INSERT INTO "R407C" VALUES (-0.000000729230508785553, 0.0, -121.673680203498, 13.7219577576729, 0.0403420518227325, 0.000119489582706959, -116.512179509059, 31.8575651804854, -21.0312404771149, -0.0690557057656023, 2.56676839426865, -20.6641568485588, 1.1144871032923, -0.00923422224778962, 0.000324727168604214);
+INSERT INTO "R407C" VALUES
+(0.343215561060537, 0.0, 15882.1509639832, -1640.17100270876, -6.29994755892421, 0.33635929729085, 5.42766189707909, -0.00720279866674312, 2780.45918178492, 14.5769490889564, -297.182359849827, -0.00252037343993389, 43.627546621998, 12.7869271882769, 3.20504897908995),
+(-0.0979739644581333, 0.0, -27398.7423772984, 2977.74482844451, 10.6449706487464, -0.0907349311249711, -33.7505092447204, 104.531719245756, -4820.93139381115, -21.280680270156, 581.535284594996, 104.057762764444, 429.509692691715, -12.7130359038754, -2.69618117332353),
+(-0.00532515766304032, 0.0, 21092.8315154546, -2231.78706257885, -7.3141122406635, -0.00344648674108818, 111.277260602474, 63.9587611565816, 3738.78874674826, 14.6660467328328, -451.193483102302, 46.3953244454432, -276.053670669344, 6.06132438344499, 1.36649488909173),
+(-0.000289452799141269, 0.0, -8163.76318744769, 878.716837369862, 2.73262660519816, 0.00113667707609852, -252.992578622198, 1.84887042539893, -1428.49719339462, -5.19672263417616, 174.224314948613, -28.2371113285209, 101.021323997805, -1.47447606767796, -0.317143686414294),
+(-0.0000156393428441234, 0.0, 1575.1457101425, -173.110224268796, -0.521495939930765, 0.000652900016639009, 270.641387603774, 2.43483841085605, 273.283519345137, 0.939584877525555, -33.4960626198834, 37.7809898999271, -17.3942004482537, 0.182725323357797, 0.027351642797067),
+(-0.000000729230508785553, 0.0, -121.673680203498, 13.7219577576729, 0.0403420518227325, 0.000119489582706959, -116.512179509059, 31.8575651804854, -21.0312404771149, -0.0690557057656023, 2.56676839426865, -20.6641568485588, 1.1144871032923, -0.00923422224778962, 0.000324727168604214);
 CREATE TABLE "R410A" (campo1 REAL, campo2 REAL, campo3 REAL, campo4 REAL, campo5 REAL, campo6 REAL, campo7 REAL, campo8 REAL, campo9 REAL, campo10 REAL, campo11 REAL, campo12 REAL, campo13 REAL, campo14 REAL, campo15 REAL);
-INSERT INTO "R410A" VALUES (0.357109238907119, 0.0, 35036.549540813, -3756.39225127929, -13.6726059796614, 0.357109288463312, 5.12028009918311, -0.0286344170976369, 6213.83608096331, 25.403315912698, -954.9557374313, -0.00549293055785767, -185.251931949914, 13.2567396915619, 12.8046566159283);
-INSERT INTO "R410A" VALUES (-0.0988786752103387, 0.0, -65104.5848406535, 7164.26223277275, 24.6685287159767, -0.098878417264836, -29.4436728899021, 88.8427483039021, -11529.8009320454, -42.1347218807479, 1883.70199899678, 87.7432726565935, 833.528418951749, -13.0945553472513, -18.0939289618023);
-INSERT INTO "R410A" VALUES (-0.00390513675487209, 0.0, 50676.5998070267, -5575.7112964767, -18.2361491387663, -0.00390573414750158, 91.4004312278519, 39.3569397970778, 8990.25403459928, 30.8556630113822, -1477.86927597725, 33.0562626324012, -544.038784951255, 6.1981940493472, 11.2442261976266);
-INSERT INTO "R410A" VALUES (0.00112527620299659, 0.0, -19734.6780117288, 2215.90055084904, 7.02614566367536, 0.00112369342633805, -200.966656815774, 32.3271765493344, -3475.78684098445, -11.4727777518834, 577.260477334553, -12.8485468166929, 191.569136639087, -1.49138488358414, -3.4704918637291);
-INSERT INTO "R410A" VALUES (0.000718711254966188, 0.0, 3830.67739335386, -440.157729734803, -1.3677218123377, 0.000718493477539301, 209.375756810988, -43.9776647975205, 670.985182266201, 2.15287217768028, -112.28340315398, 13.7367295863491, -32.915821466199, 0.181111676189946, 0.527180749795643);
-INSERT INTO "R410A" VALUES (0.000155865795051451, 0.0, -297.14490083736, 35.0581376683804, 0.107182547669832, 0.000156343706414625, -88.6001422524771, 38.8692254270467, -51.8948648021989, -0.162745783425816, 8.7039204698312, -6.31263984994957, 2.16972826708332, -0.00887092725463925, -0.0309666584643474);
+INSERT INTO "R410A" VALUES
+(0.357109238907119, 0.0, 35036.549540813, -3756.39225127929, -13.6726059796614, 0.357109288463312, 5.12028009918311, -0.0286344170976369, 6213.83608096331, 25.403315912698, -954.9557374313, -0.00549293055785767, -185.251931949914, 13.2567396915619, 12.8046566159283),
+(-0.0988786752103387, 0.0, -65104.5848406535, 7164.26223277275, 24.6685287159767, -0.098878417264836, -29.4436728899021, 88.8427483039021, -11529.8009320454, -42.1347218807479, 1883.70199899678, 87.7432726565935, 833.528418951749, -13.0945553472513, -18.0939289618023),
+(-0.00390513675487209, 0.0, 50676.5998070267, -5575.7112964767, -18.2361491387663, -0.00390573414750158, 91.4004312278519, 39.3569397970778, 8990.25403459928, 30.8556630113822, -1477.86927597725, 33.0562626324012, -544.038784951255, 6.1981940493472, 11.2442261976266),
+(0.00112527620299659, 0.0, -19734.6780117288, 2215.90055084904, 7.02614566367536, 0.00112369342633805, -200.966656815774, 32.3271765493344, -3475.78684098445, -11.4727777518834, 577.260477334553, -12.8485468166929, 191.569136639087, -1.49138488358414, -3.4704918637291),
+(0.000718711254966188, 0.0, 3830.67739335386, -440.157729734803, -1.3677218123377, 0.000718493477539301, 209.375756810988, -43.9776647975205, 670.985182266201, 2.15287217768028, -112.28340315398, 13.7367295863491, -32.915821466199, 0.181111676189946, 0.527180749795643),
+(0.000155865795051451, 0.0, -297.14490083736, 35.0581376683804, 0.107182547669832, 0.000156343706414625, -88.6001422524771, 38.8692254270467, -51.8948648021989, -0.162745783425816, 8.7039204698312, -6.31263984994957, 2.16972826708332, -0.00887092725463925, -0.0309666584643474);
 CREATE TABLE "R507" (campo1 REAL, campo2 REAL, campo3 REAL, campo4 REAL, campo5 REAL, campo6 REAL, campo7 REAL, campo8 REAL, campo9 REAL, campo10 REAL, campo11 REAL, campo12 REAL, campo13 REAL, campo14 REAL, campo15 REAL);
-INSERT INTO "R507" VALUES (0.346032577206438, 0.0, 34821.925418816, -2967.5595848448, -10.5581543196978, 0.346032640976091, 5.30603344701031, -0.0307674480601427, 4615.66706717842, 18.4688178843603, -729.708335213742, -0.00595271163192245, -159.067973482801, 9.25308198787311, 8.8703157911749);
-INSERT INTO "R507" VALUES (-0.0997303008518538, 0.0, -64824.3177254514, 5718.60852915625, 19.3092395932677, -0.0997302303172853, -32.656879413137, 121.022801407193, -8570.89922465192, -30.7255519988703, 1438.73066770923, 119.516615639292, 663.333340553584, -8.91335139757684, -12.0236982605723);
-INSERT INTO "R507" VALUES (-0.00284768975643793, 0.0, 50525.9419751577, -4451.51514634062, -14.2767278864497, -0.00284875414497961, 105.830255385376, 69.7502667590274, 6707.96974216459, 22.7033210967994, -1127.89509545308, 58.5816634353192, -422.030941385717, 4.24306417404104, 7.43187770867991);
-INSERT INTO "R507" VALUES (0.00161746001719313, 0.0, -19701.0525945625, 1769.27139604398, 5.51085387885567, 0.00161582529088011, -235.075348252308, 74.4785399306477, -2598.24265706185, -8.48227586503543, 440.206983975417, -30.0281001065741, 148.381020755428, -1.01476742771203, -2.27653753592567);
-INSERT INTO "R507" VALUES (0.000829566903397984, 0.0, 3829.20233069016, -351.070142131449, -1.07382718400922, 0.00082944700012544, 251.441729098546, -131.298613395113, 502.797661181385, 1.59826331041988, -85.5528181520508, 40.930079950884, -25.3012456558075, 0.122211092830348, 0.342128741157482);
-INSERT INTO "R507" VALUES (0.000157505465980815, 0.0, -297.431934430037, 27.9239418435132, 0.0841905085219499, 0.000157893765122654, -109.382719782832, 151.457565609366, -38.9863305676472, -0.121284185052327, 6.625793589753, -24.5950266081652, 1.65542826321513, -0.00593319734009978, -0.0197715175386722);
+INSERT INTO "R507" VALUES
+(0.346032577206438, 0.0, 34821.925418816, -2967.5595848448, -10.5581543196978, 0.346032640976091, 5.30603344701031, -0.0307674480601427, 4615.66706717842, 18.4688178843603, -729.708335213742, -0.00595271163192245, -159.067973482801, 9.25308198787311, 8.8703157911749),
+(-0.0997303008518538, 0.0, -64824.3177254514, 5718.60852915625, 19.3092395932677, -0.0997302303172853, -32.656879413137, 121.022801407193, -8570.89922465192, -30.7255519988703, 1438.73066770923, 119.516615639292, 663.333340553584, -8.91335139757684, -12.0236982605723),
+(-0.00284768975643793, 0.0, 50525.9419751577, -4451.51514634062, -14.2767278864497, -0.00284875414497961, 105.830255385376, 69.7502667590274, 6707.96974216459, 22.7033210967994, -1127.89509545308, 58.5816634353192, -422.030941385717, 4.24306417404104, 7.43187770867991),
+(0.00161746001719313, 0.0, -19701.0525945625, 1769.27139604398, 5.51085387885567, 0.00161582529088011, -235.075348252308, 74.4785399306477, -2598.24265706185, -8.48227586503543, 440.206983975417, -30.0281001065741, 148.381020755428, -1.01476742771203, -2.27653753592567),
+(0.000829566903397984, 0.0, 3829.20233069016, -351.070142131449, -1.07382718400922, 0.00082944700012544, 251.441729098546, -131.298613395113, 502.797661181385, 1.59826331041988, -85.5528181520508, 40.930079950884, -25.3012456558075, 0.122211092830348, 0.342128741157482),
+(0.000157505465980815, 0.0, -297.431934430037, 27.9239418435132, 0.0841905085219499, 0.000157893765122654, -109.382719782832, 151.457565609366, -38.9863305676472, -0.121284185052327, 6.625793589753, -24.5950266081652, 1.65542826321513, -0.00593319734009978, -0.0197715175386722);
 -- Part 30: Selection form catalogues (MDF, FDF, BALLVALVE, CHECKVALVE) and ERRORS input limits.
 -- All cells TEXT, decimal comma; pressures in MPa, Kv in m3/h.
 -- Input limits: 5-row blocks <code>_1.._5 (Te degC, Tc degC, subcooling K, superheat K, unused); min/max pairs R22, R407C, R404A+R507, R134a, R410A; whole numbers only.
 CREATE TABLE "ERRORS" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT);
-INSERT INTO "ERRORS" VALUES ('EEV_1','Evaporating temperature','Allowed range:','-40','15','-35','15','-45','10','-30','20','-40','15');
-INSERT INTO "ERRORS" VALUES ('EEV_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60');
-INSERT INTO "ERRORS" VALUES ('EEV_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('EEV_4','Superheat','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('EEV_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-INSERT INTO "ERRORS" VALUES ('RFKA_1','Evaporating temperature','Allowed range:','-40','10','-40','10','-40','10','-30','10','-40','10');
-INSERT INTO "ERRORS" VALUES ('RFKA_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60');
-INSERT INTO "ERRORS" VALUES ('RFKA_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('RFKA_4','Superheat','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('RFKA_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-INSERT INTO "ERRORS" VALUES ('RFGB_1','Evaporating temperature','Allowed range:','-40','10','-40','10','-40','10','-30','10','-40','10');
-INSERT INTO "ERRORS" VALUES ('RFGB_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60');
-INSERT INTO "ERRORS" VALUES ('RFGB_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('RFGB_4','Superheat','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('RFGB_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-INSERT INTO "ERRORS" VALUES ('SBV_1','Evaporating temperature','Allowed range:','-40','15','-40','15','-45','10','-40','20','-40','15');
-INSERT INTO "ERRORS" VALUES ('SBV_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60');
-INSERT INTO "ERRORS" VALUES ('SBV_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('SBV_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30');
-INSERT INTO "ERRORS" VALUES ('SBV_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-INSERT INTO "ERRORS" VALUES ('MDF_1','Evaporating temperature','Allowed range:','-40','15','-40','15','-45','10','-40','20','-40','15');
-INSERT INTO "ERRORS" VALUES ('MDF_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60');
-INSERT INTO "ERRORS" VALUES ('MDF_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('MDF_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30');
-INSERT INTO "ERRORS" VALUES ('MDF_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-INSERT INTO "ERRORS" VALUES ('FDF_1','Evaporating temperature','Allowed range:','-40','15','-40','15','-45','10','-40','20','-40','15');
-INSERT INTO "ERRORS" VALUES ('FDF_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60');
-INSERT INTO "ERRORS" VALUES ('FDF_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('FDF_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30');
-INSERT INTO "ERRORS" VALUES ('FDF_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-INSERT INTO "ERRORS" VALUES ('SHF_1','Evaporating temperature','Allowed range:','-30','15','-30','15','-30','10','-25','20','-30','15');
-INSERT INTO "ERRORS" VALUES ('SHF_2','Condensing temperature','Allowed range:','25','60','25','60','25','55','25','65','25','60');
-INSERT INTO "ERRORS" VALUES ('SHF_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('SHF_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30');
-INSERT INTO "ERRORS" VALUES ('SHF_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-INSERT INTO "ERRORS" VALUES ('YCV_1','Evaporating temperature','Allowed range:','-40','15','-40','15','-45','10','-40','20','-40','15');
-INSERT INTO "ERRORS" VALUES ('YCV_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60');
-INSERT INTO "ERRORS" VALUES ('YCV_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('YCV_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30');
-INSERT INTO "ERRORS" VALUES ('YCV_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-INSERT INTO "ERRORS" VALUES ('FILTER_1','Evaporating temperature','Allowed range:','-45','15','-45','15','-50','10','-40','20','-45','15');
-INSERT INTO "ERRORS" VALUES ('FILTER_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60');
-INSERT INTO "ERRORS" VALUES ('FILTER_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('FILTER_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30');
-INSERT INTO "ERRORS" VALUES ('FILTER_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-INSERT INTO "ERRORS" VALUES ('SYJ_1','Evaporating temperature','Allowed range:','-45','15','-45','15','-50','10','-40','20','-45','15');
-INSERT INTO "ERRORS" VALUES ('SYJ_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60');
-INSERT INTO "ERRORS" VALUES ('SYJ_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('SYJ_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30');
-INSERT INTO "ERRORS" VALUES ('SYJ_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-INSERT INTO "ERRORS" VALUES ('HTG_1','Evaporating temperature','Allowed range:','-45','15','-45','15','-50','10','-40','20','-45','15');
-INSERT INTO "ERRORS" VALUES ('HTG_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60');
-INSERT INTO "ERRORS" VALUES ('HTG_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20');
-INSERT INTO "ERRORS" VALUES ('HTG_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30');
-INSERT INTO "ERRORS" VALUES ('HTG_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
-
+INSERT INTO "ERRORS" VALUES
+('EEV_1','Evaporating temperature','Allowed range:','-40','15','-35','15','-45','10','-30','20','-40','15'),
+('EEV_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60'),
+('EEV_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('EEV_4','Superheat','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('EEV_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0'),
+('RFKA_1','Evaporating temperature','Allowed range:','-40','10','-40','10','-40','10','-30','10','-40','10'),
+('RFKA_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60'),
+('RFKA_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('RFKA_4','Superheat','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('RFKA_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0'),
+('RFGB_1','Evaporating temperature','Allowed range:','-40','10','-40','10','-40','10','-30','10','-40','10'),
+('RFGB_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60'),
+('RFGB_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('RFGB_4','Superheat','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('RFGB_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0'),
+('SBV_1','Evaporating temperature','Allowed range:','-40','15','-40','15','-45','10','-40','20','-40','15'),
+('SBV_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60'),
+('SBV_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('SBV_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30'),
+('SBV_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0'),
+('MDF_1','Evaporating temperature','Allowed range:','-40','15','-40','15','-45','10','-40','20','-40','15'),
+('MDF_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60'),
+('MDF_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('MDF_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30'),
+('MDF_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0'),
+('FDF_1','Evaporating temperature','Allowed range:','-40','15','-40','15','-45','10','-40','20','-40','15'),
+('FDF_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60'),
+('FDF_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('FDF_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30'),
+('FDF_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0'),
+('SHF_1','Evaporating temperature','Allowed range:','-30','15','-30','15','-30','10','-25','20','-30','15'),
+('SHF_2','Condensing temperature','Allowed range:','25','60','25','60','25','55','25','65','25','60'),
+('SHF_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('SHF_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30'),
+('SHF_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0'),
+('YCV_1','Evaporating temperature','Allowed range:','-40','15','-40','15','-45','10','-40','20','-40','15'),
+('YCV_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60'),
+('YCV_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('YCV_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30'),
+('YCV_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0'),
+('FILTER_1','Evaporating temperature','Allowed range:','-45','15','-45','15','-50','10','-40','20','-45','15'),
+('FILTER_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60'),
+('FILTER_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('FILTER_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30'),
+('FILTER_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0'),
+('SYJ_1','Evaporating temperature','Allowed range:','-45','15','-45','15','-50','10','-40','20','-45','15'),
+('SYJ_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60'),
+('SYJ_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('SYJ_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30'),
+('SYJ_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0'),
+('HTG_1','Evaporating temperature','Allowed range:','-45','15','-45','15','-50','10','-40','20','-45','15'),
+('HTG_2','Condensing temperature','Allowed range:','20','60','20','60','20','55','20','65','20','60'),
+('HTG_3','Subcooling','Allowed range:','0','20','0','20','0','20','0','20','0','20'),
+('HTG_4','Superheat','Allowed range:','0','30','0','30','0','30','0','30','0','30'),
+('HTG_5','Not used','Allowed range:','0','0','0','0','0','0','0','0','0','0');
 -- Solenoid valves MDF: model, desc, size, operation, Kv, MOP MPa, max OPD MPa, min OPD MPa, connection, approval, coil model, coil desc, voltage, AC/DC, VA 50Hz, VA 60Hz, W DC. Three connection groups of 8 with the same MOP/OPD sequence.
 CREATE TABLE "MDF" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT, campo15 TEXT, campo16 TEXT, campo17 TEXT);
-INSERT INTO "MDF" VALUES ('MDF-02M6','Solenoid valve NC, direct acting','6','Direct acting','0,23','4,5','2,1','0','Solder ODF (mm)','CE, UL','MC-230AC','Coil IP65, DIN 43650 plug, class H','220 to 240','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-06M10','Solenoid valve NC, direct acting','10','Direct acting','0,6','4,5','1,8','0','Solder ODF (mm)','CE, UL','MC-115AC','Coil IP65, DIN 43650 plug, class H','110 to 120','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-09M10','Solenoid valve NC, direct acting, large orifice (max. OPD 0,7 MPa)','10','Direct acting','0,95','3,5','0,7','0','Solder ODF (mm)','CE, UL','MC-024AC','Coil IP65, DIN 43650 plug, class H','24','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-16M12','Solenoid valve NC, servo operated','12','Servo operated','1,6','4,5','2,1','0,02','Solder ODF (mm)','CE, UL','MC-024DC','Coil IP65, DIN 43650 plug, class H','24','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-25M16','Solenoid valve NC, servo operated','16','Servo operated','2,5','4,5','2,1','0,02','Solder ODF (mm)','CE, UL','MC-115DC','Coil IP65, DIN 43650 plug, class H','110 to 120','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-32M16','Solenoid valve NC, servo operated, low-pressure version (MOP 1,0 MPa)','16','Servo operated','3,2','1,0','0,8','0,02','Solder ODF (mm)','CE','MC-230DC','Coil IP65, DIN 43650 plug, class H','220 to 240','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-48M22','Solenoid valve NC, assisted lift','22','Assisted lift','4,8','3,5','2,1','0','Solder ODF (mm)','CE, UL','MC-230AC','Coil IP65, DIN 43650 plug, class H','220 to 240','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-100M28','Solenoid valve NC, servo operated','28','Servo operated','10','3,5','2,1','0,02','Solder ODF (mm)','CE, UL','MC-115AC','Coil IP65, DIN 43650 plug, class H','110 to 120','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-02S14','Solenoid valve NC, direct acting','1/4','Direct acting','0,23','4,5','2,1','0','Solder ODF (inch)','CE, UL','MC-024AC','Coil IP65, DIN 43650 plug, class H','24','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-06S38','Solenoid valve NC, direct acting','3/8','Direct acting','0,6','4,5','1,8','0','Solder ODF (inch)','CE, UL','MC-024DC','Coil IP65, DIN 43650 plug, class H','24','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-09S38','Solenoid valve NC, direct acting, large orifice (max. OPD 0,7 MPa)','3/8','Direct acting','0,95','3,5','0,7','0','Solder ODF (inch)','CE, UL','MC-115DC','Coil IP65, DIN 43650 plug, class H','110 to 120','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-16S12','Solenoid valve NC, servo operated','1/2','Servo operated','1,6','4,5','2,1','0,02','Solder ODF (inch)','CE, UL','MC-230DC','Coil IP65, DIN 43650 plug, class H','220 to 240','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-25S58','Solenoid valve NC, servo operated','5/8','Servo operated','2,5','4,5','2,1','0,02','Solder ODF (inch)','CE, UL','MC-230AC','Coil IP65, DIN 43650 plug, class H','220 to 240','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-32S58','Solenoid valve NC, servo operated, low-pressure version (MOP 1,0 MPa)','5/8','Servo operated','3,2','1,0','0,8','0,02','Solder ODF (inch)','CE','MC-115AC','Coil IP65, DIN 43650 plug, class H','110 to 120','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-48S78','Solenoid valve NC, assisted lift','7/8','Assisted lift','4,8','3,5','2,1','0','Solder ODF (inch)','CE, UL','MC-024AC','Coil IP65, DIN 43650 plug, class H','24','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-100S118','Solenoid valve NC, servo operated','1-1/8','Servo operated','10','3,5','2,1','0,02','Solder ODF (inch)','CE, UL','MC-024DC','Coil IP65, DIN 43650 plug, class H','24','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-02F14','Solenoid valve NC, direct acting','1/4','Direct acting','0,23','4,5','2,1','0','Flare SAE','CE, UL','MC-115DC','Coil IP65, DIN 43650 plug, class H','110 to 120','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-06F38','Solenoid valve NC, direct acting','3/8','Direct acting','0,6','4,5','1,8','0','Flare SAE','CE, UL','MC-230DC','Coil IP65, DIN 43650 plug, class H','220 to 240','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-09F38','Solenoid valve NC, direct acting, large orifice (max. OPD 0,7 MPa)','3/8','Direct acting','0,95','3,5','0,7','0','Flare SAE','CE, UL','MC-230AC','Coil IP65, DIN 43650 plug, class H','220 to 240','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-16F12','Solenoid valve NC, servo operated','1/2','Servo operated','1,6','4,5','2,1','0,02','Flare SAE','CE, UL','MC-115AC','Coil IP65, DIN 43650 plug, class H','110 to 120','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-25F58','Solenoid valve NC, servo operated','5/8','Servo operated','2,5','4,5','2,1','0,02','Flare SAE','CE, UL','MC-024AC','Coil IP65, DIN 43650 plug, class H','24','AC','10','8','-');
-INSERT INTO "MDF" VALUES ('MDF-32F58','Solenoid valve NC, servo operated, low-pressure version (MOP 1,0 MPa)','5/8','Servo operated','3,2','1,0','0,8','0,02','Flare SAE','CE','MC-024DC','Coil IP65, DIN 43650 plug, class H','24','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-40F58','Solenoid valve NC, assisted lift','5/8','Assisted lift','4','3,5','2,1','0','Flare SAE','CE, UL','MC-115DC','Coil IP65, DIN 43650 plug, class H','110 to 120','DC','-','-','14');
-INSERT INTO "MDF" VALUES ('MDF-55F34','Solenoid valve NC, servo operated','3/4','Servo operated','5,5','3,5','2,1','0,02','Flare SAE','CE, UL','MC-230DC','Coil IP65, DIN 43650 plug, class H','220 to 240','DC','-','-','14');
-
+INSERT INTO "MDF" VALUES
+('MDF-02M6','Solenoid valve NC, direct acting','6','Direct acting','0,23','4,5','2,1','0','Solder ODF (mm)','CE, UL','MC-230AC','Coil IP65, DIN 43650 plug, class H','220 to 240','AC','10','8','-'),
+('MDF-06M10','Solenoid valve NC, direct acting','10','Direct acting','0,6','4,5','1,8','0','Solder ODF (mm)','CE, UL','MC-115AC','Coil IP65, DIN 43650 plug, class H','110 to 120','AC','10','8','-'),
+('MDF-09M10','Solenoid valve NC, direct acting, large orifice (max. OPD 0,7 MPa)','10','Direct acting','0,95','3,5','0,7','0','Solder ODF (mm)','CE, UL','MC-024AC','Coil IP65, DIN 43650 plug, class H','24','AC','10','8','-'),
+('MDF-16M12','Solenoid valve NC, servo operated','12','Servo operated','1,6','4,5','2,1','0,02','Solder ODF (mm)','CE, UL','MC-024DC','Coil IP65, DIN 43650 plug, class H','24','DC','-','-','14'),
+('MDF-25M16','Solenoid valve NC, servo operated','16','Servo operated','2,5','4,5','2,1','0,02','Solder ODF (mm)','CE, UL','MC-115DC','Coil IP65, DIN 43650 plug, class H','110 to 120','DC','-','-','14'),
+('MDF-32M16','Solenoid valve NC, servo operated, low-pressure version (MOP 1,0 MPa)','16','Servo operated','3,2','1,0','0,8','0,02','Solder ODF (mm)','CE','MC-230DC','Coil IP65, DIN 43650 plug, class H','220 to 240','DC','-','-','14'),
+('MDF-48M22','Solenoid valve NC, assisted lift','22','Assisted lift','4,8','3,5','2,1','0','Solder ODF (mm)','CE, UL','MC-230AC','Coil IP65, DIN 43650 plug, class H','220 to 240','AC','10','8','-'),
+('MDF-100M28','Solenoid valve NC, servo operated','28','Servo operated','10','3,5','2,1','0,02','Solder ODF (mm)','CE, UL','MC-115AC','Coil IP65, DIN 43650 plug, class H','110 to 120','AC','10','8','-'),
+('MDF-02S14','Solenoid valve NC, direct acting','1/4','Direct acting','0,23','4,5','2,1','0','Solder ODF (inch)','CE, UL','MC-024AC','Coil IP65, DIN 43650 plug, class H','24','AC','10','8','-'),
+('MDF-06S38','Solenoid valve NC, direct acting','3/8','Direct acting','0,6','4,5','1,8','0','Solder ODF (inch)','CE, UL','MC-024DC','Coil IP65, DIN 43650 plug, class H','24','DC','-','-','14'),
+('MDF-09S38','Solenoid valve NC, direct acting, large orifice (max. OPD 0,7 MPa)','3/8','Direct acting','0,95','3,5','0,7','0','Solder ODF (inch)','CE, UL','MC-115DC','Coil IP65, DIN 43650 plug, class H','110 to 120','DC','-','-','14'),
+('MDF-16S12','Solenoid valve NC, servo operated','1/2','Servo operated','1,6','4,5','2,1','0,02','Solder ODF (inch)','CE, UL','MC-230DC','Coil IP65, DIN 43650 plug, class H','220 to 240','DC','-','-','14'),
+('MDF-25S58','Solenoid valve NC, servo operated','5/8','Servo operated','2,5','4,5','2,1','0,02','Solder ODF (inch)','CE, UL','MC-230AC','Coil IP65, DIN 43650 plug, class H','220 to 240','AC','10','8','-'),
+('MDF-32S58','Solenoid valve NC, servo operated, low-pressure version (MOP 1,0 MPa)','5/8','Servo operated','3,2','1,0','0,8','0,02','Solder ODF (inch)','CE','MC-115AC','Coil IP65, DIN 43650 plug, class H','110 to 120','AC','10','8','-'),
+('MDF-48S78','Solenoid valve NC, assisted lift','7/8','Assisted lift','4,8','3,5','2,1','0','Solder ODF (inch)','CE, UL','MC-024AC','Coil IP65, DIN 43650 plug, class H','24','AC','10','8','-'),
+('MDF-100S118','Solenoid valve NC, servo operated','1-1/8','Servo operated','10','3,5','2,1','0,02','Solder ODF (inch)','CE, UL','MC-024DC','Coil IP65, DIN 43650 plug, class H','24','DC','-','-','14'),
+('MDF-02F14','Solenoid valve NC, direct acting','1/4','Direct acting','0,23','4,5','2,1','0','Flare SAE','CE, UL','MC-115DC','Coil IP65, DIN 43650 plug, class H','110 to 120','DC','-','-','14'),
+('MDF-06F38','Solenoid valve NC, direct acting','3/8','Direct acting','0,6','4,5','1,8','0','Flare SAE','CE, UL','MC-230DC','Coil IP65, DIN 43650 plug, class H','220 to 240','DC','-','-','14'),
+('MDF-09F38','Solenoid valve NC, direct acting, large orifice (max. OPD 0,7 MPa)','3/8','Direct acting','0,95','3,5','0,7','0','Flare SAE','CE, UL','MC-230AC','Coil IP65, DIN 43650 plug, class H','220 to 240','AC','10','8','-'),
+('MDF-16F12','Solenoid valve NC, servo operated','1/2','Servo operated','1,6','4,5','2,1','0,02','Flare SAE','CE, UL','MC-115AC','Coil IP65, DIN 43650 plug, class H','110 to 120','AC','10','8','-'),
+('MDF-25F58','Solenoid valve NC, servo operated','5/8','Servo operated','2,5','4,5','2,1','0,02','Flare SAE','CE, UL','MC-024AC','Coil IP65, DIN 43650 plug, class H','24','AC','10','8','-'),
+('MDF-32F58','Solenoid valve NC, servo operated, low-pressure version (MOP 1,0 MPa)','5/8','Servo operated','3,2','1,0','0,8','0,02','Flare SAE','CE','MC-024DC','Coil IP65, DIN 43650 plug, class H','24','DC','-','-','14'),
+('MDF-40F58','Solenoid valve NC, assisted lift','5/8','Assisted lift','4','3,5','2,1','0','Flare SAE','CE, UL','MC-115DC','Coil IP65, DIN 43650 plug, class H','110 to 120','DC','-','-','14'),
+('MDF-55F34','Solenoid valve NC, servo operated','3/4','Servo operated','5,5','3,5','2,1','0,02','Flare SAE','CE, UL','MC-230DC','Coil IP65, DIN 43650 plug, class H','220 to 240','DC','-','-','14');
 -- Solenoid valves FDF: model, desc, size inch, operation, Kv, MOP, max OPD, min OPD (MPa), approval, remarks, NC/NO ("-" = coil-only row), coil model, coil desc, voltage, AC, VA 50Hz, VA 60Hz, W DC, "-" (NC coil) or the NO valve model the coil belongs to, unused ("-"). NC and NO groups share the MOP/OPD sequence.
 CREATE TABLE "FDF" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT, campo15 TEXT, campo16 TEXT, campo17 TEXT, campo18 TEXT, campo19 TEXT, campo20 TEXT);
-INSERT INTO "FDF" VALUES ('FDF-03NC','Solenoid valve, normally closed, direct acting','1/4','Direct acting','0,25','4,2','2,1','0','CE, UL','-','NC','FC-230AC','Coil IP65, DIN 43650 plug, class F','220 to 240','AC','9','7','-','-','-');
-INSERT INTO "FDF" VALUES ('FDF-08NC','Solenoid valve, normally closed, direct acting (max. OPD 0,7 MPa)','3/8','Direct acting','0,8','4,2','0,7','0','CE, UL','-','NC','FC-115AC','Coil IP65, DIN 43650 plug, class F','110 to 120','AC','9','7','-','-','-');
-INSERT INTO "FDF" VALUES ('FDF-17NC','Solenoid valve, normally closed, servo operated','1/2','Servo operated','1,7','4,2','2,1','0,02','CE, UL','Manual opener','NC','FC-024AC','Coil IP65, DIN 43650 plug, class F','24','AC','9','7','-','-','-');
-INSERT INTO "FDF" VALUES ('FDF-26NC','Solenoid valve, normally closed, servo operated','5/8','Servo operated','2,6','4,2','2,1','0,02','CE, UL','Manual opener','NC','FC-230AC','Coil IP65, DIN 43650 plug, class F','220 to 240','AC','9','7','-','-','-');
-INSERT INTO "FDF" VALUES ('FDF-45NC','Solenoid valve, normally closed, servo operated','7/8','Servo operated','4,5','3,5','2,1','0,02','CE, UL','Manual opener','NC','FC-115AC','Coil IP65, DIN 43650 plug, class F','110 to 120','AC','9','7','-','-','-');
-INSERT INTO "FDF" VALUES ('FDF-80NC','Solenoid valve, normally closed, servo operated','1-1/8','Servo operated','8','3,5','2,1','0,02','CE, UL','Manual opener','NC','FC-024AC','Coil IP65, DIN 43650 plug, class F','24','AC','9','7','-','-','-');
-INSERT INTO "FDF" VALUES ('FDF-03NO','Solenoid valve, normally open, direct acting','1/4','Direct acting','0,25','4,2','2,1','0','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-03NO','-');
-INSERT INTO "FDF" VALUES ('FDF-08NO','Solenoid valve, normally open, direct acting (max. OPD 0,7 MPa)','3/8','Direct acting','0,8','4,2','0,7','0','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-08NO','-');
-INSERT INTO "FDF" VALUES ('FDF-17NO','Solenoid valve, normally open, servo operated','1/2','Servo operated','1,7','4,2','2,1','0,02','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-17NO','-');
-INSERT INTO "FDF" VALUES ('FDF-26NO','Solenoid valve, normally open, servo operated','5/8','Servo operated','2,6','4,2','2,1','0,02','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-26NO','-');
-INSERT INTO "FDF" VALUES ('FDF-45NO','Solenoid valve, normally open, servo operated','7/8','Servo operated','4,5','3,5','2,1','0,02','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-45NO','-');
-INSERT INTO "FDF" VALUES ('FDF-80NO','Solenoid valve, normally open, servo operated','1-1/8','Servo operated','8','3,5','2,1','0,02','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-80NO','-');
-INSERT INTO "FDF" VALUES ('FCN-024AC','Coil option for FDF-03NO (coil-only row)','-','-','0,25','4,2','2,1','0','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-03NO','-');
-INSERT INTO "FDF" VALUES ('FCN-115AC','Coil option for FDF-03NO (coil-only row)','-','-','0,25','4,2','2,1','0','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-03NO','-');
-INSERT INTO "FDF" VALUES ('FCN-024AC','Coil option for FDF-08NO (coil-only row)','-','-','0,8','4,2','0,7','0','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-08NO','-');
-INSERT INTO "FDF" VALUES ('FCN-115AC','Coil option for FDF-08NO (coil-only row)','-','-','0,8','4,2','0,7','0','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-08NO','-');
-INSERT INTO "FDF" VALUES ('FCN-024AC','Coil option for FDF-17NO (coil-only row)','-','-','1,7','4,2','2,1','0,02','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-17NO','-');
-INSERT INTO "FDF" VALUES ('FCN-115AC','Coil option for FDF-17NO (coil-only row)','-','-','1,7','4,2','2,1','0,02','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-17NO','-');
-INSERT INTO "FDF" VALUES ('FCN-024AC','Coil option for FDF-26NO (coil-only row)','-','-','2,6','4,2','2,1','0,02','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-26NO','-');
-INSERT INTO "FDF" VALUES ('FCN-115AC','Coil option for FDF-26NO (coil-only row)','-','-','2,6','4,2','2,1','0,02','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-26NO','-');
-INSERT INTO "FDF" VALUES ('FCN-024AC','Coil option for FDF-45NO (coil-only row)','-','-','4,5','3,5','2,1','0,02','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-45NO','-');
-INSERT INTO "FDF" VALUES ('FCN-115AC','Coil option for FDF-45NO (coil-only row)','-','-','4,5','3,5','2,1','0,02','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-45NO','-');
-INSERT INTO "FDF" VALUES ('FCN-024AC','Coil option for FDF-80NO (coil-only row)','-','-','8','3,5','2,1','0,02','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-80NO','-');
-INSERT INTO "FDF" VALUES ('FCN-115AC','Coil option for FDF-80NO (coil-only row)','-','-','8','3,5','2,1','0,02','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-80NO','-');
-
+INSERT INTO "FDF" VALUES
+('FDF-03NC','Solenoid valve, normally closed, direct acting','1/4','Direct acting','0,25','4,2','2,1','0','CE, UL','-','NC','FC-230AC','Coil IP65, DIN 43650 plug, class F','220 to 240','AC','9','7','-','-','-'),
+('FDF-08NC','Solenoid valve, normally closed, direct acting (max. OPD 0,7 MPa)','3/8','Direct acting','0,8','4,2','0,7','0','CE, UL','-','NC','FC-115AC','Coil IP65, DIN 43650 plug, class F','110 to 120','AC','9','7','-','-','-'),
+('FDF-17NC','Solenoid valve, normally closed, servo operated','1/2','Servo operated','1,7','4,2','2,1','0,02','CE, UL','Manual opener','NC','FC-024AC','Coil IP65, DIN 43650 plug, class F','24','AC','9','7','-','-','-'),
+('FDF-26NC','Solenoid valve, normally closed, servo operated','5/8','Servo operated','2,6','4,2','2,1','0,02','CE, UL','Manual opener','NC','FC-230AC','Coil IP65, DIN 43650 plug, class F','220 to 240','AC','9','7','-','-','-'),
+('FDF-45NC','Solenoid valve, normally closed, servo operated','7/8','Servo operated','4,5','3,5','2,1','0,02','CE, UL','Manual opener','NC','FC-115AC','Coil IP65, DIN 43650 plug, class F','110 to 120','AC','9','7','-','-','-'),
+('FDF-80NC','Solenoid valve, normally closed, servo operated','1-1/8','Servo operated','8','3,5','2,1','0,02','CE, UL','Manual opener','NC','FC-024AC','Coil IP65, DIN 43650 plug, class F','24','AC','9','7','-','-','-'),
+('FDF-03NO','Solenoid valve, normally open, direct acting','1/4','Direct acting','0,25','4,2','2,1','0','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-03NO','-'),
+('FDF-08NO','Solenoid valve, normally open, direct acting (max. OPD 0,7 MPa)','3/8','Direct acting','0,8','4,2','0,7','0','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-08NO','-'),
+('FDF-17NO','Solenoid valve, normally open, servo operated','1/2','Servo operated','1,7','4,2','2,1','0,02','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-17NO','-'),
+('FDF-26NO','Solenoid valve, normally open, servo operated','5/8','Servo operated','2,6','4,2','2,1','0,02','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-26NO','-'),
+('FDF-45NO','Solenoid valve, normally open, servo operated','7/8','Servo operated','4,5','3,5','2,1','0,02','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-45NO','-'),
+('FDF-80NO','Solenoid valve, normally open, servo operated','1-1/8','Servo operated','8','3,5','2,1','0,02','CE, UL','-','NO','FCN-230AC','Coil for NO valves, IP65, DIN 43650 plug','220 to 240','AC','9','7','-','FDF-80NO','-'),
+('FCN-024AC','Coil option for FDF-03NO (coil-only row)','-','-','0,25','4,2','2,1','0','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-03NO','-'),
+('FCN-115AC','Coil option for FDF-03NO (coil-only row)','-','-','0,25','4,2','2,1','0','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-03NO','-'),
+('FCN-024AC','Coil option for FDF-08NO (coil-only row)','-','-','0,8','4,2','0,7','0','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-08NO','-'),
+('FCN-115AC','Coil option for FDF-08NO (coil-only row)','-','-','0,8','4,2','0,7','0','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-08NO','-'),
+('FCN-024AC','Coil option for FDF-17NO (coil-only row)','-','-','1,7','4,2','2,1','0,02','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-17NO','-'),
+('FCN-115AC','Coil option for FDF-17NO (coil-only row)','-','-','1,7','4,2','2,1','0,02','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-17NO','-'),
+('FCN-024AC','Coil option for FDF-26NO (coil-only row)','-','-','2,6','4,2','2,1','0,02','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-26NO','-'),
+('FCN-115AC','Coil option for FDF-26NO (coil-only row)','-','-','2,6','4,2','2,1','0,02','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-26NO','-'),
+('FCN-024AC','Coil option for FDF-45NO (coil-only row)','-','-','4,5','3,5','2,1','0,02','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-45NO','-'),
+('FCN-115AC','Coil option for FDF-45NO (coil-only row)','-','-','4,5','3,5','2,1','0,02','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-45NO','-'),
+('FCN-024AC','Coil option for FDF-80NO (coil-only row)','-','-','8','3,5','2,1','0,02','-','-','-','FCN-024AC','Coil for NO valves, IP65, DIN 43650 plug','24','AC','9','7','-','FDF-80NO','-'),
+('FCN-115AC','Coil option for FDF-80NO (coil-only row)','-','-','8','3,5','2,1','0,02','-','-','-','FCN-115AC','Coil for NO valves, IP65, DIN 43650 plug','110 to 120','AC','9','7','-','FDF-80NO','-');
 -- Ball valves: model, desc, connection (inch) text, connection (mm) text, type, size inch, size mm, Kv, approval, MOP MPa, min OPD MPa, max OPD MPa. "-" where a size does not exist.
 CREATE TABLE "BALLVALVE" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT);
-INSERT INTO "BALLVALVE" VALUES ('SBV-6','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','1/4','6','1,5','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-10','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','3/8','10','3,2','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-12','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','1/2','12','6,5','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-16','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','5/8','16','11','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-18','Ball valve, full bore, bi-directional','-','Solder ODF (mm)','Standard','-','18','15','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-19','Ball valve, full bore, bi-directional','Solder ODF (inch)','-','Standard','3/4','-','17','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-22','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','7/8','22','24','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-28','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','1-1/8','28','40','CE, UL','3,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-35','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','1-3/8','35','62','CE, UL','3,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-42','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','1-5/8','42','95','CE, UL','3,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-6A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','1/4','6','1,4','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-10A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','3/8','10','3','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-12A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','1/2','12','6','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-16A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','5/8','16','10','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-22A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','7/8','22','22','CE, UL','4,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-28A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','1-1/8','28','38','CE, UL','3,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-35A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','1-3/8','35','60','CE, UL','3,5','0','2,8');
-INSERT INTO "BALLVALVE" VALUES ('SBV-42A','Ball valve, full bore, with 1/4 SAE access port; operate only at OPD up to 0,7 MPa','Solder ODF (inch)','Solder ODF (mm)','With access valve','1-5/8','42','90','CE','3,5','0','0,7');
-
+INSERT INTO "BALLVALVE" VALUES
+('SBV-6','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','1/4','6','1,5','CE, UL','4,5','0','2,8'),
+('SBV-10','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','3/8','10','3,2','CE, UL','4,5','0','2,8'),
+('SBV-12','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','1/2','12','6,5','CE, UL','4,5','0','2,8'),
+('SBV-16','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','5/8','16','11','CE, UL','4,5','0','2,8'),
+('SBV-18','Ball valve, full bore, bi-directional','-','Solder ODF (mm)','Standard','-','18','15','CE, UL','4,5','0','2,8'),
+('SBV-19','Ball valve, full bore, bi-directional','Solder ODF (inch)','-','Standard','3/4','-','17','CE, UL','4,5','0','2,8'),
+('SBV-22','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','7/8','22','24','CE, UL','4,5','0','2,8'),
+('SBV-28','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','1-1/8','28','40','CE, UL','3,5','0','2,8'),
+('SBV-35','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','1-3/8','35','62','CE, UL','3,5','0','2,8'),
+('SBV-42','Ball valve, full bore, bi-directional','Solder ODF (inch)','Solder ODF (mm)','Standard','1-5/8','42','95','CE, UL','3,5','0','2,8'),
+('SBV-6A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','1/4','6','1,4','CE, UL','4,5','0','2,8'),
+('SBV-10A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','3/8','10','3','CE, UL','4,5','0','2,8'),
+('SBV-12A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','1/2','12','6','CE, UL','4,5','0','2,8'),
+('SBV-16A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','5/8','16','10','CE, UL','4,5','0','2,8'),
+('SBV-22A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','7/8','22','22','CE, UL','4,5','0','2,8'),
+('SBV-28A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','1-1/8','28','38','CE, UL','3,5','0','2,8'),
+('SBV-35A','Ball valve, full bore, with 1/4 SAE access port','Solder ODF (inch)','Solder ODF (mm)','With access valve','1-3/8','35','60','CE, UL','3,5','0','2,8'),
+('SBV-42A','Ball valve, full bore, with 1/4 SAE access port; operate only at OPD up to 0,7 MPa','Solder ODF (inch)','Solder ODF (mm)','With access valve','1-5/8','42','90','CE','3,5','0','0,7');
 -- Check valves: model, desc, connection (inch) text, connection (mm) text, seat, size inch, size mm, Kv, body type, approval, MOP MPa, min OPD (whole number, read with current culture), max OPD MPa.
 CREATE TABLE "CHECKVALVE" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT);
-INSERT INTO "CHECKVALVE" VALUES ('YCV-6S','Check valve, straight-through, light duty (MOP 1,0 MPa)','Solder ODF (inch)','Solder ODF (mm)','Soft seat','1/4','6','0,6','Straight-through','CE','1,0','0','0,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-10S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Soft seat','3/8','10','1,4','Straight-through','CE, UL','4,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-12S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Soft seat','1/2','12','2,5','Straight-through','CE, UL','4,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-16S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Soft seat','5/8','16','4,2','Straight-through','CE, UL','4,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-22S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','7/8','22','7,5','Straight-through','CE, UL','4,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-28S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-1/8','28','12','Straight-through','CE, UL','3,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-35S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-3/8','35','18','Straight-through','CE, UL','3,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-42S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-5/8','42','25','Straight-through','CE, UL','3,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-54S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','2-1/8','54','30','Straight-through','CE, UL','3,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-10A','Check valve, angle, light duty (MOP 1,0 MPa)','Solder ODF (inch)','Solder ODF (mm)','Soft seat','3/8','10','0,5','Angle','CE','1,0','0','0,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-12A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Soft seat','1/2','12','1,2','Angle','CE, UL','4,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-16A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Soft seat','5/8','16','2,2','Angle','CE, UL','4,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-22A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','7/8','22','3,8','Angle','CE, UL','4,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-28A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-1/8','28','6,5','Angle','CE, UL','4,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-35A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-3/8','35','11','Angle','CE, UL','3,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-42A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-5/8','42','16','Angle','CE, UL','3,5','0','2,8');
-INSERT INTO "CHECKVALVE" VALUES ('YCV-54A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','2-1/8','54','24','Angle','CE, UL','3,5','0','2,8');
+INSERT INTO "CHECKVALVE" VALUES
+('YCV-6S','Check valve, straight-through, light duty (MOP 1,0 MPa)','Solder ODF (inch)','Solder ODF (mm)','Soft seat','1/4','6','0,6','Straight-through','CE','1,0','0','0,8'),
+('YCV-10S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Soft seat','3/8','10','1,4','Straight-through','CE, UL','4,5','0','2,8'),
+('YCV-12S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Soft seat','1/2','12','2,5','Straight-through','CE, UL','4,5','0','2,8'),
+('YCV-16S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Soft seat','5/8','16','4,2','Straight-through','CE, UL','4,5','0','2,8'),
+('YCV-22S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','7/8','22','7,5','Straight-through','CE, UL','4,5','0','2,8'),
+('YCV-28S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-1/8','28','12','Straight-through','CE, UL','3,5','0','2,8'),
+('YCV-35S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-3/8','35','18','Straight-through','CE, UL','3,5','0','2,8'),
+('YCV-42S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-5/8','42','25','Straight-through','CE, UL','3,5','0','2,8'),
+('YCV-54S','Check valve, straight-through body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','2-1/8','54','30','Straight-through','CE, UL','3,5','0','2,8'),
+('YCV-10A','Check valve, angle, light duty (MOP 1,0 MPa)','Solder ODF (inch)','Solder ODF (mm)','Soft seat','3/8','10','0,5','Angle','CE','1,0','0','0,8'),
+('YCV-12A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Soft seat','1/2','12','1,2','Angle','CE, UL','4,5','0','2,8'),
+('YCV-16A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Soft seat','5/8','16','2,2','Angle','CE, UL','4,5','0','2,8'),
+('YCV-22A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','7/8','22','3,8','Angle','CE, UL','4,5','0','2,8'),
+('YCV-28A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-1/8','28','6,5','Angle','CE, UL','4,5','0','2,8'),
+('YCV-35A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-3/8','35','11','Angle','CE, UL','3,5','0','2,8'),
+('YCV-42A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','1-5/8','42','16','Angle','CE, UL','3,5','0','2,8'),
+('YCV-54A','Check valve, angle body, spring loaded','Solder ODF (inch)','Solder ODF (mm)','Metal seat','2-1/8','54','24','Angle','CE, UL','3,5','0','2,8');
 -- Part 40: Form4 catalogues (EEV, RFKA, RFGB) and RFKA/RFGB sizing tables.
 -- All cells TEXT, decimal comma. Pressures of EEV in MPa, Kv in m3/h.
 CREATE TABLE "EEV" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT);
-INSERT INTO "EEV" VALUES ('DPF-T012','Electronic expansion valve, bi-flow','1/4" x 1/4" ODF','0,012','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps');
-INSERT INTO "EEV" VALUES ('DPF-T018','Electronic expansion valve, bi-flow','1/4" x 1/4" ODF','0,018','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps');
-INSERT INTO "EEV" VALUES ('DPF-T025','Electronic expansion valve, bi-flow','1/4" x 3/8" ODF','0,025','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps');
-INSERT INTO "EEV" VALUES ('DPF-T035','Electronic expansion valve, bi-flow','1/4" x 3/8" ODF','0,035','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps');
-INSERT INTO "EEV" VALUES ('DPF-T050','Electronic expansion valve, bi-flow','3/8" x 3/8" ODF','0,05','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps');
-INSERT INTO "EEV" VALUES ('DPF-T070','Electronic expansion valve, bi-flow','3/8" x 3/8" ODF','0,07','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps');
-INSERT INTO "EEV" VALUES ('DPF-T100','Electronic expansion valve, bi-flow','3/8" x 3/8" ODF','0,1','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps');
-INSERT INTO "EEV" VALUES ('DPF-T140','Electronic expansion valve, bi-flow','3/8" x 1/2" ODF','0,14','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps');
-INSERT INTO "EEV" VALUES ('DPF-T200','Electronic expansion valve, bi-flow','3/8" x 1/2" ODF','0,2','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps');
-INSERT INTO "EEV" VALUES ('DPF-S280','Electronic expansion valve, one-way','1/2" x 1/2" ODF','0,28','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps');
-INSERT INTO "EEV" VALUES ('DPF-S400','Electronic expansion valve, one-way','1/2" x 5/8" ODF','0,4','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps');
-INSERT INTO "EEV" VALUES ('DPF-S560','Electronic expansion valve, one-way','5/8" x 5/8" ODF','0,56','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps');
-INSERT INTO "EEV" VALUES ('DPF-S800','Electronic expansion valve, one-way','5/8" x 7/8" ODF','0,8','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps');
-INSERT INTO "EEV" VALUES ('DPF-S1000','Electronic expansion valve, one-way','7/8" x 7/8" ODF','1','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps');
-INSERT INTO "EEV" VALUES ('DPF-S1200L','Electronic expansion valve, low pressure (R134a)','7/8" x 7/8" ODF','1,2','1,5','1,2','0','12 V DC bipolar coil','Bipolar, 750 steps');
-INSERT INTO "EEV" VALUES ('DPF-S1500','Electronic expansion valve, one-way','7/8" x 1 1/8" ODF','1,5','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps');
+INSERT INTO "EEV" VALUES
+('DPF-T012','Electronic expansion valve, bi-flow','1/4" x 1/4" ODF','0,012','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps'),
+('DPF-T018','Electronic expansion valve, bi-flow','1/4" x 1/4" ODF','0,018','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps'),
+('DPF-T025','Electronic expansion valve, bi-flow','1/4" x 3/8" ODF','0,025','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps'),
+('DPF-T035','Electronic expansion valve, bi-flow','1/4" x 3/8" ODF','0,035','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps'),
+('DPF-T050','Electronic expansion valve, bi-flow','3/8" x 3/8" ODF','0,05','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps'),
+('DPF-T070','Electronic expansion valve, bi-flow','3/8" x 3/8" ODF','0,07','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps'),
+('DPF-T100','Electronic expansion valve, bi-flow','3/8" x 3/8" ODF','0,1','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps'),
+('DPF-T140','Electronic expansion valve, bi-flow','3/8" x 1/2" ODF','0,14','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps'),
+('DPF-T200','Electronic expansion valve, bi-flow','3/8" x 1/2" ODF','0,2','4,5','3,5','0','12 V DC bipolar coil','Bipolar, 480 steps'),
+('DPF-S280','Electronic expansion valve, one-way','1/2" x 1/2" ODF','0,28','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps'),
+('DPF-S400','Electronic expansion valve, one-way','1/2" x 5/8" ODF','0,4','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps'),
+('DPF-S560','Electronic expansion valve, one-way','5/8" x 5/8" ODF','0,56','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps'),
+('DPF-S800','Electronic expansion valve, one-way','5/8" x 7/8" ODF','0,8','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps'),
+('DPF-S1000','Electronic expansion valve, one-way','7/8" x 7/8" ODF','1','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps'),
+('DPF-S1200L','Electronic expansion valve, low pressure (R134a)','7/8" x 7/8" ODF','1,2','1,5','1,2','0','12 V DC bipolar coil','Bipolar, 750 steps'),
+('DPF-S1500','Electronic expansion valve, one-way','7/8" x 1 1/8" ODF','1,5','4,2','3','0','12 V DC bipolar coil','Bipolar, 750 steps');
 CREATE TABLE "RFKA" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT);
-INSERT INTO "RFKA" VALUES ('RFKA 22-IF','R22','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 22-EF','R22','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 22-IM','R22','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 22-EM','R22','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 22-IS','R22','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 22-ES','R22','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 134-IF','R134a','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 134-EF','R134a','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 134-IM','R134a','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 134-EM','R134a','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 134-IS','R134a','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 134-ES','R134a','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 404-IF','R404A','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 404-EF','R404A','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 404-IM','R404A','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 404-EM','R404A','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 404-IS','R404A','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 404-ES','R404A','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 407-IF','R407C','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 407-EF','R407C','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 407-IM','R407C','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 407-EM','R407C','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 407-IS','R407C','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 407-ES','R407C','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFKA" VALUES ('RFKA 22L-IF','R22','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 22L-EF','R22','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 22L-IM','R22','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 22L-EM','R22','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 22L-IS','R22','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 22L-ES','R22','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 404L-IF','R404A','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 404L-EF','R404A','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 404L-IM','R404A','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 404L-EM','R404A','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 404L-IS','R404A','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFKA" VALUES ('RFKA 404L-ES','R404A','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4');
+INSERT INTO "RFKA" VALUES
+('RFKA 22-IF','R22','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 22-EF','R22','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 22-IM','R22','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59'),
+('RFKA 22-EM','R22','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59'),
+('RFKA 22-IS','R22','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 22-ES','R22','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 134-IF','R134a','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 134-EF','R134a','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 134-IM','R134a','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59'),
+('RFKA 134-EM','R134a','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59'),
+('RFKA 134-IS','R134a','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 134-ES','R134a','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 404-IF','R404A','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 404-EF','R404A','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 404-IM','R404A','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59'),
+('RFKA 404-EM','R404A','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59'),
+('RFKA 404-IS','R404A','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 404-ES','R404A','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 407-IF','R407C','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 407-EF','R407C','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 407-IM','R407C','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59'),
+('RFKA 407-EM','R407C','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','15','1,5 m','-40','10','59'),
+('RFKA 407-IS','R407C','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 407-ES','R407C','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','15','1,5 m','-40','10','59'),
+('RFKA 22L-IF','R22','Internal equalizer','-','Flare (inch)','3/8','Flare (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4'),
+('RFKA 22L-EF','R22','External equalizer','1/4','Flare (inch)','3/8','Flare (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4'),
+('RFKA 22L-IM','R22','Internal equalizer','-','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','-20','1,5 m','-60','-25','-4'),
+('RFKA 22L-EM','R22','External equalizer','6','Solder ODF (mm)','10','Solder ODF (mm)','12','Standard','-20','1,5 m','-60','-25','-4'),
+('RFKA 22L-IS','R22','Internal equalizer','-','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4'),
+('RFKA 22L-ES','R22','External equalizer','1/4','Solder ODF (inch)','3/8','Solder ODF (inch)','1/2','Standard','-20','1,5 m','-60','-25','-4');
 CREATE TABLE "RFGB" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT);
-INSERT INTO "RFGB" VALUES ('RFGB 22-IM','R22','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 22-EM','R22','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 22-IS','R22','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 22-ES','R22','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 134-IM','R134a','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 134-EM','R134a','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 134-IS','R134a','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 134-ES','R134a','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 404-IM','R404A','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 404-EM','R404A','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 404-IS','R404A','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 404-ES','R404A','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 407-IM','R407C','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 407-EM','R407C','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 407-IS','R407C','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 407-ES','R407C','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59');
-INSERT INTO "RFGB" VALUES ('RFGB 22L-IM','R22','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFGB" VALUES ('RFGB 22L-EM','R22','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFGB" VALUES ('RFGB 22L-IS','R22','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFGB" VALUES ('RFGB 22L-ES','R22','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFGB" VALUES ('RFGB 404L-IM','R404A','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFGB" VALUES ('RFGB 404L-EM','R404A','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFGB" VALUES ('RFGB 404L-IS','R404A','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','-20','1,5 m','-60','-25','-4');
-INSERT INTO "RFGB" VALUES ('RFGB 404L-ES','R404A','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','-20','1,5 m','-60','-25','-4');
+INSERT INTO "RFGB" VALUES
+('RFGB 22-IM','R22','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59'),
+('RFGB 22-EM','R22','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59'),
+('RFGB 22-IS','R22','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59'),
+('RFGB 22-ES','R22','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59'),
+('RFGB 134-IM','R134a','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59'),
+('RFGB 134-EM','R134a','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59'),
+('RFGB 134-IS','R134a','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59'),
+('RFGB 134-ES','R134a','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59'),
+('RFGB 404-IM','R404A','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59'),
+('RFGB 404-EM','R404A','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59'),
+('RFGB 404-IS','R404A','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59'),
+('RFGB 404-ES','R404A','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59'),
+('RFGB 407-IM','R407C','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59'),
+('RFGB 407-EM','R407C','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','15','1,5 m','-40','10','59'),
+('RFGB 407-IS','R407C','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59'),
+('RFGB 407-ES','R407C','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','15','1,5 m','-40','10','59'),
+('RFGB 22L-IM','R22','Internal equalizer','-','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','-20','1,5 m','-60','-25','-4'),
+('RFGB 22L-EM','R22','External equalizer','6','Solder ODF (mm)','12','Solder ODF (mm)','16','Standard','-20','1,5 m','-60','-25','-4'),
+('RFGB 22L-IS','R22','Internal equalizer','-','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','-20','1,5 m','-60','-25','-4'),
+('RFGB 22L-ES','R22','External equalizer','1/4','Solder ODF (inch)','1/2','Solder ODF (inch)','5/8','Standard','-20','1,5 m','-60','-25','-4');
 CREATE TABLE "RFKA_CAPACITY" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT, campo15 TEXT, campo16 TEXT, campo17 TEXT, campo18 TEXT, campo19 TEXT, campo20 TEXT, campo21 TEXT, campo22 TEXT, campo23 TEXT);
-INSERT INTO "RFKA_CAPACITY" VALUES ('Size','Orifice code','Orifice diameter (mm)','Refrigerant','Range','Tcond','-60','-50','-45','-40','-35','-30','-25','-20','-15','-10','-5','0','5','10','15','20','25');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-40','20','0,356','0,422','0,456','0,489','0,521','0,55','0,578','0,6','0,618','0,627','0,627','0,612','0,577','0,512','0,393','0,377','0,397');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-40','20','0,633','0,751','0,81','0,869','0,925','0,979','1,03','1,07','1,1','1,12','1,11','1,09','1,03','0,911','0,699','0,671','0,706');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-40','20','1,11','1,31','1,42','1,52','1,62','1,71','1,8','1,87','1,92','1,95','1,95','1,9','1,8','1,59','1,22','1,17','1,23');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-40','20','1,66','1,97','2,13','2,28','2,43','2,57','2,7','2,8','2,88','2,93','2,93','2,86','2,69','2,39','1,83','1,76','1,85');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-40','20','2,37','2,81','3,04','3,26','3,47','3,67','3,85','4','4,12','4,18','4,18','4,08','3,85','3,42','2,62','2,51','2,65');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-40','20','3,36','3,99','4,3','4,62','4,92','5,2','5,45','5,67','5,83','5,93','5,92','5,78','5,45','4,84','3,71','3,56','3,75');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-40','20','4,74','5,63','6,08','6,52','6,94','7,34','7,7','8,01','8,24','8,37','8,36','8,16','7,7','6,83','5,24','5,03','5,29');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-40','20','6,72','7,98','8,61','9,23','9,83','10,4','10,9','11,3','11,7','11,9','11,8','11,6','10,9','9,68','7,42','7,13','7,5');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-40','25','0,367','0,437','0,473','0,508','0,543','0,576','0,607','0,635','0,658','0,675','0,683','0,681','0,663','0,624','0,552','0,422','0,384');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-40','25','0,653','0,777','0,841','0,904','0,965','1,02','1,08','1,13','1,17','1,2','1,21','1,21','1,18','1,11','0,981','0,751','0,682');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-40','25','1,14','1,36','1,47','1,58','1,69','1,79','1,89','1,98','2,05','2,1','2,13','2,12','2,06','1,94','1,72','1,31','1,19');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-40','25','1,71','2,04','2,21','2,37','2,53','2,69','2,83','2,96','3,07','3,15','3,19','3,18','3,09','2,91','2,58','1,97','1,79');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-40','25','2,45','2,92','3,15','3,39','3,62','3,84','4,05','4,23','4,39','4,5','4,56','4,54','4,42','4,16','3,68','2,81','2,56');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-40','25','3,47','4,13','4,47','4,8','5,13','5,44','5,74','6','6,22','6,37','6,45','6,43','6,26','5,89','5,21','3,99','3,63');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-40','25','4,9','5,83','6,31','6,78','7,24','7,68','8,1','8,47','8,77','9','9,11','9,08','8,84','8,31','7,36','5,63','5,12');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-40','25','6,94','8,26','8,93','9,6','10,3','10,9','11,5','12','12,4','12,7','12,9','12,9','12,5','11,8','10,4','7,97','7,25');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-40','30','0,378','0,451','0,488','0,526','0,563','0,6','0,634','0,666','0,694','0,717','0,733','0,741','0,736','0,714','0,67','0,592','0,452');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-40','30','0,672','0,802','0,868','0,935','1','1,07','1,13','1,18','1,23','1,28','1,3','1,32','1,31','1,27','1,19','1,05','0,803');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-40','30','1,18','1,4','1,52','1,64','1,75','1,87','1,97','2,07','2,16','2,23','2,28','2,3','2,29','2,22','2,09','1,84','1,41');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-40','30','1,76','2,1','2,28','2,46','2,63','2,8','2,96','3,11','3,24','3,35','3,42','3,46','3,43','3,33','3,13','2,76','2,11');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-40','30','2,52','3,01','3,26','3,51','3,76','4','4,23','4,44','4,63','4,78','4,89','4,94','4,9','4,76','4,47','3,95','3,01');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-40','30','3,57','4,26','4,61','4,97','5,32','5,66','5,99','6,29','6,56','6,77','6,93','6,99','6,95','6,75','6,33','5,59','4,27');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-40','30','5,04','6,01','6,51','7,01','7,51','8','8,46','8,88','9,26','9,56','9,78','9,87','9,81','9,52','8,94','7,89','6,02');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-40','30','7,14','8,52','9,23','9,94','10,6','11,3','12','12,6','13,1','13,5','13,9','14','13,9','13,5','12,7','11,2','8,53');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-40','35','0,387','0,463','0,502','0,542','0,581','0,62','0,658','0,694','0,726','0,755','0,778','0,793','0,798','0,791','0,766','0,717','0,632');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-40','35','0,687','0,823','0,892','0,963','1,03','1,1','1,17','1,23','1,29','1,34','1,38','1,41','1,42','1,41','1,36','1,28','1,12');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-40','35','1,2','1,44','1,56','1,69','1,81','1,93','2,05','2,16','2,26','2,35','2,42','2,47','2,48','2,46','2,38','2,23','1,97');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-40','35','1,8','2,16','2,34','2,53','2,71','2,89','3,07','3,24','3,39','3,52','3,63','3,7','3,73','3,69','3,58','3,35','2,95');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-40','35','2,58','3,08','3,35','3,61','3,88','4,14','4,39','4,62','4,84','5,03','5,18','5,29','5,32','5,27','5,11','4,78','4,21');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-40','35','3,65','4,37','4,74','5,12','5,49','5,86','6,21','6,55','6,86','7,13','7,34','7,49','7,54','7,47','7,24','6,77','5,97');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-40','35','5,16','6,17','6,69','7,22','7,75','8,27','8,77','9,25','9,68','10,1','10,4','10,6','10,6','10,5','10,2','9,56','8,42');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-40','35','7,3','8,74','9,48','10,2','11','11,7','12,4','13,1','13,7','14,3','14,7','15','15,1','14,9','14,5','13,5','11,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-40','40','0,394','0,473','0,514','0,555','0,597','0,638','0,679','0,718','0,755','0,788','0,816','0,839','0,853','0,857','0,847','0,818','0,764');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-40','40','0,701','0,84','0,913','0,987','1,06','1,13','1,21','1,28','1,34','1,4','1,45','1,49','1,52','1,52','1,51','1,45','1,36');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-40','40','1,23','1,47','1,6','1,73','1,86','1,99','2,11','2,23','2,35','2,45','2,54','2,61','2,65','2,67','2,63','2,55','2,38');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-40','40','1,84','2,21','2,4','2,59','2,79','2,98','3,17','3,35','3,52','3,68','3,81','3,91','3,98','4','3,95','3,82','3,57');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-40','40','2,63','3,15','3,42','3,7','3,98','4,26','4,53','4,79','5,03','5,25','5,44','5,59','5,69','5,71','5,65','5,46','5,1');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-40','40','3,72','4,46','4,85','5,24','5,64','6,03','6,41','6,78','7,13','7,44','7,71','7,92','8,06','8,09','8','7,73','7,22');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-40','40','5,25','6,3','6,85','7,4','7,96','8,51','9,05','9,57','10,1','10,5','10,9','11,2','11,4','11,4','11,3','10,9','10,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-40','40','7,44','8,93','9,7','10,5','11,3','12,1','12,8','13,6','14,3','14,9','15,4','15,8','16,1','16,2','16','15,5','14,4');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-40','45','0,4','0,481','0,523','0,566','0,61','0,653','0,697','0,739','0,779','0,816','0,85','0,878','0,9','0,913','0,915','0,902','0,87');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-40','45','0,711','0,855','0,93','1,01','1,08','1,16','1,24','1,31','1,38','1,45','1,51','1,56','1,6','1,62','1,63','1,6','1,55');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-40','45','1,24','1,5','1,63','1,76','1,9','2,03','2,17','2,3','2,42','2,54','2,64','2,73','2,8','2,84','2,85','2,81','2,71');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-40','45','1,87','2,24','2,44','2,64','2,85','3,05','3,25','3,45','3,63','3,81','3,97','4,1','4,2','4,26','4,27','4,21','4,06');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-40','45','2,67','3,21','3,49','3,77','4,07','4,36','4,64','4,92','5,19','5,44','5,66','5,85','6','6,09','6,1','6,02','5,8');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-40','45','3,78','4,54','4,94','5,35','5,76','6,17','6,58','6,98','7,36','7,71','8,03','8,29','8,5','8,62','8,64','8,52','8,22');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-40','45','5,33','6,41','6,97','7,55','8,13','8,71','9,29','9,85','10,4','10,9','11,3','11,7','12','12,2','12,2','12','11,6');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-40','45','7,55','9,08','9,88','10,7','11,5','12,3','13,2','14','14,7','15,4','16,1','16,6','17','17,2','17,3','17','16,4');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-40','50','0,404','0,487','0,53','0,575','0,62','0,666','0,711','0,756','0,799','0,84','0,878','0,912','0,94','0,961','0,973','0,973','0,958');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-40','50','0,718','0,865','0,943','1,02','1,1','1,18','1,26','1,34','1,42','1,49','1,56','1,62','1,67','1,71','1,73','1,73','1,7');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-40','50','1,26','1,51','1,65','1,79','1,93','2,07','2,21','2,35','2,49','2,61','2,73','2,84','2,93','2,99','3,03','3,03','2,98');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-40','50','1,89','2,27','2,47','2,68','2,89','3,11','3,32','3,53','3,73','3,92','4,1','4,26','4,39','4,49','4,54','4,54','4,47');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-40','50','2,69','3,25','3,54','3,83','4,13','4,44','4,74','5,04','5,33','5,6','5,85','6,08','6,27','6,41','6,49','6,49','6,38');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-40','50','3,82','4,6','5,01','5,43','5,86','6,29','6,72','7,14','7,55','7,94','8,29','8,61','8,88','9,08','9,19','9,19','9,04');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-40','50','5,39','6,49','7,07','7,67','8,27','8,88','9,48','10,1','10,7','11,2','11,7','12,2','12,5','12,8','13','13','12,8');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-40','50','7,63','9,2','10','10,9','11,7','12,6','13,4','14,3','15,1','15,9','16,6','17,2','17,8','18,2','18,4','18,4','18,1');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-40','55','0,406','0,491','0,535','0,581','0,628','0,675','0,722','0,769','0,815','0,86','0,902','0,94','0,974','1','1,02','1,03','1,03');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-40','55','0,722','0,872','0,952','1,03','1,12','1,2','1,28','1,37','1,45','1,53','1,6','1,67','1,73','1,78','1,82','1,84','1,83');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-40','55','1,26','1,53','1,67','1,81','1,95','2,1','2,25','2,39','2,54','2,67','2,81','2,92','3,03','3,12','3,18','3,21','3,21');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-40','55','1,9','2,29','2,5','2,71','2,93','3,15','3,37','3,59','3,8','4,01','4,21','4,39','4,55','4,68','4,77','4,82','4,81');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-40','55','2,71','3,27','3,57','3,87','4,18','4,5','4,82','5,13','5,44','5,73','6,01','6,27','6,49','6,68','6,81','6,88','6,87');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-40','55','3,84','4,63','5,05','5,49','5,93','6,37','6,82','7,27','7,7','8,12','8,52','8,88','9,2','9,46','9,65','9,75','9,73');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-40','55','5,42','6,54','7,14','7,75','8,37','9','9,63','10,3','10,9','11,5','12','12,5','13','13,4','13,6','13,8','13,7');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-40','55','7,67','9,27','10,1','11','11,9','12,7','13,6','14,5','15,4','16,2','17','17,8','18,4','18,9','19,3','19,5','19,5');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R134a','-40','20','0,215','0,268','0,295','0,324','0,352','0,38','0,407','0,432','0,453','0,469','0,477','0,475','0,456','0,412','0,353','0,376','0,401');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R134a','-40','20','0,383','0,476','0,525','0,575','0,626','0,676','0,724','0,767','0,805','0,833','0,848','0,844','0,81','0,732','0,627','0,669','0,713');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R134a','-40','20','0,67','0,832','0,919','1,01','1,1','1,18','1,27','1,34','1,41','1,46','1,48','1,48','1,42','1,28','1,1','1,17','1,25');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R134a','-40','20','1','1,25','1,38','1,51','1,64','1,77','1,9','2,01','2,11','2,19','2,23','2,21','2,13','1,92','1,65','1,76','1,87');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R134a','-40','20','1,43','1,78','1,97','2,16','2,35','2,53','2,71','2,88','3,02','3,13','3,18','3,16','3,04','2,74','2,35','2,51','2,67');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R134a','-40','20','2,03','2,53','2,79','3,06','3,33','3,59','3,84','4,08','4,28','4,43','4,51','4,48','4,3','3,89','3,33','3,56','3,79');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R134a','-40','20','2,87','3,57','3,94','4,31','4,69','5,07','5,43','5,76','6,04','6,25','6,36','6,33','6,08','5,49','4,7','5,02','5,35');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R134a','-40','20','4,07','5,05','5,58','6,11','6,65','7,18','7,69','8,15','8,55','8,85','9,01','8,96','8,61','7,77','6,66','7,11','7,58');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R134a','-40','25','0,22','0,275','0,304','0,334','0,365','0,396','0,426','0,454','0,48','0,502','0,518','0,526','0,521','0,499','0,45','0,362','0,386');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R134a','-40','25','0,392','0,489','0,541','0,595','0,649','0,704','0,757','0,808','0,854','0,893','0,921','0,935','0,927','0,888','0,799','0,643','0,685');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R134a','-40','25','0,685','0,856','0,947','1,04','1,14','1,23','1,32','1,41','1,49','1,56','1,61','1,64','1,62','1,55','1,4','1,12','1,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R134a','-40','25','1,03','1,28','1,42','1,56','1,7','1,85','1,99','2,12','2,24','2,34','2,42','2,45','2,43','2,33','2,1','1,69','1,8');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R134a','-40','25','1,47','1,83','2,03','2,23','2,43','2,64','2,84','3,03','3,2','3,35','3,45','3,5','3,48','3,33','3','2,41','2,57');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R134a','-40','25','2,08','2,6','2,87','3,16','3,45','3,74','4,02','4,29','4,53','4,74','4,89','4,97','4,92','4,72','4,25','3,41','3,64');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R134a','-40','25','2,94','3,67','4,06','4,46','4,87','5,28','5,68','6,06','6,4','6,69','6,91','7,01','6,95','6,66','6','4,82','5,14');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R134a','-40','25','4,16','5,2','5,75','6,32','6,9','7,48','8,04','8,58','9,07','9,48','9,79','9,93','9,85','9,43','8,49','6,83','7,28');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R134a','-40','30','0,224','0,281','0,312','0,343','0,376','0,409','0,442','0,474','0,504','0,531','0,553','0,569','0,576','0,57','0,544','0,489','0,379');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R134a','-40','30','0,398','0,5','0,554','0,611','0,669','0,727','0,786','0,842','0,896','0,944','0,984','1,01','1,02','1,01','0,967','0,869','0,674');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R134a','-40','30','0,697','0,874','0,97','1,07','1,17','1,27','1,37','1,47','1,57','1,65','1,72','1,77','1,79','1,77','1,69','1,52','1,18');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R134a','-40','30','1,05','1,31','1,45','1,6','1,76','1,91','2,06','2,21','2,35','2,48','2,58','2,66','2,69','2,66','2,54','2,28','1,77');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R134a','-40','30','1,49','1,87','2,08','2,29','2,51','2,73','2,95','3,16','3,36','3,54','3,69','3,8','3,84','3,8','3,63','3,26','2,53');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R134a','-40','30','2,12','2,65','2,94','3,24','3,55','3,86','4,17','4,47','4,76','5,01','5,23','5,38','5,44','5,38','5,14','4,62','3,58');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R134a','-40','30','2,99','3,75','4,16','4,58','5,01','5,45','5,89','6,32','6,72','7,08','7,38','7,59','7,68','7,6','7,26','6,52','5,06');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R134a','-40','30','4,23','5,31','5,89','6,49','7,1','7,73','8,35','8,95','9,52','10','10,5','10,8','10,9','10,8','10,3','9,23','7,17');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R134a','-40','35','0,227','0,285','0,317','0,35','0,385','0,42','0,455','0,49','0,524','0,555','0,583','0,606','0,622','0,628','0,619','0,59','0,529');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R134a','-40','35','0,403','0,507','0,564','0,623','0,684','0,746','0,809','0,871','0,931','0,987','1,04','1,08','1,11','1,12','1,1','1,05','0,94');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R134a','-40','35','0,705','0,888','0,987','1,09','1,2','1,31','1,42','1,52','1,63','1,73','1,82','1,89','1,94','1,95','1,93','1,84','1,65');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R134a','-40','35','1,06','1,33','1,48','1,64','1,8','1,96','2,12','2,29','2,44','2,59','2,72','2,83','2,9','2,93','2,89','2,75','2,47');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R134a','-40','35','1,51','1,9','2,11','2,34','2,57','2,8','3,03','3,27','3,49','3,7','3,89','4,04','4,15','4,19','4,13','3,93','3,53');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R134a','-40','35','2,14','2,69','3','3,31','3,63','3,96','4,3','4,63','4,95','5,24','5,51','5,73','5,88','5,93','5,85','5,57','4,99');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R134a','-40','35','3,02','3,8','4,23','4,67','5,13','5,6','6,07','6,53','6,98','7,4','7,78','8,09','8,3','8,37','8,26','7,87','7,05');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R134a','-40','35','4,28','5,39','5,99','6,62','7,27','7,93','8,6','9,26','9,89','10,5','11','11,5','11,8','11,9','11,7','11,1','9,99');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R134a','-40','40','0,228','0,288','0,321','0,355','0,391','0,428','0,465','0,503','0,54','0,575','0,608','0,638','0,661','0,677','0,681','0,67','0,637');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R134a','-40','40','0,404','0,512','0,57','0,631','0,695','0,761','0,827','0,894','0,96','1,02','1,08','1,13','1,18','1,2','1,21','1,19','1,13');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R134a','-40','40','0,708','0,895','0,998','1,11','1,22','1,33','1,45','1,56','1,68','1,79','1,89','1,98','2,06','2,1','2,12','2,08','1,98');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R134a','-40','40','1,06','1,34','1,5','1,66','1,82','2','2,17','2,35','2,52','2,69','2,84','2,98','3,08','3,16','3,18','3,13','2,97');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R134a','-40','40','1,52','1,92','2,14','2,37','2,61','2,85','3,1','3,35','3,6','3,84','4,06','4,25','4,41','4,51','4,54','4,47','4,25');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R134a','-40','40','2,15','2,72','3,03','3,35','3,69','4,04','4,4','4,75','5,1','5,44','5,75','6,02','6,24','6,39','6,43','6,33','6,02');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R134a','-40','40','3,03','3,84','4,28','4,74','5,21','5,71','6,21','6,71','7,2','7,67','8,11','8,5','8,81','9,02','9,08','8,94','8,49');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R134a','-40','40','4,3','5,44','6,06','6,71','7,39','8,08','8,79','9,5','10,2','10,9','11,5','12','12,5','12,8','12,9','12,7','12');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R134a','-40','45','0,227','0,288','0,322','0,358','0,395','0,433','0,473','0,513','0,552','0,591','0,629','0,663','0,693','0,717','0,732','0,735','0,722');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R134a','-40','45','0,403','0,513','0,573','0,636','0,702','0,77','0,84','0,911','0,982','1,05','1,12','1,18','1,23','1,27','1,3','1,31','1,28');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R134a','-40','45','0,706','0,897','1','1,11','1,23','1,35','1,47','1,59','1,72','1,84','1,96','2,06','2,16','2,23','2,28','2,29','2,25');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R134a','-40','45','1,06','1,35','1,5','1,67','1,84','2,02','2,21','2,39','2,58','2,76','2,93','3,09','3,23','3,34','3,42','3,43','3,37');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R134a','-40','45','1,51','1,92','2,15','2,38','2,63','2,89','3,15','3,42','3,68','3,94','4,19','4,42','4,62','4,78','4,88','4,9','4,81');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R134a','-40','45','2,14','2,72','3,04','3,38','3,73','4,09','4,46','4,84','5,22','5,59','5,94','6,26','6,54','6,77','6,91','6,94','6,82');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R134a','-40','45','3,02','3,85','4,29','4,77','5,26','5,78','6,3','6,84','7,37','7,89','8,38','8,84','9,24','9,56','9,76','9,8','9,62');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R134a','-40','45','4,29','5,45','6,08','6,76','7,46','8,18','8,93','9,68','10,4','11,2','11,9','12,5','13,1','13,5','13,8','13,9','13,6');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R134a','-40','50','0,224','0,287','0,321','0,358','0,396','0,436','0,477','0,519','0,561','0,603','0,644','0,683','0,718','0,749','0,773','0,788','0,789');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R134a','-40','50','0,399','0,51','0,571','0,636','0,704','0,775','0,848','0,922','0,997','1,07','1,14','1,21','1,28','1,33','1,37','1,4','1,4');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R134a','-40','50','0,698','0,892','1','1,11','1,23','1,36','1,48','1,61','1,75','1,88','2','2,12','2,23','2,33','2,41','2,45','2,46');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R134a','-40','50','1,05','1,34','1,5','1,67','1,85','2,03','2,22','2,42','2,62','2,81','3','3,19','3,35','3,5','3,61','3,68','3,68');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R134a','-40','50','1,5','1,91','2,14','2,38','2,64','2,9','3,18','3,46','3,74','4,02','4,29','4,55','4,79','4,99','5,15','5,25','5,26');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R134a','-40','50','2,12','2,71','3,03','3,38','3,74','4,12','4,5','4,9','5,3','5,69','6,08','6,45','6,78','7,08','7,3','7,44','7,46');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R134a','-40','50','2,99','3,82','4,28','4,77','5,28','5,81','6,36','6,92','7,48','8,04','8,59','9,1','9,58','9,99','10,3','10,5','10,5');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R134a','-40','50','4,24','5,42','6,07','6,76','7,48','8,23','9,01','9,8','10,6','11,4','12,2','12,9','13,6','14,2','14,6','14,9','14,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R134a','-40','55','0,22','0,283','0,318','0,355','0,394','0,435','0,477','0,521','0,566','0,61','0,654','0,697','0,737','0,774','0,806','0,83','0,844');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R134a','-40','55','0,392','0,503','0,565','0,631','0,701','0,773','0,849','0,926','1,01','1,08','1,16','1,24','1,31','1,38','1,43','1,48','1,5');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R134a','-40','55','0,685','0,881','0,989','1,1','1,23','1,35','1,49','1,62','1,76','1,9','2,04','2,17','2,29','2,41','2,51','2,58','2,63');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R134a','-40','55','1,03','1,32','1,48','1,66','1,84','2,03','2,23','2,43','2,64','2,85','3,05','3,25','3,44','3,61','3,76','3,87','3,94');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R134a','-40','55','1,47','1,89','2,12','2,37','2,63','2,9','3,18','3,47','3,77','4,07','4,36','4,65','4,92','5,16','5,37','5,53','5,63');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R134a','-40','55','2,08','2,67','3','3,35','3,72','4,11','4,51','4,92','5,34','5,76','6,18','6,58','6,97','7,31','7,61','7,84','7,97');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R134a','-40','55','2,94','3,78','4,24','4,73','5,26','5,8','6,37','6,95','7,54','8,13','8,72','9,29','9,83','10,3','10,7','11,1','11,3');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R134a','-40','55','4,16','5,35','6,01','6,71','7,44','8,22','9,02','9,84','10,7','11,5','12,4','13,2','13,9','14,6','15,2','15,7','15,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-40','20','0,222','0,272','0,299','0,325','0,352','0,377','0,401','0,423','0,44','0,453','0,458','0,452','0,432','0,387','0,3','0,267','0,283');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-40','20','0,395','0,484','0,531','0,578','0,625','0,67','0,713','0,751','0,783','0,805','0,814','0,804','0,767','0,689','0,534','0,474','0,504');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-40','20','0,691','0,848','0,929','1,01','1,09','1,17','1,25','1,31','1,37','1,41','1,42','1,41','1,34','1,21','0,934','0,83','0,882');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-40','20','1,04','1,27','1,39','1,52','1,64','1,76','1,87','1,97','2,06','2,11','2,14','2,11','2,01','1,81','1,4','1,24','1,32');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-40','20','1,48','1,82','1,99','2,17','2,34','2,51','2,67','2,82','2,94','3,02','3,05','3,02','2,88','2,58','2','1,78','1,89');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-40','20','2,1','2,57','2,82','3,07','3,32','3,56','3,79','3,99','4,16','4,28','4,32','4,27','4,08','3,66','2,84','2,52','2,68');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-40','20','2,96','3,63','3,98','4,34','4,69','5,03','5,35','5,63','5,87','6,04','6,11','6,03','5,76','5,16','4','3,56','3,78');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-40','20','4,2','5,15','5,64','6,14','6,64','7,12','7,58','7,98','8,32','8,55','8,65','8,55','8,15','7,32','5,67','5,04','5,35');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-40','25','0,22','0,271','0,299','0,326','0,354','0,382','0,408','0,433','0,455','0,473','0,486','0,49','0,483','0,46','0,412','0,319','0,268');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-40','25','0,391','0,482','0,531','0,58','0,63','0,679','0,726','0,77','0,81','0,842','0,863','0,871','0,859','0,818','0,732','0,566','0,476');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-40','25','0,684','0,844','0,929','1,02','1,1','1,19','1,27','1,35','1,42','1,47','1,51','1,52','1,5','1,43','1,28','0,991','0,834');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-40','25','1,03','1,27','1,39','1,52','1,65','1,78','1,91','2,02','2,13','2,21','2,27','2,29','2,25','2,15','1,92','1,49','1,25');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-40','25','1,46','1,81','1,99','2,18','2,36','2,55','2,72','2,89','3,04','3,16','3,24','3,27','3,22','3,07','2,75','2,12','1,79');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-40','25','2,08','2,56','2,82','3,08','3,35','3,61','3,86','4,09','4,3','4,47','4,59','4,63','4,56','4,34','3,89','3,01','2,53');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-40','25','2,93','3,62','3,98','4,35','4,72','5,09','5,45','5,78','6,07','6,31','6,48','6,53','6,44','6,13','5,49','4,25','3,57');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-40','25','4,15','5,13','5,64','6,16','6,69','7,21','7,72','8,18','8,6','8,94','9,17','9,25','9,12','8,69','7,78','6,02','5,06');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-40','30','0,215','0,268','0,295','0,324','0,353','0,383','0,411','0,439','0,465','0,487','0,506','0,518','0,521','0,513','0,487','0,435','0,336');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-40','30','0,382','0,476','0,525','0,576','0,628','0,68','0,732','0,781','0,826','0,866','0,899','0,92','0,926','0,911','0,866','0,774','0,598');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-40','30','0,669','0,832','0,919','1,01','1,1','1,19','1,28','1,37','1,45','1,52','1,57','1,61','1,62','1,59','1,52','1,35','1,05');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-40','30','1','1,25','1,38','1,51','1,65','1,79','1,92','2,05','2,17','2,27','2,36','2,42','2,43','2,39','2,27','2,03','1,57');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-40','30','1,43','1,78','1,97','2,16','2,36','2,55','2,74','2,93','3,1','3,25','3,37','3,45','3,47','3,42','3,25','2,9','2,24');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-40','30','2,03','2,53','2,79','3,06','3,34','3,61','3,89','4,15','4,39','4,6','4,77','4,89','4,92','4,84','4,6','4,11','3,17');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-40','30','2,87','3,57','3,94','4,32','4,71','5,1','5,49','5,85','6,2','6,5','6,74','6,9','6,95','6,83','6,49','5,8','4,48');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-40','30','4,06','5,05','5,58','6,12','6,68','7,23','7,77','8,29','8,78','9,21','9,55','9,78','9,84','9,68','9,2','8,22','6,35');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-40','35','0,208','0,261','0,289','0,319','0,349','0,38','0,41','0,44','0,469','0,495','0,518','0,536','0,548','0,551','0,541','0,513','0,458');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-40','35','0,37','0,464','0,514','0,567','0,62','0,675','0,729','0,782','0,833','0,88','0,921','0,953','0,974','0,979','0,962','0,912','0,814');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-40','35','0,648','0,812','0,9','0,992','1,09','1,18','1,28','1,37','1,46','1,54','1,61','1,67','1,71','1,71','1,68','1,6','1,42');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-40','35','0,971','1,22','1,35','1,49','1,63','1,77','1,91','2,05','2,19','2,31','2,42','2,5','2,56','2,57','2,52','2,39','2,14');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-40','35','1,39','1,74','1,93','2,13','2,33','2,53','2,73','2,93','3,12','3,3','3,45','3,58','3,65','3,67','3,61','3,42','3,05');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-40','35','1,97','2,46','2,73','3,01','3,3','3,58','3,87','4,16','4,43','4,67','4,89','5,07','5,18','5,2','5,11','4,85','4,32');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-40','35','2,78','3,48','3,86','4,25','4,65','5,06','5,47','5,87','6,25','6,6','6,91','7,15','7,31','7,34','7,21','6,84','6,1');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-40','35','3,93','4,93','5,47','6,02','6,59','7,17','7,75','8,31','8,85','9,35','9,78','10,1','10,4','10,4','10,2','9,69','8,65');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-40','40','0,199','0,251','0,28','0,31','0,341','0,372','0,404','0,436','0,467','0,496','0,523','0,547','0,565','0,577','0,579','0,567','0,537');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-40','40','0,353','0,447','0,498','0,551','0,606','0,662','0,719','0,775','0,83','0,882','0,931','0,972','1','1,03','1,03','1,01','0,956');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-40','40','0,618','0,782','0,871','0,964','1,06','1,16','1,26','1,36','1,45','1,54','1,63','1,7','1,76','1,79','1,8','1,77','1,67');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-40','40','0,927','1,17','1,31','1,45','1,59','1,74','1,89','2,03','2,18','2,32','2,44','2,55','2,64','2,69','2,7','2,65','2,51');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-40','40','1,32','1,68','1,87','2,07','2,27','2,48','2,69','2,91','3,11','3,31','3,49','3,65','3,77','3,84','3,86','3,78','3,58');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-40','40','1,88','2,37','2,64','2,93','3,22','3,52','3,82','4,12','4,41','4,69','4,94','5,16','5,34','5,45','5,47','5,36','5,08');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-40','40','2,65','3,35','3,73','4,13','4,54','4,96','5,39','5,81','6,23','6,62','6,98','7,29','7,54','7,69','7,72','7,57','7,17');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-40','40','3,75','4,75','5,29','5,85','6,44','7,03','7,63','8,23','8,82','9,38','9,89','10,3','10,7','10,9','10,9','10,7','10,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-40','45','0,187','0,239','0,267','0,297','0,329','0,361','0,394','0,427','0,46','0,492','0,522','0,55','0,573','0,592','0,603','0,604','0,592');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-40','45','0,332','0,425','0,475','0,529','0,584','0,641','0,7','0,759','0,817','0,874','0,928','0,977','1,02','1,05','1,07','1,07','1,05');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-40','45','0,581','0,743','0,832','0,925','1,02','1,12','1,22','1,33','1,43','1,53','1,62','1,71','1,78','1,84','1,88','1,88','1,84');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-40','45','0,871','1,11','1,25','1,39','1,53','1,68','1,84','1,99','2,14','2,29','2,44','2,56','2,68','2,76','2,81','2,82','2,76');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-40','45','1,24','1,59','1,78','1,98','2,19','2,4','2,62','2,84','3,06','3,28','3,48','3,66','3,82','3,95','4,02','4,03','3,95');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-40','45','1,76','2,26','2,52','2,81','3,1','3,41','3,72','4,03','4,34','4,64','4,93','5,19','5,42','5,59','5,7','5,71','5,59');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-40','45','2,49','3,18','3,56','3,96','4,38','4,81','5,25','5,69','6,13','6,55','6,96','7,33','7,65','7,89','8,04','8,06','7,89');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-40','45','3,53','4,51','5,05','5,62','6,21','6,81','7,43','8,06','8,68','9,29','9,86','10,4','10,8','11,2','11,4','11,4','11,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-40','50','0,172','0,223','0,251','0,281','0,312','0,345','0,378','0,412','0,447','0,481','0,513','0,545','0,573','0,597','0,616','0,627','0,627');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-40','50','0,306','0,396','0,446','0,499','0,555','0,613','0,672','0,733','0,794','0,854','0,913','0,968','1,02','1,06','1,09','1,11','1,12');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-40','50','0,535','0,694','0,781','0,874','0,971','1,07','1,18','1,28','1,39','1,5','1,6','1,69','1,78','1,86','1,92','1,95','1,95');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-40','50','0,802','1,04','1,17','1,31','1,46','1,61','1,77','1,92','2,08','2,24','2,4','2,54','2,67','2,79','2,87','2,92','2,93');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-40','50','1,15','1,49','1,67','1,87','2,08','2,3','2,52','2,75','2,98','3,2','3,42','3,63','3,82','3,98','4,11','4,18','4,18');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-40','50','1,62','2,11','2,37','2,65','2,95','3,26','3,57','3,89','4,22','4,54','4,85','5,14','5,41','5,64','5,82','5,92','5,93');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-40','50','2,29','2,97','3,35','3,75','4,16','4,6','5,04','5,5','5,95','6,41','6,85','7,26','7,64','7,96','8,21','8,36','8,37');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-40','50','3,25','4,21','4,74','5,31','5,9','6,51','7,14','7,79','8,44','9,08','9,7','10,3','10,8','11,3','11,6','11,8','11,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-40','55','0,154','0,204','0,231','0,261','0,292','0,324','0,358','0,393','0,428','0,463','0,498','0,532','0,564','0,593','0,617','0,636','0,647');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-40','55','0,274','0,362','0,411','0,463','0,518','0,576','0,636','0,698','0,76','0,823','0,886','0,946','1','1,05','1,1','1,13','1,15');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-40','55','0,48','0,634','0,72','0,811','0,907','1,01','1,11','1,22','1,33','1,44','1,55','1,65','1,75','1,84','1,92','1,98','2,01');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-40','55','0,72','0,951','1,08','1,22','1,36','1,51','1,67','1,83','2','2,16','2,32','2,48','2,63','2,77','2,88','2,97','3,02');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-40','55','1,03','1,36','1,54','1,74','1,94','2,16','2,39','2,62','2,85','3,09','3,32','3,55','3,76','3,95','4,12','4,24','4,31');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-40','55','1,46','1,92','2,18','2,46','2,75','3,06','3,38','3,71','4,04','4,37','4,7','5,02','5,33','5,6','5,83','6,01','6,11');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-40','55','2,06','2,72','3,08','3,48','3,89','4,32','4,77','5,23','5,7','6,18','6,64','7,09','7,52','7,9','8,23','8,48','8,63');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-40','55','2,92','3,85','4,37','4,92','5,51','6,12','6,76','7,41','8,08','8,75','9,41','10','10,7','11,2','11,7','12','12,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R407C','-40','20','0,334','0,401','0,436','0,47','0,504','0,536','0,566','0,591','0,612','0,625','0,627','0,616','0,584','0,52','0,401','0,368','0,389');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R407C','-40','20','0,594','0,714','0,775','0,836','0,896','0,953','1,01','1,05','1,09','1,11','1,12','1,09','1,04','0,925','0,713','0,654','0,691');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R407C','-40','20','1,04','1,25','1,36','1,46','1,57','1,67','1,76','1,84','1,9','1,94','1,95','1,92','1,82','1,62','1,25','1,14','1,21');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R407C','-40','20','1,56','1,87','2,03','2,2','2,35','2,5','2,64','2,76','2,85','2,91','2,93','2,87','2,72','2,43','1,87','1,72','1,81');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R407C','-40','20','2,23','2,68','2,91','3,14','3,36','3,57','3,77','3,94','4,08','4,16','4,18','4,1','3,89','3,47','2,67','2,45','2,59');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R407C','-40','20','3,15','3,79','4,12','4,44','4,76','5,06','5,34','5,59','5,78','5,9','5,92','5,81','5,51','4,91','3,79','3,47','3,67');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R407C','-40','20','4,45','5,35','5,81','6,27','6,72','7,15','7,54','7,89','8,16','8,33','8,36','8,21','7,78','6,94','5,35','4,9','5,18');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R407C','-40','20','6,31','7,58','8,24','8,89','9,52','10,1','10,7','11,2','11,6','11,8','11,8','11,6','11','9,83','7,57','6,95','7,34');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R407C','-40','25','0,341','0,412','0,448','0,485','0,521','0,557','0,59','0,621','0,647','0,667','0,679','0,68','0,666','0,629','0,56','0,43','0,374');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R407C','-40','25','0,607','0,732','0,797','0,862','0,927','0,99','1,05','1,1','1,15','1,19','1,21','1,21','1,18','1,12','0,995','0,765','0,664');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R407C','-40','25','1,06','1,28','1,4','1,51','1,62','1,73','1,84','1,93','2,01','2,08','2,11','2,12','2,07','1,96','1,74','1,34','1,16');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R407C','-40','25','1,59','1,92','2,09','2,26','2,43','2,6','2,75','2,9','3,02','3,11','3,17','3,17','3,11','2,94','2,61','2,01','1,74');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R407C','-40','25','2,28','2,75','2,99','3,23','3,48','3,71','3,94','4,14','4,31','4,45','4,53','4,53','4,44','4,2','3,73','2,87','2,49');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R407C','-40','25','3,22','3,89','4,23','4,58','4,93','5,26','5,57','5,86','6,11','6,3','6,42','6,42','6,29','5,94','5,29','4,06','3,53');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R407C','-40','25','4,55','5,49','5,98','6,47','6,95','7,42','7,87','8,28','8,63','8,9','9,06','9,07','8,88','8,39','7,46','5,74','4,98');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R407C','-40','25','6,45','7,78','8,47','9,16','9,85','10,5','11,1','11,7','12,2','12,6','12,8','12,8','12,6','11,9','10,6','8,13','7,06');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R407C','-40','30','0,347','0,42','0,458','0,497','0,536','0,574','0,611','0,646','0,677','0,704','0,724','0,735','0,734','0,716','0,676','0,6','0,46');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R407C','-40','30','0,617','0,747','0,815','0,884','0,953','1,02','1,09','1,15','1,2','1,25','1,29','1,31','1,3','1,27','1,2','1,07','0,818');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R407C','-40','30','1,08','1,31','1,43','1,55','1,67','1,79','1,9','2,01','2,11','2,19','2,25','2,29','2,28','2,23','2,1','1,87','1,43');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R407C','-40','30','1,62','1,96','2,14','2,32','2,5','2,68','2,85','3,01','3,16','3,28','3,38','3,43','3,42','3,34','3,15','2,8','2,15');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R407C','-40','30','2,31','2,8','3,06','3,31','3,57','3,83','4,07','4,31','4,51','4,69','4,82','4,9','4,89','4,78','4,51','4','3,07');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R407C','-40','30','3,28','3,97','4,33','4,7','5,06','5,42','5,77','6,1','6,4','6,65','6,84','6,94','6,93','6,77','6,38','5,66','4,34');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R407C','-40','30','4,63','5,6','6,11','6,63','7,15','7,66','8,15','8,61','9,03','9,38','9,65','9,8','9,79','9,55','9,01','8','6,13');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R407C','-40','30','6,55','7,94','8,66','9,39','10,1','10,8','11,5','12,2','12,8','13,3','13,7','13,9','13,9','13,5','12,8','11,3','8,69');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R407C','-40','35','0,351','0,426','0,466','0,507','0,548','0,588','0,628','0,667','0,703','0,735','0,761','0,781','0,791','0,788','0,767','0,722','0,639');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R407C','-40','35','0,624','0,758','0,829','0,901','0,974','1,05','1,12','1,19','1,25','1,31','1,35','1,39','1,41','1,4','1,36','1,28','1,14');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R407C','-40','35','1,09','1,33','1,45','1,58','1,7','1,83','1,95','2,07','2,19','2,29','2,37','2,43','2,46','2,45','2,39','2,25','1,99');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R407C','-40','35','1,64','1,99','2,18','2,36','2,56','2,75','2,93','3,11','3,28','3,43','3,55','3,64','3,69','3,68','3,58','3,37','2,98');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R407C','-40','35','2,34','2,84','3,11','3,38','3,65','3,92','4,19','4,44','4,68','4,9','5,08','5,21','5,27','5,25','5,12','4,81','4,26');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R407C','-40','35','3,31','4,03','4,4','4,79','5,17','5,56','5,93','6,3','6,64','6,94','7,19','7,37','7,47','7,44','7,25','6,82','6,04');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R407C','-40','35','4,68','5,69','6,21','6,76','7,3','7,85','8,38','8,89','9,37','9,79','10,2','10,4','10,5','10,5','10,2','9,63','8,53');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R407C','-40','35','6,62','8,05','8,8','9,57','10,3','11,1','11,9','12,6','13,3','13,9','14,4','14,7','14,9','14,9','14,5','13,6','12,1');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R407C','-40','40','0,353','0,43','0,471','0,513','0,556','0,599','0,642','0,683','0,723','0,76','0,792','0,819','0,838','0,847','0,842','0,818','0,768');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R407C','-40','40','0,627','0,765','0,838','0,912','0,988','1,06','1,14','1,21','1,29','1,35','1,41','1,46','1,49','1,51','1,5','1,45','1,37');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R407C','-40','40','1,1','1,34','1,47','1,6','1,73','1,86','2','2,13','2,25','2,36','2,47','2,55','2,61','2,63','2,62','2,55','2,39');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R407C','-40','40','1,65','2,01','2,2','2,4','2,59','2,8','2,99','3,19','3,37','3,55','3,7','3,82','3,91','3,95','3,93','3,82','3,59');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R407C','-40','40','2,35','2,87','3,14','3,42','3,71','3,99','4,28','4,56','4,82','5,07','5,28','5,46','5,59','5,65','5,61','5,45','5,12');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R407C','-40','40','3,33','4,06','4,45','4,85','5,25','5,66','6,06','6,45','6,83','7,18','7,48','7,74','7,92','8','7,95','7,73','7,26');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R407C','-40','40','4,7','5,73','6,28','6,84','7,41','7,99','8,56','9,11','9,64','10,1','10,6','10,9','11,2','11,3','11,2','10,9','10,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R407C','-40','40','6,66','8,12','8,9','9,69','10,5','11,3','12,1','12,9','13,7','14,4','15','15,5','15,8','16','15,9','15,5','14,5');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R407C','-40','45','0,352','0,431','0,473','0,517','0,561','0,606','0,651','0,696','0,739','0,78','0,817','0,85','0,877','0,895','0,903','0,895','0,868');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R407C','-40','45','0,626','0,767','0,842','0,919','0,998','1,08','1,16','1,24','1,31','1,39','1,45','1,51','1,56','1,59','1,6','1,59','1,54');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R407C','-40','45','1,1','1,34','1,47','1,61','1,75','1,89','2,03','2,16','2,3','2,43','2,54','2,64','2,73','2,79','2,81','2,79','2,7');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R407C','-40','45','1,64','2,01','2,21','2,41','2,62','2,83','3,04','3,25','3,45','3,64','3,81','3,97','4,09','4,18','4,21','4,18','4,05');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R407C','-40','45','2,35','2,88','3,16','3,45','3,74','4,04','4,34','4,64','4,92','5,2','5,45','5,67','5,85','5,97','6,02','5,97','5,79');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R407C','-40','45','3,33','4,07','4,47','4,88','5,3','5,72','6,15','6,57','6,98','7,36','7,72','8,03','8,28','8,46','8,52','8,46','8,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R407C','-40','45','4,7','5,75','6,31','6,89','7,48','8,08','8,68','9,27','9,85','10,4','10,9','11,3','11,7','11,9','12','11,9','11,6');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R407C','-40','45','6,65','8,15','8,94','9,76','10,6','11,4','12,3','13,1','14','14,7','15,4','16,1','16,6','16,9','17','16,9','16,4');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R407C','-40','50','0,35','0,43','0,473','0,517','0,563','0,609','0,656','0,703','0,749','0,794','0,836','0,874','0,907','0,934','0,952','0,958','0,948');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R407C','-40','50','0,622','0,764','0,841','0,92','1','1,08','1,17','1,25','1,33','1,41','1,49','1,55','1,61','1,66','1,69','1,7','1,69');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R407C','-40','50','1,09','1,34','1,47','1,61','1,75','1,9','2,04','2,19','2,33','2,47','2,6','2,72','2,82','2,91','2,96','2,98','2,95');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R407C','-40','50','1,63','2,01','2,21','2,41','2,63','2,84','3,06','3,28','3,5','3,7','3,9','4,08','4,23','4,36','4,44','4,47','4,42');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R407C','-40','50','2,33','2,87','3,15','3,45','3,75','4,06','4,38','4,69','5','5,29','5,57','5,83','6,05','6,23','6,34','6,38','6,32');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R407C','-40','50','3,3','4,06','4,47','4,89','5,32','5,76','6,2','6,64','7,08','7,5','7,89','8,26','8,57','8,82','8,99','9,04','8,95');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R407C','-40','50','4,66','5,73','6,3','6,9','7,51','8,13','8,75','9,38','9,99','10,6','11,1','11,7','12,1','12,5','12,7','12,8','12,6');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R407C','-40','50','6,61','8,12','8,93','9,77','10,6','11,5','12,4','13,3','14,2','15','15,8','16,5','17,1','17,6','18','18,1','17,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R407C','-40','55','0,345','0,426','0,469','0,514','0,561','0,609','0,658','0,706','0,755','0,803','0,848','0,891','0,93','0,964','0,99','1,01','1,01');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R407C','-40','55','0,613','0,757','0,834','0,914','0,998','1,08','1,17','1,26','1,34','1,43','1,51','1,58','1,65','1,71','1,76','1,79','1,8');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R407C','-40','55','1,07','1,32','1,46','1,6','1,75','1,89','2,05','2,2','2,35','2,5','2,64','2,77','2,89','3','3,08','3,13','3,15');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R407C','-40','55','1,61','1,99','2,19','2,4','2,62','2,84','3,07','3,3','3,52','3,75','3,96','4,16','4,34','4,5','4,62','4,7','4,72');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R407C','-40','55','2,3','2,84','3,13','3,43','3,74','4,06','4,38','4,71','5,03','5,35','5,66','5,94','6,2','6,42','6,6','6,71','6,74');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R407C','-40','55','3,26','4,02','4,43','4,86','5,3','5,75','6,21','6,67','7,13','7,58','8,01','8,42','8,79','9,1','9,35','9,51','9,55');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R407C','-40','55','4,6','5,68','6,26','6,86','7,48','8,12','8,77','9,42','10,1','10,7','11,3','11,9','12,4','12,8','13,2','13,4','13,5');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R407C','-40','55','6,51','8,04','8,86','9,72','10,6','11,5','12,4','13,3','14,3','15,2','16','16,8','17,6','18,2','18,7','19','19,1');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-40','20','0,227','0,278','0,304','0,331','0,357','0,383','0,407','0,429','0,446','0,459','0,464','0,458','0,437','0,392','0,303','0,266','0,282');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-40','20','0,403','0,493','0,541','0,588','0,635','0,681','0,724','0,762','0,794','0,816','0,824','0,814','0,776','0,696','0,539','0,472','0,502');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-40','20','0,705','0,864','0,946','1,03','1,11','1,19','1,27','1,33','1,39','1,43','1,44','1,42','1,36','1,22','0,944','0,827','0,878');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-40','20','1,06','1,3','1,42','1,54','1,67','1,79','1,9','2','2,08','2,14','2,16','2,14','2,04','1,83','1,42','1,24','1,32');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-40','20','1,51','1,85','2,03','2,21','2,38','2,55','2,71','2,86','2,98','3,06','3,09','3,05','2,91','2,61','2,02','1,77','1,88');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-40','20','2,14','2,62','2,87','3,12','3,38','3,62','3,85','4,05','4,22','4,33','4,38','4,32','4,12','3,7','2,86','2,51','2,67');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-40','20','3,02','3,7','4,05','4,41','4,77','5,11','5,43','5,72','5,95','6,12','6,18','6,1','5,82','5,22','4,04','3,54','3,76');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-40','20','4,28','5,24','5,74','6,25','6,75','7,24','7,69','8,1','8,43','8,67','8,76','8,65','8,25','7,4','5,73','5,02','5,33');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-40','25','0,224','0,276','0,304','0,332','0,36','0,388','0,415','0,439','0,462','0,48','0,492','0,496','0,488','0,465','0,416','0,322','0,267');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-40','25','0,398','0,491','0,54','0,59','0,64','0,689','0,737','0,781','0,821','0,852','0,874','0,881','0,868','0,826','0,739','0,572','0,474');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-40','25','0,697','0,86','0,945','1,03','1,12','1,21','1,29','1,37','1,44','1,49','1,53','1,54','1,52','1,45','1,29','1','0,83');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-40','25','1,05','1,29','1,42','1,55','1,68','1,81','1,93','2,05','2,15','2,24','2,29','2,31','2,28','2,17','1,94','1,5','1,25');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-40','25','1,49','1,84','2,03','2,21','2,4','2,59','2,76','2,93','3,08','3,2','3,28','3,3','3,26','3,1','2,77','2,14','1,78');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-40','25','2,12','2,61','2,87','3,13','3,4','3,66','3,91','4,15','4,36','4,53','4,64','4,68','4,61','4,39','3,93','3,04','2,52');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-40','25','2,99','3,68','4,05','4,42','4,8','5,17','5,53','5,86','6,15','6,39','6,56','6,61','6,51','6,2','5,54','4,29','3,56');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-40','25','4,23','5,22','5,74','6,27','6,8','7,32','7,83','8,3','8,72','9,06','9,29','9,36','9,22','8,78','7,85','6,07','5,04');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-40','30','0,219','0,272','0,301','0,33','0,359','0,389','0,417','0,445','0,471','0,494','0,512','0,523','0,527','0,518','0,492','0,439','0,339');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-40','30','0,39','0,484','0,534','0,586','0,638','0,691','0,742','0,792','0,837','0,877','0,91','0,931','0,936','0,921','0,874','0,781','0,603');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-40','30','0,682','0,847','0,935','1,03','1,12','1,21','1,3','1,39','1,47','1,54','1,59','1,63','1,64','1,61','1,53','1,37','1,05');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-40','30','1,02','1,27','1,4','1,54','1,68','1,81','1,95','2,08','2,2','2,3','2,39','2,44','2,46','2,42','2,3','2,05','1,58');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-40','30','1,46','1,82','2','2,2','2,39','2,59','2,78','2,97','3,14','3,29','3,41','3,49','3,51','3,45','3,28','2,93','2,26');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-40','30','2,07','2,57','2,84','3,11','3,39','3,67','3,94','4,2','4,45','4,66','4,83','4,94','4,97','4,89','4,64','4,15','3,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-40','30','2,92','3,63','4,01','4,39','4,79','5,18','5,57','5,94','6,28','6,58','6,82','6,98','7,02','6,9','6,56','5,86','4,52');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-40','30','4,14','5,14','5,68','6,23','6,78','7,34','7,89','8,41','8,9','9,32','9,66','9,89','9,95','9,78','9,29','8,3','6,4');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-40','35','0,212','0,266','0,294','0,324','0,354','0,385','0,416','0,446','0,475','0,501','0,524','0,542','0,554','0,556','0,546','0,518','0,462');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-40','35','0,377','0,472','0,523','0,576','0,63','0,685','0,739','0,793','0,844','0,891','0,932','0,964','0,985','0,989','0,971','0,92','0,821');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-40','35','0,66','0,826','0,915','1,01','1,1','1,2','1,29','1,39','1,48','1,56','1,63','1,69','1,72','1,73','1,7','1,61','1,44');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-40','35','0,99','1,24','1,37','1,51','1,65','1,8','1,94','2,08','2,22','2,34','2,45','2,53','2,58','2,6','2,55','2,42','2,15');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-40','35','1,41','1,77','1,96','2,16','2,36','2,57','2,77','2,97','3,16','3,34','3,49','3,62','3,69','3,71','3,64','3,45','3,08');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-40','35','2','2,51','2,78','3,06','3,35','3,64','3,93','4,21','4,48','4,73','4,95','5,12','5,23','5,25','5,16','4,89','4,36');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-40','35','2,83','3,54','3,92','4,32','4,73','5,14','5,55','5,95','6,33','6,68','6,99','7,23','7,38','7,42','7,28','6,9','6,15');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-40','35','4,01','5,02','5,56','6,12','6,69','7,28','7,86','8,42','8,97','9,46','9,9','10,2','10,5','10,5','10,3','9,78','8,72');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-40','40','0,202','0,256','0,285','0,315','0,346','0,378','0,41','0,442','0,473','0,502','0,529','0,553','0,571','0,582','0,584','0,572','0,542');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-40','40','0,36','0,455','0,506','0,56','0,615','0,671','0,729','0,785','0,841','0,893','0,941','0,983','1,02','1,04','1,04','1,02','0,963');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-40','40','0,63','0,796','0,885','0,979','1,08','1,18','1,27','1,37','1,47','1,56','1,65','1,72','1,78','1,81','1,82','1,78','1,69');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-40','40','0,945','1,19','1,33','1,47','1,61','1,76','1,91','2,06','2,21','2,34','2,47','2,58','2,67','2,72','2,73','2,67','2,53');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-40','40','1,35','1,7','1,9','2,1','2,31','2,52','2,73','2,94','3,15','3,35','3,53','3,69','3,81','3,88','3,89','3,82','3,61');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-40','40','1,91','2,42','2,69','2,97','3,27','3,57','3,87','4,17','4,47','4,74','5','5,22','5,39','5,5','5,52','5,41','5,12');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-40','40','2,7','3,41','3,79','4,2','4,61','5,04','5,46','5,89','6,3','6,7','7,06','7,37','7,61','7,76','7,79','7,63','7,22');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-40','40','3,82','4,83','5,38','5,95','6,53','7,13','7,74','8,34','8,93','9,49','10','10,4','10,8','11','11','10,8','10,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-40','45','0,19','0,243','0,272','0,302','0,333','0,366','0,399','0,432','0,465','0,497','0,528','0,555','0,579','0,598','0,609','0,609','0,597');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-40','45','0,338','0,432','0,483','0,537','0,593','0,65','0,709','0,768','0,827','0,884','0,938','0,987','1,03','1,06','1,08','1,08','1,06');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-40','45','0,592','0,755','0,845','0,939','1,04','1,14','1,24','1,34','1,45','1,55','1,64','1,73','1,8','1,86','1,89','1,9','1,86');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-40','45','0,887','1,13','1,27','1,41','1,56','1,71','1,86','2,02','2,17','2,32','2,46','2,59','2,7','2,79','2,84','2,84','2,78');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-40','45','1,27','1,62','1,81','2,01','2,22','2,44','2,66','2,88','3,1','3,32','3,52','3,7','3,86','3,98','4,06','4,06','3,98');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-40','45','1,8','2,29','2,57','2,85','3,15','3,46','3,77','4,08','4,39','4,7','4,98','5,25','5,47','5,64','5,75','5,76','5,63');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-40','45','2,54','3,24','3,62','4,03','4,45','4,88','5,32','5,76','6,2','6,63','7,04','7,41','7,72','7,97','8,11','8,13','7,95');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-40','45','3,59','4,59','5,13','5,7','6,3','6,91','7,54','8,17','8,79','9,39','9,97','10,5','10,9','11,3','11,5','11,5','11,3');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-40','50','0,175','0,227','0,255','0,285','0,317','0,35','0,383','0,418','0,452','0,486','0,519','0,55','0,578','0,603','0,621','0,632','0,632');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-40','50','0,311','0,403','0,454','0,507','0,563','0,621','0,681','0,742','0,804','0,864','0,923','0,978','1,03','1,07','1,1','1,12','1,12');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-40','50','0,545','0,705','0,794','0,887','0,985','1,09','1,19','1,3','1,41','1,51','1,61','1,71','1,8','1,87','1,93','1,97','1,97');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-40','50','0,817','1,06','1,19','1,33','1,48','1,63','1,79','1,95','2,11','2,27','2,42','2,57','2,7','2,81','2,9','2,95','2,95');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-40','50','1,17','1,51','1,7','1,9','2,11','2,33','2,55','2,78','3,01','3,24','3,46','3,67','3,86','4,02','4,14','4,21','4,21');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-40','50','1,65','2,14','2,41','2,69','2,99','3,3','3,62','3,94','4,27','4,59','4,9','5,2','5,46','5,69','5,87','5,97','5,97');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-40','50','2,33','3,02','3,4','3,8','4,22','4,66','5,11','5,57','6,03','6,48','6,92','7,34','7,71','8,04','8,28','8,43','8,43');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-40','50','3,31','4,28','4,82','5,39','5,98','6,6','7,24','7,89','8,54','9,18','9,8','10,4','10,9','11,4','11,7','11,9','11,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-40','55','0,157','0,207','0,235','0,265','0,296','0,329','0,362','0,397','0,433','0,468','0,503','0,537','0,569','0,598','0,623','0,641','0,652');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-40','55','0,279','0,368','0,418','0,47','0,526','0,584','0,644','0,706','0,769','0,833','0,895','0,955','1,01','1,06','1,11','1,14','1,16');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-40','55','0,489','0,644','0,731','0,823','0,92','1,02','1,13','1,24','1,35','1,46','1,57','1,67','1,77','1,86','1,94','2','2,03');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-40','55','0,733','0,966','1,1','1,23','1,38','1,53','1,69','1,85','2,02','2,19','2,35','2,51','2,66','2,79','2,91','2,99','3,04');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-40','55','1,05','1,38','1,57','1,76','1,97','2,19','2,42','2,65','2,89','3,12','3,36','3,58','3,79','3,99','4,15','4,28','4,35');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-40','55','1,48','1,96','2,22','2,5','2,79','3,1','3,42','3,75','4,09','4,42','4,75','5,07','5,38','5,65','5,88','6,06','6,16');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-40','55','2,09','2,76','3,13','3,53','3,94','4,38','4,83','5,3','5,77','6,24','6,71','7,16','7,59','7,97','8,3','8,55','8,69');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-40','55','2,97','3,91','4,44','5','5,59','6,21','6,85','7,51','8,18','8,85','9,51','10,1','10,8','11,3','11,8','12,1','12,3');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-60','20','0,482','0,572','0,617','0,662','0,705','0,746','0,782','0,813','0,837','0,85','0,849','0,829','0,782','0,694','0,532','0,511','0,538');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-60','20','0,857','1,02','1,1','1,18','1,25','1,33','1,39','1,45','1,49','1,51','1,51','1,47','1,39','1,23','0,946','0,908','0,956');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-60','20','1,5','1,78','1,92','2,06','2,19','2,32','2,43','2,53','2,6','2,64','2,64','2,58','2,43','2,16','1,66','1,59','1,67');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-60','20','2,25','2,67','2,88','3,09','3,29','3,48','3,65','3,8','3,91','3,97','3,96','3,87','3,65','3,24','2,48','2,38','2,51');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-60','20','3,21','3,81','4,11','4,41','4,7','4,97','5,22','5,42','5,58','5,67','5,66','5,53','5,21','4,63','3,55','3,41','3,58');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-60','20','4,55','5,4','5,83','6,25','6,66','7,04','7,39','7,68','7,9','8,03','8,02','7,83','7,39','6,56','5,03','4,83','5,08');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-60','20','6,43','7,63','8,23','8,83','9,4','9,94','10,4','10,8','11,2','11,3','11,3','11,1','10,4','9,25','7,1','6,81','7,17');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-60','20','9,1','10,8','11,7','12,5','13,3','14,1','14,8','15,4','15,8','16,1','16','15,7','14,8','13,1','10,1','9,65','10,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-60','25','0,498','0,592','0,641','0,689','0,736','0,781','0,823','0,86','0,891','0,914','0,926','0,922','0,898','0,845','0,748','0,572','0,52');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-60','25','0,885','1,05','1,14','1,22','1,31','1,39','1,46','1,53','1,58','1,63','1,65','1,64','1,6','1,5','1,33','1,02','0,924');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-60','25','1,55','1,84','1,99','2,14','2,29','2,43','2,56','2,68','2,77','2,84','2,88','2,87','2,79','2,63','2,33','1,78','1,62');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-60','25','2,32','2,76','2,99','3,21','3,43','3,64','3,84','4,01','4,16','4,27','4,32','4,3','4,19','3,94','3,49','2,67','2,43');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-60','25','3,32','3,95','4,27','4,59','4,9','5,2','5,48','5,73','5,94','6,09','6,17','6,15','5,99','5,63','4,98','3,81','3,47');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-60','25','4,7','5,59','6,05','6,5','6,95','7,37','7,77','8,12','8,42','8,63','8,74','8,71','8,48','7,98','7,06','5,4','4,91');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-60','25','6,64','7,9','8,54','9,18','9,81','10,4','11','11,5','11,9','12,2','12,3','12,3','12','11,3','9,97','7,62','6,93');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-60','25','9,4','11,2','12,1','13','13,9','14,7','15,5','16,2','16,8','17,3','17,5','17,4','17','16','14,1','10,8','9,82');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-60','30','0,512','0,611','0,662','0,713','0,763','0,812','0,859','0,902','0,94','0,971','0,993','1','0,996','0,968','0,908','0,802','0,612');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-60','30','0,91','1,09','1,18','1,27','1,36','1,44','1,53','1,6','1,67','1,73','1,77','1,78','1,77','1,72','1,61','1,43','1,09');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-60','30','1,59','1,9','2,06','2,22','2,37','2,53','2,67','2,81','2,93','3,02','3,09','3,12','3,1','3,01','2,82','2,49','1,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-60','30','2,39','2,85','3,09','3,33','3,56','3,79','4,01','4,21','4,39','4,53','4,64','4,68','4,65','4,52','4,24','3,74','2,85');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-60','30','3,41','4,07','4,41','4,75','5,09','5,41','5,73','6,01','6,27','6,48','6,62','6,69','6,64','6,45','6,05','5,34','4,08');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-60','30','4,83','5,77','6,25','6,73','7,21','7,67','8,11','8,52','8,88','9,18','9,38','9,47','9,41','9,14','8,58','7,57','5,78');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-60','30','6,82','8,14','8,82','9,5','10,2','10,8','11,5','12','12,5','13','13,2','13,4','13,3','12,9','12,1','10,7','8,16');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-60','30','9,66','11,5','12,5','13,5','14,4','15,3','16,2','17','17,8','18,4','18,8','18,9','18,8','18,3','17,2','15,1','11,6');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-60','35','0,524','0,627','0,68','0,734','0,787','0,84','0,891','0,94','0,984','1,02','1,05','1,07','1,08','1,07','1,04','0,972','0,856');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-60','35','0,931','1,11','1,21','1,3','1,4','1,49','1,58','1,67','1,75','1,82','1,87','1,91','1,92','1,9','1,85','1,73','1,52');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-60','35','1,63','1,95','2,12','2,28','2,45','2,61','2,77','2,92','3,06','3,18','3,28','3,34','3,36','3,33','3,23','3,02','2,66');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-60','35','2,44','2,92','3,17','3,42','3,67','3,92','4,16','4,38','4,59','4,77','4,91','5,01','5,05','5','4,84','4,53','3,99');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-60','35','3,49','4,18','4,53','4,89','5,25','5,6','5,94','6,26','6,56','6,82','7,02','7,16','7,21','7,14','6,92','6,48','5,71');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-60','35','4,95','5,92','6,42','6,93','7,44','7,94','8,42','8,87','9,29','9,66','9,95','10,1','10,2','10,1','9,8','9,18','8,08');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-60','35','6,98','8,36','9,07','9,78','10,5','11,2','11,9','12,5','13,1','13,6','14','14,3','14,4','14,3','13,8','13','11,4');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-60','35','9,89','11,8','12,8','13,9','14,9','15,9','16,8','17,7','18,6','19,3','19,9','20,3','20,4','20,2','19,6','18,4','16,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-60','40','0,534','0,64','0,696','0,752','0,808','0,865','0,92','0,972','1,02','1,07','1,11','1,14','1,16','1,16','1,15','1,11','1,04');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-60','40','0,949','1,14','1,24','1,34','1,44','1,54','1,63','1,73','1,82','1,9','1,97','2,02','2,05','2,06','2,04','1,97','1,84');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-60','40','1,66','1,99','2,16','2,34','2,52','2,69','2,86','3,03','3,18','3,32','3,44','3,53','3,59','3,61','3,57','3,45','3,22');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-60','40','2,49','2,99','3,25','3,51','3,77','4,03','4,29','4,54','4,77','4,98','5,16','5,3','5,39','5,42','5,35','5,17','4,83');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-60','40','3,56','4,27','4,64','5,01','5,39','5,76','6,13','6,48','6,81','7,11','7,37','7,57','7,7','7,74','7,65','7,39','6,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-60','40','5,04','6,05','6,57','7,1','7,64','8,17','8,68','9,18','9,65','10,1','10,4','10,7','10,9','11','10,8','10,5','9,78');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-60','40','7,12','8,54','9,28','10','10,8','11,5','12,3','13','13,6','14,2','14,7','15,1','15,4','15,5','15,3','14,8','13,8');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-60','40','10,1','12,1','13,1','14,2','15,3','16,3','17,4','18,4','19,3','20,2','20,9','21,5','21,8','21,9','21,7','20,9','19,6');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-60','45','0,542','0,651','0,709','0,767','0,826','0,885','0,944','1','1,05','1,11','1,15','1,19','1,22','1,24','1,24','1,22','1,18');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-60','45','0,963','1,16','1,26','1,36','1,47','1,57','1,68','1,78','1,88','1,97','2,05','2,11','2,17','2,2','2,2','2,17','2,1');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-60','45','1,69','2,03','2,2','2,39','2,57','2,75','2,94','3,11','3,28','3,44','3,58','3,7','3,79','3,85','3,86','3,8','3,67');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-60','45','2,53','3,04','3,31','3,58','3,85','4,13','4,4','4,67','4,92','5,16','5,37','5,55','5,69','5,77','5,78','5,7','5,5');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-60','45','3,61','4,34','4,72','5,11','5,51','5,9','6,29','6,67','7,03','7,37','7,67','7,93','8,13','8,25','8,26','8,15','7,86');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-60','45','5,12','6,15','6,69','7,24','7,8','8,36','8,91','9,45','9,96','10,4','10,9','11,2','11,5','11,7','11,7','11,5','11,1');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-60','45','7,22','8,68','9,45','10,2','11','11,8','12,6','13,3','14,1','14,7','15,3','15,9','16,3','16,5','16,5','16,3','15,7');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-60','45','10,2','12,3','13,4','14,5','15,6','16,7','17,8','18,9','19,9','20,9','21,7','22,5','23','23,4','23,4','23,1','22,3');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R22','-60','50','0,547','0,659','0,718','0,779','0,84','0,902','0,963','1,02','1,08','1,14','1,19','1,24','1,27','1,3','1,32','1,32','1,3');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R22','-60','50','0,973','1,17','1,28','1,38','1,49','1,6','1,71','1,82','1,92','2,02','2,11','2,2','2,26','2,31','2,34','2,34','2,31');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R22','-60','50','1,7','2,05','2,23','2,42','2,61','2,81','3','3,18','3,37','3,54','3,7','3,84','3,96','4,05','4,1','4,1','4,03');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R22','-60','50','2,55','3,08','3,35','3,63','3,92','4,21','4,49','4,78','5,05','5,31','5,55','5,76','5,94','6,08','6,15','6,15','6,05');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R22','-60','50','3,65','4,4','4,79','5,19','5,6','6,01','6,42','6,82','7,22','7,59','7,93','8,24','8,49','8,68','8,79','8,79','8,65');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R22','-60','50','5,17','6,23','6,78','7,35','7,93','8,52','9,1','9,67','10,2','10,7','11,2','11,7','12','12,3','12,4','12,4','12,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R22','-60','50','7,3','8,79','9,58','10,4','11,2','12','12,8','13,6','14,4','15,2','15,9','16,5','17','17,4','17,6','17,6','17,3');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R22','-60','50','10,3','12,5','13,6','14,7','15,9','17','18,2','19,3','20,4','21,5','22,5','23,3','24,1','24,6','24,9','24,9','24,5');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-60','20','0,302','0,371','0,406','0,442','0,478','0,513','0,545','0,575','0,599','0,616','0,623','0,615','0,587','0,527','0,408','0,363','0,385');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-60','20','0,537','0,659','0,722','0,786','0,85','0,912','0,97','1,02','1,06','1,09','1,11','1,09','1,04','0,936','0,726','0,645','0,685');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-60','20','0,94','1,15','1,26','1,38','1,49','1,6','1,7','1,79','1,86','1,92','1,94','1,91','1,83','1,64','1,27','1,13','1,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-60','20','1,41','1,73','1,9','2,06','2,23','2,39','2,55','2,68','2,79','2,87','2,91','2,87','2,74','2,46','1,91','1,69','1,8');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-60','20','2,01','2,47','2,71','2,95','3,19','3,42','3,64','3,83','3,99','4,11','4,15','4,1','3,91','3,51','2,72','2,42','2,57');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-60','20','2,85','3,5','3,84','4,18','4,51','4,84','5,15','5,43','5,66','5,82','5,88','5,81','5,54','4,97','3,86','3,43','3,64');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-60','20','4,03','4,94','5,42','5,9','6,37','6,84','7,27','7,66','7,98','8,21','8,3','8,2','7,83','7,02','5,44','4,84','5,14');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-60','20','5,71','7','7,67','8,35','9,03','9,69','10,3','10,9','11,3','11,6','11,8','11,6','11,1','9,95','7,71','6,85','7,28');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-60','25','0,299','0,369','0,406','0,444','0,482','0,519','0,555','0,589','0,619','0,644','0,66','0,666','0,657','0,625','0,56','0,433','0,364');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-60','25','0,531','0,656','0,722','0,789','0,856','0,923','0,987','1,05','1,1','1,14','1,17','1,18','1,17','1,11','0,995','0,77','0,648');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-60','25','0,929','1,15','1,26','1,38','1,5','1,62','1,73','1,83','1,93','2','2,05','2,07','2,04','1,95','1,74','1,35','1,13');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-60','25','1,39','1,72','1,89','2,07','2,25','2,42','2,59','2,75','2,89','3','3,08','3,11','3,07','2,92','2,61','2,02','1,7');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-60','25','1,99','2,46','2,71','2,96','3,21','3,46','3,7','3,93','4,13','4,29','4,4','4,44','4,38','4,17','3,73','2,89','2,43');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-60','25','2,82','3,48','3,83','4,19','4,55','4,9','5,25','5,56','5,85','6,08','6,24','6,29','6,2','5,91','5,29','4,09','3,44');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-60','25','3,98','4,92','5,41','5,92','6,42','6,92','7,41','7,86','8,26','8,58','8,81','8,88','8,76','8,34','7,47','5,78','4,86');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-60','25','5,64','6,97','7,67','8,38','9,1','9,81','10,5','11,1','11,7','12,2','12,5','12,6','12,4','11,8','10,6','8,18','6,88');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-60','30','0,292','0,364','0,402','0,441','0,481','0,52','0,56','0,597','0,632','0,663','0,687','0,704','0,708','0,697','0,662','0,592','0,457');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-60','30','0,52','0,647','0,714','0,784','0,854','0,925','0,995','1,06','1,12','1,18','1,22','1,25','1,26','1,24','1,18','1,05','0,813');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-60','30','0,91','1,13','1,25','1,37','1,5','1,62','1,74','1,86','1,97','2,06','2,14','2,19','2,2','2,17','2,06','1,84','1,42');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-60','30','1,36','1,7','1,87','2,06','2,24','2,43','2,61','2,79','2,95','3,09','3,21','3,28','3,31','3,25','3,09','2,76','2,13');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-60','30','1,95','2,43','2,68','2,94','3,2','3,47','3,73','3,98','4,21','4,42','4,58','4,69','4,72','4,65','4,42','3,95','3,05');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-60','30','2,76','3,44','3,79','4,16','4,54','4,91','5,28','5,64','5,97','6,26','6,49','6,65','6,69','6,58','6,26','5,59','4,32');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-60','30','3,9','4,85','5,36','5,88','6,41','6,94','7,46','7,96','8,43','8,84','9,17','9,38','9,45','9,29','8,83','7,89','6,09');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-60','30','5,52','6,87','7,59','8,33','9,08','9,83','10,6','11,3','11,9','12,5','13','13,3','13,4','13,2','12,5','11,2','8,63');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-60','35','0,283','0,355','0,393','0,433','0,475','0,516','0,558','0,598','0,637','0,673','0,704','0,729','0,745','0,749','0,735','0,698','0,622');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-60','35','0,503','0,631','0,699','0,771','0,844','0,918','0,991','1,06','1,13','1,2','1,25','1,3','1,32','1,33','1,31','1,24','1,11');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-60','35','0,881','1,1','1,22','1,35','1,48','1,61','1,73','1,86','1,98','2,09','2,19','2,27','2,32','2,33','2,29','2,17','1,94');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-60','35','1,32','1,66','1,84','2,02','2,21','2,41','2,6','2,79','2,97','3,14','3,29','3,4','3,48','3,49','3,43','3,26','2,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-60','35','1,89','2,37','2,62','2,89','3,16','3,44','3,72','3,99','4,25','4,49','4,7','4,86','4,97','4,99','4,9','4,65','4,15');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-60','35','2,67','3,35','3,72','4,09','4,48','4,87','5,27','5,65','6,02','6,36','6,65','6,89','7,04','7,07','6,95','6,59','5,88');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-60','35','3,77','4,73','5,25','5,78','6,33','6,88','7,44','7,98','8,5','8,97','9,39','9,72','9,94','9,99','9,81','9,3','8,3');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-60','35','5,35','6,7','7,43','8,19','8,96','9,75','10,5','11,3','12','12,7','13,3','13,8','14,1','14,1','13,9','13,2','11,8');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-60','40','0,27','0,342','0,381','0,421','0,463','0,506','0,55','0,593','0,635','0,675','0,712','0,744','0,769','0,784','0,787','0,772','0,731');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-60','40','0,48','0,608','0,677','0,749','0,824','0,9','0,977','1,05','1,13','1,2','1,27','1,32','1,37','1,39','1,4','1,37','1,3');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-60','40','0,841','1,06','1,18','1,31','1,44','1,57','1,71','1,84','1,98','2,1','2,21','2,31','2,39','2,44','2,45','2,4','2,27');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-60','40','1,26','1,6','1,78','1,97','2,16','2,36','2,56','2,77','2,96','3,15','3,32','3,47','3,59','3,66','3,67','3,6','3,41');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-60','40','1,8','2,28','2,54','2,81','3,09','3,37','3,66','3,95','4,23','4,5','4,74','4,96','5,12','5,23','5,25','5,14','4,87');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-60','40','2,55','3,23','3,6','3,98','4,38','4,78','5,19','5,6','6','6,37','6,72','7,02','7,26','7,41','7,43','7,29','6,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-60','40','3,6','4,56','5,08','5,62','6,18','6,75','7,33','7,9','8,47','9','9,49','9,92','10,2','10,5','10,5','10,3','9,74');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-60','40','5,1','6,46','7,19','7,96','8,75','9,56','10,4','11,2','12','12,7','13,4','14','14,5','14,8','14,9','14,6','13,8');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-60','45','0,254','0,325','0,363','0,404','0,447','0,491','0,535','0,58','0,625','0,668','0,71','0,747','0,78','0,805','0,82','0,822','0,805');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-60','45','0,451','0,577','0,646','0,719','0,794','0,872','0,952','1,03','1,11','1,19','1,26','1,33','1,39','1,43','1,46','1,46','1,43');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-60','45','0,79','1,01','1,13','1,26','1,39','1,53','1,67','1,81','1,94','2,08','2,21','2,32','2,43','2,5','2,55','2,56','2,5');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-60','45','1,18','1,52','1,7','1,89','2,08','2,29','2,5','2,71','2,92','3,12','3,31','3,49','3,64','3,76','3,83','3,84','3,76');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-60','45','1,69','2,16','2,42','2,69','2,98','3,27','3,57','3,87','4,17','4,46','4,73','4,98','5,2','5,37','5,47','5,48','5,37');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-60','45','2,4','3,07','3,43','3,82','4,22','4,63','5,05','5,48','5,9','6,31','6,7','7,06','7,36','7,6','7,75','7,76','7,6');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-60','45','3,39','4,33','4,85','5,39','5,96','6,54','7,14','7,74','8,33','8,91','9,46','9,96','10,4','10,7','10,9','11','10,7');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-60','45','4,8','6,13','6,87','7,64','8,44','9,27','10,1','11','11,8','12,6','13,4','14,1','14,7','15,2','15,5','15,5','15,2');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R404A','-60','50','0,234','0,303','0,341','0,382','0,425','0,469','0,514','0,561','0,607','0,653','0,698','0,74','0,779','0,812','0,837','0,852','0,853');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R404A','-60','50','0,416','0,539','0,607','0,679','0,755','0,833','0,914','0,997','1,08','1,16','1,24','1,32','1,38','1,44','1,49','1,52','1,52');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R404A','-60','50','0,727','0,943','1,06','1,19','1,32','1,46','1,6','1,74','1,89','2,03','2,17','2,3','2,42','2,53','2,6','2,65','2,65');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R404A','-60','50','1,09','1,41','1,59','1,78','1,98','2,19','2,4','2,62','2,83','3,05','3,26','3,46','3,64','3,79','3,91','3,98','3,98');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R404A','-60','50','1,56','2,02','2,28','2,55','2,83','3,12','3,43','3,74','4,05','4,36','4,65','4,94','5,19','5,41','5,58','5,68','5,69');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R404A','-60','50','2,21','2,86','3,23','3,61','4,01','4,43','4,86','5,3','5,74','6,17','6,59','6,99','7,36','7,67','7,91','8,05','8,06');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R404A','-60','50','3,12','4,04','4,55','5,09','5,66','6,25','6,86','7,48','8,1','8,71','9,31','9,87','10,4','10,8','11,2','11,4','11,4');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R404A','-60','50','4,42','5,73','6,45','7,22','8,02','8,85','9,71','10,6','11,5','12,3','13,2','14','14,7','15,3','15,8','16,1','16,1');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-60','20','0,307','0,376','0,412','0,448','0,484','0,519','0,551','0,58','0,605','0,621','0,628','0,62','0,591','0,53','0,411','0,36','0,382');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-60','20','0,545','0,668','0,732','0,796','0,86','0,922','0,98','1,03','1,07','1,1','1,12','1,1','1,05','0,942','0,73','0,64','0,679');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-60','20','0,955','1,17','1,28','1,39','1,51','1,61','1,72','1,81','1,88','1,93','1,95','1,93','1,84','1,65','1,28','1,12','1,19');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-60','20','1,43','1,75','1,92','2,09','2,26','2,42','2,57','2,71','2,82','2,9','2,93','2,89','2,76','2,47','1,92','1,68','1,78');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-60','20','2,05','2,51','2,75','2,99','3,23','3,46','3,68','3,87','4,03','4,14','4,19','4,13','3,94','3,53','2,74','2,4','2,55');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-60','20','2,9','3,55','3,89','4,23','4,57','4,9','5,21','5,48','5,71','5,87','5,93','5,86','5,58','5,01','3,88','3,4','3,61');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-60','20','4,09','5,01','5,49','5,97','6,45','6,92','7,35','7,74','8,06','8,28','8,37','8,27','7,88','7,07','5,48','4,8','5,1');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-60','20','5,8','7,1','7,78','8,46','9,14','9,8','10,4','11','11,4','11,7','11,9','11,7','11,2','10','7,76','6,8','7,22');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-60','25','0,303','0,374','0,411','0,449','0,487','0,525','0,561','0,595','0,625','0,649','0,666','0,671','0,661','0,629','0,563','0,435','0,361');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-60','25','0,539','0,665','0,731','0,799','0,867','0,933','0,998','1,06','1,11','1,15','1,18','1,19','1,18','1,12','1','0,774','0,642');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-60','25','0,944','1,16','1,28','1,4','1,52','1,63','1,75','1,85','1,94','2,02','2,07','2,09','2,06','1,96','1,75','1,35','1,12');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-60','25','1,42','1,75','1,92','2,1','2,27','2,45','2,62','2,78','2,92','3,03','3,11','3,13','3,09','2,94','2,63','2,03','1,69');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-60','25','2,02','2,49','2,74','3','3,25','3,5','3,74','3,97','4,17','4,33','4,44','4,47','4,41','4,19','3,75','2,9','2,41');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-60','25','2,87','3,53','3,88','4,24','4,6','4,96','5,3','5,62','5,9','6,13','6,29','6,34','6,25','5,94','5,32','4,11','3,41');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-60','25','4,05','4,99','5,48','5,99','6,5','7','7,48','7,93','8,33','8,66','8,88','8,95','8,82','8,39','7,51','5,8','4,82');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-60','25','5,73','7,07','7,77','8,49','9,21','9,92','10,6','11,2','11,8','12,3','12,6','12,7','12,5','11,9','10,6','8,22','6,83');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-60','30','0,297','0,369','0,407','0,446','0,486','0,526','0,565','0,603','0,638','0,668','0,693','0,709','0,713','0,701','0,666','0,595','0,459');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-60','30','0,528','0,656','0,723','0,793','0,864','0,935','1','1,07','1,13','1,19','1,23','1,26','1,27','1,25','1,18','1,06','0,816');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-60','30','0,924','1,15','1,27','1,39','1,51','1,64','1,76','1,88','1,98','2,08','2,16','2,21','2,22','2,18','2,07','1,85','1,43');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-60','30','1,39','1,72','1,9','2,08','2,27','2,45','2,64','2,81','2,98','3,12','3,23','3,31','3,33','3,27','3,11','2,78','2,14');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-60','30','1,98','2,46','2,71','2,97','3,24','3,51','3,77','4,02','4,25','4,45','4,62','4,73','4,75','4,67','4,44','3,97','3,06');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-60','30','2,8','3,48','3,84','4,21','4,59','4,97','5,34','5,69','6,02','6,31','6,54','6,69','6,74','6,62','6,29','5,62','4,34');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-60','30','3,96','4,92','5,43','5,95','6,48','7,01','7,54','8,04','8,5','8,91','9,24','9,45','9,51','9,35','8,88','7,93','6,12');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-60','30','5,61','6,97','7,69','8,43','9,18','9,94','10,7','11,4','12','12,6','13,1','13,4','13,5','13,2','12,6','11,2','8,67');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-60','35','0,287','0,36','0,398','0,439','0,48','0,522','0,563','0,604','0,643','0,678','0,71','0,734','0,75','0,753','0,739','0,701','0,625');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-60','35','0,511','0,639','0,708','0,78','0,853','0,927','1','1,07','1,14','1,21','1,26','1,31','1,33','1,34','1,31','1,25','1,11');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-60','35','0,894','1,12','1,24','1,36','1,49','1,62','1,75','1,88','2','2,11','2,21','2,28','2,33','2,34','2,3','2,18','1,94');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-60','35','1,34','1,68','1,86','2,05','2,24','2,43','2,63','2,82','3','3,17','3,31','3,43','3,5','3,51','3,45','3,27','2,92');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-60','35','1,91','2,4','2,66','2,92','3,2','3,48','3,75','4,03','4,28','4,52','4,73','4,9','5','5,02','4,93','4,67','4,17');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-60','35','2,71','3,4','3,76','4,14','4,53','4,93','5,32','5,7','6,07','6,41','6,7','6,93','7,08','7,11','6,98','6,62','5,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-60','35','3,83','4,79','5,31','5,85','6,4','6,95','7,51','8,05','8,57','9,05','9,46','9,79','10','10','9,86','9,35','8,33');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-60','35','5,43','6,79','7,52','8,28','9,06','9,85','10,6','11,4','12,1','12,8','13,4','13,9','14,2','14,2','14','13,2','11,8');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-60','40','0,274','0,346','0,385','0,426','0,468','0,511','0,555','0,598','0,64','0,68','0,717','0,749','0,773','0,789','0,791','0,775','0,734');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-60','40','0,487','0,616','0,685','0,758','0,833','0,909','0,986','1,06','1,14','1,21','1,27','1,33','1,37','1,4','1,41','1,38','1,3');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-60','40','0,853','1,08','1,2','1,33','1,46','1,59','1,73','1,86','1,99','2,12','2,23','2,33','2,41','2,45','2,46','2,41','2,28');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-60','40','1,28','1,62','1,8','1,99','2,19','2,39','2,59','2,79','2,99','3,17','3,35','3,49','3,61','3,68','3,69','3,62','3,42');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-60','40','1,83','2,31','2,57','2,84','3,12','3,41','3,7','3,99','4,27','4,53','4,78','4,99','5,16','5,26','5,27','5,17','4,89');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-60','40','2,59','3,27','3,64','4,03','4,42','4,83','5,24','5,65','6,05','6,42','6,77','7,07','7,3','7,45','7,47','7,32','6,93');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-60','40','3,65','4,62','5,14','5,68','6,24','6,82','7,4','7,97','8,54','9,07','9,56','9,98','10,3','10,5','10,5','10,3','9,78');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-60','40','5,18','6,54','7,28','8,05','8,85','9,66','10,5','11,3','12,1','12,8','13,5','14,1','14,6','14,9','14,9','14,6','13,9');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-60','45','0,257','0,329','0,368','0,409','0,451','0,495','0,54','0,585','0,63','0,673','0,715','0,752','0,784','0,809','0,824','0,825','0,808');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-60','45','0,458','0,585','0,654','0,727','0,803','0,881','0,96','1,04','1,12','1,2','1,27','1,34','1,39','1,44','1,46','1,47','1,44');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-60','45','0,801','1,02','1,14','1,27','1,4','1,54','1,68','1,82','1,96','2,1','2,22','2,34','2,44','2,52','2,56','2,57','2,51');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-60','45','1,2','1,53','1,72','1,91','2,11','2,31','2,52','2,73','2,94','3,14','3,33','3,51','3,66','3,78','3,85','3,85','3,77');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-60','45','1,72','2,19','2,45','2,73','3,01','3,3','3,6','3,9','4,2','4,49','4,76','5,01','5,23','5,39','5,49','5,5','5,39');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-60','45','2,43','3,11','3,47','3,86','4,26','4,68','5,1','5,53','5,95','6,36','6,75','7,1','7,41','7,64','7,78','7,79','7,63');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-60','45','3,43','4,38','4,9','5,45','6,02','6,61','7,2','7,8','8,4','8,98','9,53','10','10,5','10,8','11','11','10,8');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-60','45','4,86','6,21','6,95','7,72','8,53','9,36','10,2','11,1','11,9','12,7','13,5','14,2','14,8','15,3','15,6','15,6','15,3');
-INSERT INTO "RFKA_CAPACITY" VALUES ('00','K-00','0,7','R507','-60','50','0,237','0,307','0,345','0,386','0,429','0,473','0,519','0,565','0,612','0,658','0,703','0,745','0,783','0,816','0,841','0,856','0,856');
-INSERT INTO "RFKA_CAPACITY" VALUES ('0','K-0','0,9','R507','-60','50','0,421','0,546','0,614','0,687','0,762','0,841','0,923','1,01','1,09','1,17','1,25','1,32','1,39','1,45','1,5','1,52','1,52');
-INSERT INTO "RFKA_CAPACITY" VALUES ('01','K-01','1,2','R507','-60','50','0,737','0,955','1,07','1,2','1,33','1,47','1,61','1,76','1,9','2,05','2,19','2,32','2,44','2,54','2,62','2,66','2,66');
-INSERT INTO "RFKA_CAPACITY" VALUES ('02','K-02','1,5','R507','-60','50','1,11','1,43','1,61','1,8','2','2,21','2,42','2,64','2,86','3,07','3,28','3,48','3,66','3,81','3,92','3,99','3,99');
-INSERT INTO "RFKA_CAPACITY" VALUES ('03','K-03','1,8','R507','-60','50','1,58','2,05','2,3','2,57','2,86','3,16','3,46','3,77','4,08','4,39','4,69','4,97','5,22','5,44','5,61','5,7','5,71');
-INSERT INTO "RFKA_CAPACITY" VALUES ('04','K-04','2,1','R507','-60','50','2,24','2,9','3,26','3,65','4,05','4,47','4,9','5,34','5,78','6,22','6,64','7,04','7,4','7,71','7,94','8,08','8,08');
-INSERT INTO "RFKA_CAPACITY" VALUES ('05','K-05','2,5','R507','-60','50','3,16','4,09','4,61','5,15','5,72','6,31','6,92','7,54','8,16','8,78','9,37','9,93','10,4','10,9','11,2','11,4','11,4');
-INSERT INTO "RFKA_CAPACITY" VALUES ('06','K-06','3','R507','-60','50','4,48','5,8','6,52','7,29','8,1','8,94','9,8','10,7','11,6','12,4','13,3','14,1','14,8','15,4','15,9','16,2','16,2');
+INSERT INTO "RFKA_CAPACITY" VALUES
+('Size','Orifice code','Orifice diameter (mm)','Refrigerant','Range','Tcond','-60','-50','-45','-40','-35','-30','-25','-20','-15','-10','-5','0','5','10','15','20','25'),
+('00','K-00','0,7','R22','-40','20','0,356','0,422','0,456','0,489','0,521','0,55','0,578','0,6','0,618','0,627','0,627','0,612','0,577','0,512','0,393','0,377','0,397'),
+('0','K-0','0,9','R22','-40','20','0,633','0,751','0,81','0,869','0,925','0,979','1,03','1,07','1,1','1,12','1,11','1,09','1,03','0,911','0,699','0,671','0,706'),
+('01','K-01','1,2','R22','-40','20','1,11','1,31','1,42','1,52','1,62','1,71','1,8','1,87','1,92','1,95','1,95','1,9','1,8','1,59','1,22','1,17','1,23'),
+('02','K-02','1,5','R22','-40','20','1,66','1,97','2,13','2,28','2,43','2,57','2,7','2,8','2,88','2,93','2,93','2,86','2,69','2,39','1,83','1,76','1,85'),
+('03','K-03','1,8','R22','-40','20','2,37','2,81','3,04','3,26','3,47','3,67','3,85','4','4,12','4,18','4,18','4,08','3,85','3,42','2,62','2,51','2,65'),
+('04','K-04','2,1','R22','-40','20','3,36','3,99','4,3','4,62','4,92','5,2','5,45','5,67','5,83','5,93','5,92','5,78','5,45','4,84','3,71','3,56','3,75'),
+('05','K-05','2,5','R22','-40','20','4,74','5,63','6,08','6,52','6,94','7,34','7,7','8,01','8,24','8,37','8,36','8,16','7,7','6,83','5,24','5,03','5,29'),
+('06','K-06','3','R22','-40','20','6,72','7,98','8,61','9,23','9,83','10,4','10,9','11,3','11,7','11,9','11,8','11,6','10,9','9,68','7,42','7,13','7,5'),
+('00','K-00','0,7','R22','-40','30','0,378','0,451','0,488','0,526','0,563','0,6','0,634','0,666','0,694','0,717','0,733','0,741','0,736','0,714','0,67','0,592','0,452'),
+('0','K-0','0,9','R22','-40','30','0,672','0,802','0,868','0,935','1','1,07','1,13','1,18','1,23','1,28','1,3','1,32','1,31','1,27','1,19','1,05','0,803'),
+('01','K-01','1,2','R22','-40','30','1,18','1,4','1,52','1,64','1,75','1,87','1,97','2,07','2,16','2,23','2,28','2,3','2,29','2,22','2,09','1,84','1,41'),
+('02','K-02','1,5','R22','-40','30','1,76','2,1','2,28','2,46','2,63','2,8','2,96','3,11','3,24','3,35','3,42','3,46','3,43','3,33','3,13','2,76','2,11'),
+('03','K-03','1,8','R22','-40','30','2,52','3,01','3,26','3,51','3,76','4','4,23','4,44','4,63','4,78','4,89','4,94','4,9','4,76','4,47','3,95','3,01'),
+('04','K-04','2,1','R22','-40','30','3,57','4,26','4,61','4,97','5,32','5,66','5,99','6,29','6,56','6,77','6,93','6,99','6,95','6,75','6,33','5,59','4,27'),
+('05','K-05','2,5','R22','-40','30','5,04','6,01','6,51','7,01','7,51','8','8,46','8,88','9,26','9,56','9,78','9,87','9,81','9,52','8,94','7,89','6,02'),
+('06','K-06','3','R22','-40','30','7,14','8,52','9,23','9,94','10,6','11,3','12','12,6','13,1','13,5','13,9','14','13,9','13,5','12,7','11,2','8,53'),
+('00','K-00','0,7','R22','-40','40','0,394','0,473','0,514','0,555','0,597','0,638','0,679','0,718','0,755','0,788','0,816','0,839','0,853','0,857','0,847','0,818','0,764'),
+('0','K-0','0,9','R22','-40','40','0,701','0,84','0,913','0,987','1,06','1,13','1,21','1,28','1,34','1,4','1,45','1,49','1,52','1,52','1,51','1,45','1,36'),
+('01','K-01','1,2','R22','-40','40','1,23','1,47','1,6','1,73','1,86','1,99','2,11','2,23','2,35','2,45','2,54','2,61','2,65','2,67','2,63','2,55','2,38'),
+('02','K-02','1,5','R22','-40','40','1,84','2,21','2,4','2,59','2,79','2,98','3,17','3,35','3,52','3,68','3,81','3,91','3,98','4','3,95','3,82','3,57'),
+('03','K-03','1,8','R22','-40','40','2,63','3,15','3,42','3,7','3,98','4,26','4,53','4,79','5,03','5,25','5,44','5,59','5,69','5,71','5,65','5,46','5,1'),
+('04','K-04','2,1','R22','-40','40','3,72','4,46','4,85','5,24','5,64','6,03','6,41','6,78','7,13','7,44','7,71','7,92','8,06','8,09','8','7,73','7,22'),
+('05','K-05','2,5','R22','-40','40','5,25','6,3','6,85','7,4','7,96','8,51','9,05','9,57','10,1','10,5','10,9','11,2','11,4','11,4','11,3','10,9','10,2'),
+('06','K-06','3','R22','-40','40','7,44','8,93','9,7','10,5','11,3','12,1','12,8','13,6','14,3','14,9','15,4','15,8','16,1','16,2','16','15,5','14,4'),
+('00','K-00','0,7','R22','-40','50','0,404','0,487','0,53','0,575','0,62','0,666','0,711','0,756','0,799','0,84','0,878','0,912','0,94','0,961','0,973','0,973','0,958'),
+('0','K-0','0,9','R22','-40','50','0,718','0,865','0,943','1,02','1,1','1,18','1,26','1,34','1,42','1,49','1,56','1,62','1,67','1,71','1,73','1,73','1,7'),
+('01','K-01','1,2','R22','-40','50','1,26','1,51','1,65','1,79','1,93','2,07','2,21','2,35','2,49','2,61','2,73','2,84','2,93','2,99','3,03','3,03','2,98'),
+('02','K-02','1,5','R22','-40','50','1,89','2,27','2,47','2,68','2,89','3,11','3,32','3,53','3,73','3,92','4,1','4,26','4,39','4,49','4,54','4,54','4,47'),
+('03','K-03','1,8','R22','-40','50','2,69','3,25','3,54','3,83','4,13','4,44','4,74','5,04','5,33','5,6','5,85','6,08','6,27','6,41','6,49','6,49','6,38'),
+('04','K-04','2,1','R22','-40','50','3,82','4,6','5,01','5,43','5,86','6,29','6,72','7,14','7,55','7,94','8,29','8,61','8,88','9,08','9,19','9,19','9,04'),
+('05','K-05','2,5','R22','-40','50','5,39','6,49','7,07','7,67','8,27','8,88','9,48','10,1','10,7','11,2','11,7','12,2','12,5','12,8','13','13','12,8'),
+('06','K-06','3','R22','-40','50','7,63','9,2','10','10,9','11,7','12,6','13,4','14,3','15,1','15,9','16,6','17,2','17,8','18,2','18,4','18,4','18,1'),
+('00','K-00','0,7','R22','-40','55','0,406','0,491','0,535','0,581','0,628','0,675','0,722','0,769','0,815','0,86','0,902','0,94','0,974','1','1,02','1,03','1,03'),
+('0','K-0','0,9','R22','-40','55','0,722','0,872','0,952','1,03','1,12','1,2','1,28','1,37','1,45','1,53','1,6','1,67','1,73','1,78','1,82','1,84','1,83'),
+('01','K-01','1,2','R22','-40','55','1,26','1,53','1,67','1,81','1,95','2,1','2,25','2,39','2,54','2,67','2,81','2,92','3,03','3,12','3,18','3,21','3,21'),
+('02','K-02','1,5','R22','-40','55','1,9','2,29','2,5','2,71','2,93','3,15','3,37','3,59','3,8','4,01','4,21','4,39','4,55','4,68','4,77','4,82','4,81'),
+('03','K-03','1,8','R22','-40','55','2,71','3,27','3,57','3,87','4,18','4,5','4,82','5,13','5,44','5,73','6,01','6,27','6,49','6,68','6,81','6,88','6,87'),
+('04','K-04','2,1','R22','-40','55','3,84','4,63','5,05','5,49','5,93','6,37','6,82','7,27','7,7','8,12','8,52','8,88','9,2','9,46','9,65','9,75','9,73'),
+('05','K-05','2,5','R22','-40','55','5,42','6,54','7,14','7,75','8,37','9','9,63','10,3','10,9','11,5','12','12,5','13','13,4','13,6','13,8','13,7'),
+('06','K-06','3','R22','-40','55','7,67','9,27','10,1','11','11,9','12,7','13,6','14,5','15,4','16,2','17','17,8','18,4','18,9','19,3','19,5','19,5'),
+('00','K-00','0,7','R134a','-40','20','0,215','0,268','0,295','0,324','0,352','0,38','0,407','0,432','0,453','0,469','0,477','0,475','0,456','0,412','0,353','0,376','0,401'),
+('0','K-0','0,9','R134a','-40','20','0,383','0,476','0,525','0,575','0,626','0,676','0,724','0,767','0,805','0,833','0,848','0,844','0,81','0,732','0,627','0,669','0,713'),
+('01','K-01','1,2','R134a','-40','20','0,67','0,832','0,919','1,01','1,1','1,18','1,27','1,34','1,41','1,46','1,48','1,48','1,42','1,28','1,1','1,17','1,25'),
+('02','K-02','1,5','R134a','-40','20','1','1,25','1,38','1,51','1,64','1,77','1,9','2,01','2,11','2,19','2,23','2,21','2,13','1,92','1,65','1,76','1,87'),
+('03','K-03','1,8','R134a','-40','20','1,43','1,78','1,97','2,16','2,35','2,53','2,71','2,88','3,02','3,13','3,18','3,16','3,04','2,74','2,35','2,51','2,67'),
+('04','K-04','2,1','R134a','-40','20','2,03','2,53','2,79','3,06','3,33','3,59','3,84','4,08','4,28','4,43','4,51','4,48','4,3','3,89','3,33','3,56','3,79'),
+('05','K-05','2,5','R134a','-40','20','2,87','3,57','3,94','4,31','4,69','5,07','5,43','5,76','6,04','6,25','6,36','6,33','6,08','5,49','4,7','5,02','5,35'),
+('06','K-06','3','R134a','-40','20','4,07','5,05','5,58','6,11','6,65','7,18','7,69','8,15','8,55','8,85','9,01','8,96','8,61','7,77','6,66','7,11','7,58'),
+('00','K-00','0,7','R134a','-40','30','0,224','0,281','0,312','0,343','0,376','0,409','0,442','0,474','0,504','0,531','0,553','0,569','0,576','0,57','0,544','0,489','0,379'),
+('0','K-0','0,9','R134a','-40','30','0,398','0,5','0,554','0,611','0,669','0,727','0,786','0,842','0,896','0,944','0,984','1,01','1,02','1,01','0,967','0,869','0,674'),
+('01','K-01','1,2','R134a','-40','30','0,697','0,874','0,97','1,07','1,17','1,27','1,37','1,47','1,57','1,65','1,72','1,77','1,79','1,77','1,69','1,52','1,18'),
+('02','K-02','1,5','R134a','-40','30','1,05','1,31','1,45','1,6','1,76','1,91','2,06','2,21','2,35','2,48','2,58','2,66','2,69','2,66','2,54','2,28','1,77'),
+('03','K-03','1,8','R134a','-40','30','1,49','1,87','2,08','2,29','2,51','2,73','2,95','3,16','3,36','3,54','3,69','3,8','3,84','3,8','3,63','3,26','2,53'),
+('04','K-04','2,1','R134a','-40','30','2,12','2,65','2,94','3,24','3,55','3,86','4,17','4,47','4,76','5,01','5,23','5,38','5,44','5,38','5,14','4,62','3,58'),
+('05','K-05','2,5','R134a','-40','30','2,99','3,75','4,16','4,58','5,01','5,45','5,89','6,32','6,72','7,08','7,38','7,59','7,68','7,6','7,26','6,52','5,06'),
+('06','K-06','3','R134a','-40','30','4,23','5,31','5,89','6,49','7,1','7,73','8,35','8,95','9,52','10','10,5','10,8','10,9','10,8','10,3','9,23','7,17'),
+('00','K-00','0,7','R134a','-40','40','0,228','0,288','0,321','0,355','0,391','0,428','0,465','0,503','0,54','0,575','0,608','0,638','0,661','0,677','0,681','0,67','0,637'),
+('0','K-0','0,9','R134a','-40','40','0,404','0,512','0,57','0,631','0,695','0,761','0,827','0,894','0,96','1,02','1,08','1,13','1,18','1,2','1,21','1,19','1,13'),
+('01','K-01','1,2','R134a','-40','40','0,708','0,895','0,998','1,11','1,22','1,33','1,45','1,56','1,68','1,79','1,89','1,98','2,06','2,1','2,12','2,08','1,98'),
+('02','K-02','1,5','R134a','-40','40','1,06','1,34','1,5','1,66','1,82','2','2,17','2,35','2,52','2,69','2,84','2,98','3,08','3,16','3,18','3,13','2,97'),
+('03','K-03','1,8','R134a','-40','40','1,52','1,92','2,14','2,37','2,61','2,85','3,1','3,35','3,6','3,84','4,06','4,25','4,41','4,51','4,54','4,47','4,25'),
+('04','K-04','2,1','R134a','-40','40','2,15','2,72','3,03','3,35','3,69','4,04','4,4','4,75','5,1','5,44','5,75','6,02','6,24','6,39','6,43','6,33','6,02'),
+('05','K-05','2,5','R134a','-40','40','3,03','3,84','4,28','4,74','5,21','5,71','6,21','6,71','7,2','7,67','8,11','8,5','8,81','9,02','9,08','8,94','8,49'),
+('06','K-06','3','R134a','-40','40','4,3','5,44','6,06','6,71','7,39','8,08','8,79','9,5','10,2','10,9','11,5','12','12,5','12,8','12,9','12,7','12'),
+('00','K-00','0,7','R134a','-40','50','0,224','0,287','0,321','0,358','0,396','0,436','0,477','0,519','0,561','0,603','0,644','0,683','0,718','0,749','0,773','0,788','0,789'),
+('0','K-0','0,9','R134a','-40','50','0,399','0,51','0,571','0,636','0,704','0,775','0,848','0,922','0,997','1,07','1,14','1,21','1,28','1,33','1,37','1,4','1,4'),
+('01','K-01','1,2','R134a','-40','50','0,698','0,892','1','1,11','1,23','1,36','1,48','1,61','1,75','1,88','2','2,12','2,23','2,33','2,41','2,45','2,46'),
+('02','K-02','1,5','R134a','-40','50','1,05','1,34','1,5','1,67','1,85','2,03','2,22','2,42','2,62','2,81','3','3,19','3,35','3,5','3,61','3,68','3,68'),
+('03','K-03','1,8','R134a','-40','50','1,5','1,91','2,14','2,38','2,64','2,9','3,18','3,46','3,74','4,02','4,29','4,55','4,79','4,99','5,15','5,25','5,26'),
+('04','K-04','2,1','R134a','-40','50','2,12','2,71','3,03','3,38','3,74','4,12','4,5','4,9','5,3','5,69','6,08','6,45','6,78','7,08','7,3','7,44','7,46'),
+('05','K-05','2,5','R134a','-40','50','2,99','3,82','4,28','4,77','5,28','5,81','6,36','6,92','7,48','8,04','8,59','9,1','9,58','9,99','10,3','10,5','10,5'),
+('06','K-06','3','R134a','-40','50','4,24','5,42','6,07','6,76','7,48','8,23','9,01','9,8','10,6','11,4','12,2','12,9','13,6','14,2','14,6','14,9','14,9'),
+('00','K-00','0,7','R134a','-40','55','0,22','0,283','0,318','0,355','0,394','0,435','0,477','0,521','0,566','0,61','0,654','0,697','0,737','0,774','0,806','0,83','0,844'),
+('0','K-0','0,9','R134a','-40','55','0,392','0,503','0,565','0,631','0,701','0,773','0,849','0,926','1,01','1,08','1,16','1,24','1,31','1,38','1,43','1,48','1,5'),
+('01','K-01','1,2','R134a','-40','55','0,685','0,881','0,989','1,1','1,23','1,35','1,49','1,62','1,76','1,9','2,04','2,17','2,29','2,41','2,51','2,58','2,63'),
+('02','K-02','1,5','R134a','-40','55','1,03','1,32','1,48','1,66','1,84','2,03','2,23','2,43','2,64','2,85','3,05','3,25','3,44','3,61','3,76','3,87','3,94'),
+('03','K-03','1,8','R134a','-40','55','1,47','1,89','2,12','2,37','2,63','2,9','3,18','3,47','3,77','4,07','4,36','4,65','4,92','5,16','5,37','5,53','5,63'),
+('04','K-04','2,1','R134a','-40','55','2,08','2,67','3','3,35','3,72','4,11','4,51','4,92','5,34','5,76','6,18','6,58','6,97','7,31','7,61','7,84','7,97'),
+('05','K-05','2,5','R134a','-40','55','2,94','3,78','4,24','4,73','5,26','5,8','6,37','6,95','7,54','8,13','8,72','9,29','9,83','10,3','10,7','11,1','11,3'),
+('06','K-06','3','R134a','-40','55','4,16','5,35','6,01','6,71','7,44','8,22','9,02','9,84','10,7','11,5','12,4','13,2','13,9','14,6','15,2','15,7','15,9'),
+('00','K-00','0,7','R404A','-40','20','0,222','0,272','0,299','0,325','0,352','0,377','0,401','0,423','0,44','0,453','0,458','0,452','0,432','0,387','0,3','0,267','0,283'),
+('0','K-0','0,9','R404A','-40','20','0,395','0,484','0,531','0,578','0,625','0,67','0,713','0,751','0,783','0,805','0,814','0,804','0,767','0,689','0,534','0,474','0,504'),
+('01','K-01','1,2','R404A','-40','20','0,691','0,848','0,929','1,01','1,09','1,17','1,25','1,31','1,37','1,41','1,42','1,41','1,34','1,21','0,934','0,83','0,882'),
+('02','K-02','1,5','R404A','-40','20','1,04','1,27','1,39','1,52','1,64','1,76','1,87','1,97','2,06','2,11','2,14','2,11','2,01','1,81','1,4','1,24','1,32'),
+('03','K-03','1,8','R404A','-40','20','1,48','1,82','1,99','2,17','2,34','2,51','2,67','2,82','2,94','3,02','3,05','3,02','2,88','2,58','2','1,78','1,89'),
+('04','K-04','2,1','R404A','-40','20','2,1','2,57','2,82','3,07','3,32','3,56','3,79','3,99','4,16','4,28','4,32','4,27','4,08','3,66','2,84','2,52','2,68'),
+('05','K-05','2,5','R404A','-40','20','2,96','3,63','3,98','4,34','4,69','5,03','5,35','5,63','5,87','6,04','6,11','6,03','5,76','5,16','4','3,56','3,78'),
+('06','K-06','3','R404A','-40','20','4,2','5,15','5,64','6,14','6,64','7,12','7,58','7,98','8,32','8,55','8,65','8,55','8,15','7,32','5,67','5,04','5,35'),
+('00','K-00','0,7','R404A','-40','30','0,215','0,268','0,295','0,324','0,353','0,383','0,411','0,439','0,465','0,487','0,506','0,518','0,521','0,513','0,487','0,435','0,336'),
+('0','K-0','0,9','R404A','-40','30','0,382','0,476','0,525','0,576','0,628','0,68','0,732','0,781','0,826','0,866','0,899','0,92','0,926','0,911','0,866','0,774','0,598'),
+('01','K-01','1,2','R404A','-40','30','0,669','0,832','0,919','1,01','1,1','1,19','1,28','1,37','1,45','1,52','1,57','1,61','1,62','1,59','1,52','1,35','1,05'),
+('02','K-02','1,5','R404A','-40','30','1','1,25','1,38','1,51','1,65','1,79','1,92','2,05','2,17','2,27','2,36','2,42','2,43','2,39','2,27','2,03','1,57'),
+('03','K-03','1,8','R404A','-40','30','1,43','1,78','1,97','2,16','2,36','2,55','2,74','2,93','3,1','3,25','3,37','3,45','3,47','3,42','3,25','2,9','2,24'),
+('04','K-04','2,1','R404A','-40','30','2,03','2,53','2,79','3,06','3,34','3,61','3,89','4,15','4,39','4,6','4,77','4,89','4,92','4,84','4,6','4,11','3,17'),
+('05','K-05','2,5','R404A','-40','30','2,87','3,57','3,94','4,32','4,71','5,1','5,49','5,85','6,2','6,5','6,74','6,9','6,95','6,83','6,49','5,8','4,48'),
+('06','K-06','3','R404A','-40','30','4,06','5,05','5,58','6,12','6,68','7,23','7,77','8,29','8,78','9,21','9,55','9,78','9,84','9,68','9,2','8,22','6,35'),
+('00','K-00','0,7','R404A','-40','40','0,199','0,251','0,28','0,31','0,341','0,372','0,404','0,436','0,467','0,496','0,523','0,547','0,565','0,577','0,579','0,567','0,537'),
+('0','K-0','0,9','R404A','-40','40','0,353','0,447','0,498','0,551','0,606','0,662','0,719','0,775','0,83','0,882','0,931','0,972','1','1,03','1,03','1,01','0,956'),
+('01','K-01','1,2','R404A','-40','40','0,618','0,782','0,871','0,964','1,06','1,16','1,26','1,36','1,45','1,54','1,63','1,7','1,76','1,79','1,8','1,77','1,67'),
+('02','K-02','1,5','R404A','-40','40','0,927','1,17','1,31','1,45','1,59','1,74','1,89','2,03','2,18','2,32','2,44','2,55','2,64','2,69','2,7','2,65','2,51'),
+('03','K-03','1,8','R404A','-40','40','1,32','1,68','1,87','2,07','2,27','2,48','2,69','2,91','3,11','3,31','3,49','3,65','3,77','3,84','3,86','3,78','3,58'),
+('04','K-04','2,1','R404A','-40','40','1,88','2,37','2,64','2,93','3,22','3,52','3,82','4,12','4,41','4,69','4,94','5,16','5,34','5,45','5,47','5,36','5,08'),
+('05','K-05','2,5','R404A','-40','40','2,65','3,35','3,73','4,13','4,54','4,96','5,39','5,81','6,23','6,62','6,98','7,29','7,54','7,69','7,72','7,57','7,17'),
+('06','K-06','3','R404A','-40','40','3,75','4,75','5,29','5,85','6,44','7,03','7,63','8,23','8,82','9,38','9,89','10,3','10,7','10,9','10,9','10,7','10,2'),
+('00','K-00','0,7','R404A','-40','50','0,172','0,223','0,251','0,281','0,312','0,345','0,378','0,412','0,447','0,481','0,513','0,545','0,573','0,597','0,616','0,627','0,627'),
+('0','K-0','0,9','R404A','-40','50','0,306','0,396','0,446','0,499','0,555','0,613','0,672','0,733','0,794','0,854','0,913','0,968','1,02','1,06','1,09','1,11','1,12'),
+('01','K-01','1,2','R404A','-40','50','0,535','0,694','0,781','0,874','0,971','1,07','1,18','1,28','1,39','1,5','1,6','1,69','1,78','1,86','1,92','1,95','1,95'),
+('02','K-02','1,5','R404A','-40','50','0,802','1,04','1,17','1,31','1,46','1,61','1,77','1,92','2,08','2,24','2,4','2,54','2,67','2,79','2,87','2,92','2,93'),
+('03','K-03','1,8','R404A','-40','50','1,15','1,49','1,67','1,87','2,08','2,3','2,52','2,75','2,98','3,2','3,42','3,63','3,82','3,98','4,11','4,18','4,18'),
+('04','K-04','2,1','R404A','-40','50','1,62','2,11','2,37','2,65','2,95','3,26','3,57','3,89','4,22','4,54','4,85','5,14','5,41','5,64','5,82','5,92','5,93'),
+('05','K-05','2,5','R404A','-40','50','2,29','2,97','3,35','3,75','4,16','4,6','5,04','5,5','5,95','6,41','6,85','7,26','7,64','7,96','8,21','8,36','8,37'),
+('06','K-06','3','R404A','-40','50','3,25','4,21','4,74','5,31','5,9','6,51','7,14','7,79','8,44','9,08','9,7','10,3','10,8','11,3','11,6','11,8','11,9'),
+('00','K-00','0,7','R404A','-40','55','0,154','0,204','0,231','0,261','0,292','0,324','0,358','0,393','0,428','0,463','0,498','0,532','0,564','0,593','0,617','0,636','0,647'),
+('0','K-0','0,9','R404A','-40','55','0,274','0,362','0,411','0,463','0,518','0,576','0,636','0,698','0,76','0,823','0,886','0,946','1','1,05','1,1','1,13','1,15'),
+('01','K-01','1,2','R404A','-40','55','0,48','0,634','0,72','0,811','0,907','1,01','1,11','1,22','1,33','1,44','1,55','1,65','1,75','1,84','1,92','1,98','2,01'),
+('02','K-02','1,5','R404A','-40','55','0,72','0,951','1,08','1,22','1,36','1,51','1,67','1,83','2','2,16','2,32','2,48','2,63','2,77','2,88','2,97','3,02'),
+('03','K-03','1,8','R404A','-40','55','1,03','1,36','1,54','1,74','1,94','2,16','2,39','2,62','2,85','3,09','3,32','3,55','3,76','3,95','4,12','4,24','4,31'),
+('04','K-04','2,1','R404A','-40','55','1,46','1,92','2,18','2,46','2,75','3,06','3,38','3,71','4,04','4,37','4,7','5,02','5,33','5,6','5,83','6,01','6,11'),
+('05','K-05','2,5','R404A','-40','55','2,06','2,72','3,08','3,48','3,89','4,32','4,77','5,23','5,7','6,18','6,64','7,09','7,52','7,9','8,23','8,48','8,63'),
+('06','K-06','3','R404A','-40','55','2,92','3,85','4,37','4,92','5,51','6,12','6,76','7,41','8,08','8,75','9,41','10','10,7','11,2','11,7','12','12,2'),
+('00','K-00','0,7','R407C','-40','20','0,334','0,401','0,436','0,47','0,504','0,536','0,566','0,591','0,612','0,625','0,627','0,616','0,584','0,52','0,401','0,368','0,389'),
+('0','K-0','0,9','R407C','-40','20','0,594','0,714','0,775','0,836','0,896','0,953','1,01','1,05','1,09','1,11','1,12','1,09','1,04','0,925','0,713','0,654','0,691'),
+('01','K-01','1,2','R407C','-40','20','1,04','1,25','1,36','1,46','1,57','1,67','1,76','1,84','1,9','1,94','1,95','1,92','1,82','1,62','1,25','1,14','1,21'),
+('02','K-02','1,5','R407C','-40','20','1,56','1,87','2,03','2,2','2,35','2,5','2,64','2,76','2,85','2,91','2,93','2,87','2,72','2,43','1,87','1,72','1,81'),
+('03','K-03','1,8','R407C','-40','20','2,23','2,68','2,91','3,14','3,36','3,57','3,77','3,94','4,08','4,16','4,18','4,1','3,89','3,47','2,67','2,45','2,59'),
+('04','K-04','2,1','R407C','-40','20','3,15','3,79','4,12','4,44','4,76','5,06','5,34','5,59','5,78','5,9','5,92','5,81','5,51','4,91','3,79','3,47','3,67'),
+('05','K-05','2,5','R407C','-40','20','4,45','5,35','5,81','6,27','6,72','7,15','7,54','7,89','8,16','8,33','8,36','8,21','7,78','6,94','5,35','4,9','5,18'),
+('06','K-06','3','R407C','-40','20','6,31','7,58','8,24','8,89','9,52','10,1','10,7','11,2','11,6','11,8','11,8','11,6','11','9,83','7,57','6,95','7,34'),
+('00','K-00','0,7','R407C','-40','30','0,347','0,42','0,458','0,497','0,536','0,574','0,611','0,646','0,677','0,704','0,724','0,735','0,734','0,716','0,676','0,6','0,46'),
+('0','K-0','0,9','R407C','-40','30','0,617','0,747','0,815','0,884','0,953','1,02','1,09','1,15','1,2','1,25','1,29','1,31','1,3','1,27','1,2','1,07','0,818'),
+('01','K-01','1,2','R407C','-40','30','1,08','1,31','1,43','1,55','1,67','1,79','1,9','2,01','2,11','2,19','2,25','2,29','2,28','2,23','2,1','1,87','1,43'),
+('02','K-02','1,5','R407C','-40','30','1,62','1,96','2,14','2,32','2,5','2,68','2,85','3,01','3,16','3,28','3,38','3,43','3,42','3,34','3,15','2,8','2,15'),
+('03','K-03','1,8','R407C','-40','30','2,31','2,8','3,06','3,31','3,57','3,83','4,07','4,31','4,51','4,69','4,82','4,9','4,89','4,78','4,51','4','3,07'),
+('04','K-04','2,1','R407C','-40','30','3,28','3,97','4,33','4,7','5,06','5,42','5,77','6,1','6,4','6,65','6,84','6,94','6,93','6,77','6,38','5,66','4,34'),
+('05','K-05','2,5','R407C','-40','30','4,63','5,6','6,11','6,63','7,15','7,66','8,15','8,61','9,03','9,38','9,65','9,8','9,79','9,55','9,01','8','6,13'),
+('06','K-06','3','R407C','-40','30','6,55','7,94','8,66','9,39','10,1','10,8','11,5','12,2','12,8','13,3','13,7','13,9','13,9','13,5','12,8','11,3','8,69'),
+('00','K-00','0,7','R407C','-40','40','0,353','0,43','0,471','0,513','0,556','0,599','0,642','0,683','0,723','0,76','0,792','0,819','0,838','0,847','0,842','0,818','0,768'),
+('0','K-0','0,9','R407C','-40','40','0,627','0,765','0,838','0,912','0,988','1,06','1,14','1,21','1,29','1,35','1,41','1,46','1,49','1,51','1,5','1,45','1,37'),
+('01','K-01','1,2','R407C','-40','40','1,1','1,34','1,47','1,6','1,73','1,86','2','2,13','2,25','2,36','2,47','2,55','2,61','2,63','2,62','2,55','2,39'),
+('02','K-02','1,5','R407C','-40','40','1,65','2,01','2,2','2,4','2,59','2,8','2,99','3,19','3,37','3,55','3,7','3,82','3,91','3,95','3,93','3,82','3,59'),
+('03','K-03','1,8','R407C','-40','40','2,35','2,87','3,14','3,42','3,71','3,99','4,28','4,56','4,82','5,07','5,28','5,46','5,59','5,65','5,61','5,45','5,12'),
+('04','K-04','2,1','R407C','-40','40','3,33','4,06','4,45','4,85','5,25','5,66','6,06','6,45','6,83','7,18','7,48','7,74','7,92','8','7,95','7,73','7,26'),
+('05','K-05','2,5','R407C','-40','40','4,7','5,73','6,28','6,84','7,41','7,99','8,56','9,11','9,64','10,1','10,6','10,9','11,2','11,3','11,2','10,9','10,2'),
+('06','K-06','3','R407C','-40','40','6,66','8,12','8,9','9,69','10,5','11,3','12,1','12,9','13,7','14,4','15','15,5','15,8','16','15,9','15,5','14,5'),
+('00','K-00','0,7','R407C','-40','50','0,35','0,43','0,473','0,517','0,563','0,609','0,656','0,703','0,749','0,794','0,836','0,874','0,907','0,934','0,952','0,958','0,948'),
+('0','K-0','0,9','R407C','-40','50','0,622','0,764','0,841','0,92','1','1,08','1,17','1,25','1,33','1,41','1,49','1,55','1,61','1,66','1,69','1,7','1,69'),
+('01','K-01','1,2','R407C','-40','50','1,09','1,34','1,47','1,61','1,75','1,9','2,04','2,19','2,33','2,47','2,6','2,72','2,82','2,91','2,96','2,98','2,95'),
+('02','K-02','1,5','R407C','-40','50','1,63','2,01','2,21','2,41','2,63','2,84','3,06','3,28','3,5','3,7','3,9','4,08','4,23','4,36','4,44','4,47','4,42'),
+('03','K-03','1,8','R407C','-40','50','2,33','2,87','3,15','3,45','3,75','4,06','4,38','4,69','5','5,29','5,57','5,83','6,05','6,23','6,34','6,38','6,32'),
+('04','K-04','2,1','R407C','-40','50','3,3','4,06','4,47','4,89','5,32','5,76','6,2','6,64','7,08','7,5','7,89','8,26','8,57','8,82','8,99','9,04','8,95'),
+('05','K-05','2,5','R407C','-40','50','4,66','5,73','6,3','6,9','7,51','8,13','8,75','9,38','9,99','10,6','11,1','11,7','12,1','12,5','12,7','12,8','12,6'),
+('06','K-06','3','R407C','-40','50','6,61','8,12','8,93','9,77','10,6','11,5','12,4','13,3','14,2','15','15,8','16,5','17,1','17,6','18','18,1','17,9'),
+('00','K-00','0,7','R407C','-40','55','0,345','0,426','0,469','0,514','0,561','0,609','0,658','0,706','0,755','0,803','0,848','0,891','0,93','0,964','0,99','1,01','1,01'),
+('0','K-0','0,9','R407C','-40','55','0,613','0,757','0,834','0,914','0,998','1,08','1,17','1,26','1,34','1,43','1,51','1,58','1,65','1,71','1,76','1,79','1,8'),
+('01','K-01','1,2','R407C','-40','55','1,07','1,32','1,46','1,6','1,75','1,89','2,05','2,2','2,35','2,5','2,64','2,77','2,89','3','3,08','3,13','3,15'),
+('02','K-02','1,5','R407C','-40','55','1,61','1,99','2,19','2,4','2,62','2,84','3,07','3,3','3,52','3,75','3,96','4,16','4,34','4,5','4,62','4,7','4,72'),
+('03','K-03','1,8','R407C','-40','55','2,3','2,84','3,13','3,43','3,74','4,06','4,38','4,71','5,03','5,35','5,66','5,94','6,2','6,42','6,6','6,71','6,74'),
+('04','K-04','2,1','R407C','-40','55','3,26','4,02','4,43','4,86','5,3','5,75','6,21','6,67','7,13','7,58','8,01','8,42','8,79','9,1','9,35','9,51','9,55'),
+('05','K-05','2,5','R407C','-40','55','4,6','5,68','6,26','6,86','7,48','8,12','8,77','9,42','10,1','10,7','11,3','11,9','12,4','12,8','13,2','13,4','13,5'),
+('06','K-06','3','R407C','-40','55','6,51','8,04','8,86','9,72','10,6','11,5','12,4','13,3','14,3','15,2','16','16,8','17,6','18,2','18,7','19','19,1'),
+('00','K-00','0,7','R507','-40','20','0,227','0,278','0,304','0,331','0,357','0,383','0,407','0,429','0,446','0,459','0,464','0,458','0,437','0,392','0,303','0,266','0,282'),
+('0','K-0','0,9','R507','-40','20','0,403','0,493','0,541','0,588','0,635','0,681','0,724','0,762','0,794','0,816','0,824','0,814','0,776','0,696','0,539','0,472','0,502'),
+('01','K-01','1,2','R507','-40','20','0,705','0,864','0,946','1,03','1,11','1,19','1,27','1,33','1,39','1,43','1,44','1,42','1,36','1,22','0,944','0,827','0,878'),
+('02','K-02','1,5','R507','-40','20','1,06','1,3','1,42','1,54','1,67','1,79','1,9','2','2,08','2,14','2,16','2,14','2,04','1,83','1,42','1,24','1,32'),
+('03','K-03','1,8','R507','-40','20','1,51','1,85','2,03','2,21','2,38','2,55','2,71','2,86','2,98','3,06','3,09','3,05','2,91','2,61','2,02','1,77','1,88'),
+('04','K-04','2,1','R507','-40','20','2,14','2,62','2,87','3,12','3,38','3,62','3,85','4,05','4,22','4,33','4,38','4,32','4,12','3,7','2,86','2,51','2,67'),
+('05','K-05','2,5','R507','-40','20','3,02','3,7','4,05','4,41','4,77','5,11','5,43','5,72','5,95','6,12','6,18','6,1','5,82','5,22','4,04','3,54','3,76'),
+('06','K-06','3','R507','-40','20','4,28','5,24','5,74','6,25','6,75','7,24','7,69','8,1','8,43','8,67','8,76','8,65','8,25','7,4','5,73','5,02','5,33'),
+('00','K-00','0,7','R507','-40','30','0,219','0,272','0,301','0,33','0,359','0,389','0,417','0,445','0,471','0,494','0,512','0,523','0,527','0,518','0,492','0,439','0,339'),
+('0','K-0','0,9','R507','-40','30','0,39','0,484','0,534','0,586','0,638','0,691','0,742','0,792','0,837','0,877','0,91','0,931','0,936','0,921','0,874','0,781','0,603'),
+('01','K-01','1,2','R507','-40','30','0,682','0,847','0,935','1,03','1,12','1,21','1,3','1,39','1,47','1,54','1,59','1,63','1,64','1,61','1,53','1,37','1,05'),
+('02','K-02','1,5','R507','-40','30','1,02','1,27','1,4','1,54','1,68','1,81','1,95','2,08','2,2','2,3','2,39','2,44','2,46','2,42','2,3','2,05','1,58'),
+('03','K-03','1,8','R507','-40','30','1,46','1,82','2','2,2','2,39','2,59','2,78','2,97','3,14','3,29','3,41','3,49','3,51','3,45','3,28','2,93','2,26'),
+('04','K-04','2,1','R507','-40','30','2,07','2,57','2,84','3,11','3,39','3,67','3,94','4,2','4,45','4,66','4,83','4,94','4,97','4,89','4,64','4,15','3,2'),
+('05','K-05','2,5','R507','-40','30','2,92','3,63','4,01','4,39','4,79','5,18','5,57','5,94','6,28','6,58','6,82','6,98','7,02','6,9','6,56','5,86','4,52'),
+('06','K-06','3','R507','-40','30','4,14','5,14','5,68','6,23','6,78','7,34','7,89','8,41','8,9','9,32','9,66','9,89','9,95','9,78','9,29','8,3','6,4'),
+('00','K-00','0,7','R507','-40','40','0,202','0,256','0,285','0,315','0,346','0,378','0,41','0,442','0,473','0,502','0,529','0,553','0,571','0,582','0,584','0,572','0,542'),
+('0','K-0','0,9','R507','-40','40','0,36','0,455','0,506','0,56','0,615','0,671','0,729','0,785','0,841','0,893','0,941','0,983','1,02','1,04','1,04','1,02','0,963'),
+('01','K-01','1,2','R507','-40','40','0,63','0,796','0,885','0,979','1,08','1,18','1,27','1,37','1,47','1,56','1,65','1,72','1,78','1,81','1,82','1,78','1,69'),
+('02','K-02','1,5','R507','-40','40','0,945','1,19','1,33','1,47','1,61','1,76','1,91','2,06','2,21','2,34','2,47','2,58','2,67','2,72','2,73','2,67','2,53'),
+('03','K-03','1,8','R507','-40','40','1,35','1,7','1,9','2,1','2,31','2,52','2,73','2,94','3,15','3,35','3,53','3,69','3,81','3,88','3,89','3,82','3,61'),
+('04','K-04','2,1','R507','-40','40','1,91','2,42','2,69','2,97','3,27','3,57','3,87','4,17','4,47','4,74','5','5,22','5,39','5,5','5,52','5,41','5,12'),
+('05','K-05','2,5','R507','-40','40','2,7','3,41','3,79','4,2','4,61','5,04','5,46','5,89','6,3','6,7','7,06','7,37','7,61','7,76','7,79','7,63','7,22'),
+('06','K-06','3','R507','-40','40','3,82','4,83','5,38','5,95','6,53','7,13','7,74','8,34','8,93','9,49','10','10,4','10,8','11','11','10,8','10,2'),
+('00','K-00','0,7','R507','-40','50','0,175','0,227','0,255','0,285','0,317','0,35','0,383','0,418','0,452','0,486','0,519','0,55','0,578','0,603','0,621','0,632','0,632'),
+('0','K-0','0,9','R507','-40','50','0,311','0,403','0,454','0,507','0,563','0,621','0,681','0,742','0,804','0,864','0,923','0,978','1,03','1,07','1,1','1,12','1,12'),
+('01','K-01','1,2','R507','-40','50','0,545','0,705','0,794','0,887','0,985','1,09','1,19','1,3','1,41','1,51','1,61','1,71','1,8','1,87','1,93','1,97','1,97'),
+('02','K-02','1,5','R507','-40','50','0,817','1,06','1,19','1,33','1,48','1,63','1,79','1,95','2,11','2,27','2,42','2,57','2,7','2,81','2,9','2,95','2,95'),
+('03','K-03','1,8','R507','-40','50','1,17','1,51','1,7','1,9','2,11','2,33','2,55','2,78','3,01','3,24','3,46','3,67','3,86','4,02','4,14','4,21','4,21'),
+('04','K-04','2,1','R507','-40','50','1,65','2,14','2,41','2,69','2,99','3,3','3,62','3,94','4,27','4,59','4,9','5,2','5,46','5,69','5,87','5,97','5,97'),
+('05','K-05','2,5','R507','-40','50','2,33','3,02','3,4','3,8','4,22','4,66','5,11','5,57','6,03','6,48','6,92','7,34','7,71','8,04','8,28','8,43','8,43'),
+('06','K-06','3','R507','-40','50','3,31','4,28','4,82','5,39','5,98','6,6','7,24','7,89','8,54','9,18','9,8','10,4','10,9','11,4','11,7','11,9','11,9'),
+('00','K-00','0,7','R507','-40','55','0,157','0,207','0,235','0,265','0,296','0,329','0,362','0,397','0,433','0,468','0,503','0,537','0,569','0,598','0,623','0,641','0,652'),
+('0','K-0','0,9','R507','-40','55','0,279','0,368','0,418','0,47','0,526','0,584','0,644','0,706','0,769','0,833','0,895','0,955','1,01','1,06','1,11','1,14','1,16'),
+('01','K-01','1,2','R507','-40','55','0,489','0,644','0,731','0,823','0,92','1,02','1,13','1,24','1,35','1,46','1,57','1,67','1,77','1,86','1,94','2','2,03'),
+('02','K-02','1,5','R507','-40','55','0,733','0,966','1,1','1,23','1,38','1,53','1,69','1,85','2,02','2,19','2,35','2,51','2,66','2,79','2,91','2,99','3,04'),
+('03','K-03','1,8','R507','-40','55','1,05','1,38','1,57','1,76','1,97','2,19','2,42','2,65','2,89','3,12','3,36','3,58','3,79','3,99','4,15','4,28','4,35'),
+('04','K-04','2,1','R507','-40','55','1,48','1,96','2,22','2,5','2,79','3,1','3,42','3,75','4,09','4,42','4,75','5,07','5,38','5,65','5,88','6,06','6,16'),
+('05','K-05','2,5','R507','-40','55','2,09','2,76','3,13','3,53','3,94','4,38','4,83','5,3','5,77','6,24','6,71','7,16','7,59','7,97','8,3','8,55','8,69'),
+('06','K-06','3','R507','-40','55','2,97','3,91','4,44','5','5,59','6,21','6,85','7,51','8,18','8,85','9,51','10,1','10,8','11,3','11,8','12,1','12,3'),
+('00','K-00','0,7','R22','-60','20','0,482','0,572','0,617','0,662','0,705','0,746','0,782','0,813','0,837','0,85','0,849','0,829','0,782','0,694','0,532','0,511','0,538'),
+('0','K-0','0,9','R22','-60','20','0,857','1,02','1,1','1,18','1,25','1,33','1,39','1,45','1,49','1,51','1,51','1,47','1,39','1,23','0,946','0,908','0,956'),
+('01','K-01','1,2','R22','-60','20','1,5','1,78','1,92','2,06','2,19','2,32','2,43','2,53','2,6','2,64','2,64','2,58','2,43','2,16','1,66','1,59','1,67'),
+('02','K-02','1,5','R22','-60','20','2,25','2,67','2,88','3,09','3,29','3,48','3,65','3,8','3,91','3,97','3,96','3,87','3,65','3,24','2,48','2,38','2,51'),
+('03','K-03','1,8','R22','-60','20','3,21','3,81','4,11','4,41','4,7','4,97','5,22','5,42','5,58','5,67','5,66','5,53','5,21','4,63','3,55','3,41','3,58'),
+('04','K-04','2,1','R22','-60','20','4,55','5,4','5,83','6,25','6,66','7,04','7,39','7,68','7,9','8,03','8,02','7,83','7,39','6,56','5,03','4,83','5,08'),
+('05','K-05','2,5','R22','-60','20','6,43','7,63','8,23','8,83','9,4','9,94','10,4','10,8','11,2','11,3','11,3','11,1','10,4','9,25','7,1','6,81','7,17'),
+('06','K-06','3','R22','-60','20','9,1','10,8','11,7','12,5','13,3','14,1','14,8','15,4','15,8','16,1','16','15,7','14,8','13,1','10,1','9,65','10,2'),
+('00','K-00','0,7','R22','-60','35','0,524','0,627','0,68','0,734','0,787','0,84','0,891','0,94','0,984','1,02','1,05','1,07','1,08','1,07','1,04','0,972','0,856'),
+('0','K-0','0,9','R22','-60','35','0,931','1,11','1,21','1,3','1,4','1,49','1,58','1,67','1,75','1,82','1,87','1,91','1,92','1,9','1,85','1,73','1,52'),
+('01','K-01','1,2','R22','-60','35','1,63','1,95','2,12','2,28','2,45','2,61','2,77','2,92','3,06','3,18','3,28','3,34','3,36','3,33','3,23','3,02','2,66'),
+('02','K-02','1,5','R22','-60','35','2,44','2,92','3,17','3,42','3,67','3,92','4,16','4,38','4,59','4,77','4,91','5,01','5,05','5','4,84','4,53','3,99'),
+('03','K-03','1,8','R22','-60','35','3,49','4,18','4,53','4,89','5,25','5,6','5,94','6,26','6,56','6,82','7,02','7,16','7,21','7,14','6,92','6,48','5,71'),
+('04','K-04','2,1','R22','-60','35','4,95','5,92','6,42','6,93','7,44','7,94','8,42','8,87','9,29','9,66','9,95','10,1','10,2','10,1','9,8','9,18','8,08'),
+('05','K-05','2,5','R22','-60','35','6,98','8,36','9,07','9,78','10,5','11,2','11,9','12,5','13,1','13,6','14','14,3','14,4','14,3','13,8','13','11,4'),
+('06','K-06','3','R22','-60','35','9,89','11,8','12,8','13,9','14,9','15,9','16,8','17,7','18,6','19,3','19,9','20,3','20,4','20,2','19,6','18,4','16,2'),
+('00','K-00','0,7','R22','-60','50','0,547','0,659','0,718','0,779','0,84','0,902','0,963','1,02','1,08','1,14','1,19','1,24','1,27','1,3','1,32','1,32','1,3'),
+('0','K-0','0,9','R22','-60','50','0,973','1,17','1,28','1,38','1,49','1,6','1,71','1,82','1,92','2,02','2,11','2,2','2,26','2,31','2,34','2,34','2,31'),
+('01','K-01','1,2','R22','-60','50','1,7','2,05','2,23','2,42','2,61','2,81','3','3,18','3,37','3,54','3,7','3,84','3,96','4,05','4,1','4,1','4,03'),
+('02','K-02','1,5','R22','-60','50','2,55','3,08','3,35','3,63','3,92','4,21','4,49','4,78','5,05','5,31','5,55','5,76','5,94','6,08','6,15','6,15','6,05'),
+('03','K-03','1,8','R22','-60','50','3,65','4,4','4,79','5,19','5,6','6,01','6,42','6,82','7,22','7,59','7,93','8,24','8,49','8,68','8,79','8,79','8,65'),
+('04','K-04','2,1','R22','-60','50','5,17','6,23','6,78','7,35','7,93','8,52','9,1','9,67','10,2','10,7','11,2','11,7','12','12,3','12,4','12,4','12,2'),
+('05','K-05','2,5','R22','-60','50','7,3','8,79','9,58','10,4','11,2','12','12,8','13,6','14,4','15,2','15,9','16,5','17','17,4','17,6','17,6','17,3'),
+('06','K-06','3','R22','-60','50','10,3','12,5','13,6','14,7','15,9','17','18,2','19,3','20,4','21,5','22,5','23,3','24,1','24,6','24,9','24,9','24,5');
 CREATE TABLE "RFGB_CAPACITY" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT, campo15 TEXT, campo16 TEXT, campo17 TEXT, campo18 TEXT, campo19 TEXT, campo20 TEXT, campo21 TEXT, campo22 TEXT, campo23 TEXT);
-INSERT INTO "RFGB_CAPACITY" VALUES ('Size','Orifice code','Orifice diameter (mm)','Refrigerant','Range','Tcond','-60','-50','-45','-40','-35','-30','-25','-20','-15','-10','-5','0','5','10','15','20','25');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-40','20','0,87','1,03','1,11','1,19','1,27','1,35','1,41','1,47','1,51','1,53','1,53','1,5','1,41','1,25','0,961','0,922','0,97');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-40','20','1,5','1,78','1,92','2,06','2,2','2,32','2,44','2,54','2,61','2,65','2,65','2,58','2,44','2,16','1,66','1,59','1,68');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-40','20','2,57','3,05','3,29','3,53','3,76','3,98','4,17','4,34','4,46','4,53','4,53','4,42','4,17','3,7','2,84','2,72','2,87');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-40','20','4,35','5,16','5,57','5,97','6,36','6,73','7,06','7,34','7,55','7,67','7,66','7,48','7,06','6,26','4,8','4,61','4,85');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-40','20','7,51','8,91','9,62','10,3','11','11,6','12,2','12,7','13','13,2','13,2','12,9','12,2','10,8','8,3','7,96','8,38');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-40','25','0,898','1,07','1,16','1,24','1,33','1,41','1,48','1,55','1,61','1,65','1,67','1,66','1,62','1,52','1,35','1,03','0,938');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-40','25','1,55','1,85','2','2,15','2,29','2,43','2,56','2,68','2,78','2,85','2,89','2,87','2,8','2,63','2,33','1,78','1,62');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-40','25','2,65','3,16','3,42','3,67','3,92','4,16','4,39','4,59','4,75','4,87','4,94','4,92','4,79','4,5','3,99','3,05','2,77');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-40','25','4,49','5,35','5,78','6,21','6,64','7,04','7,42','7,76','8,04','8,25','8,35','8,32','8,1','7,62','6,75','5,16','4,69');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-40','25','7,76','9,23','9,98','10,7','11,5','12,2','12,8','13,4','13,9','14,2','14,4','14,4','14','13,2','11,7','8,91','8,1');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-40','30','0,923','1,1','1,19','1,29','1,38','1,47','1,55','1,63','1,7','1,75','1,79','1,81','1,8','1,75','1,64','1,45','1,1');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-40','30','1,59','1,9','2,06','2,22','2,38','2,53','2,68','2,81','2,93','3,03','3,1','3,13','3,11','3,02','2,83','2,5','1,91');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-40','30','2,73','3,26','3,53','3,8','4,07','4,33','4,58','4,81','5,01','5,18','5,3','5,35','5,31','5,16','4,84','4,27','3,26');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-40','30','4,62','5,51','5,97','6,43','6,89','7,33','7,75','8,14','8,48','8,77','8,96','9,05','8,99','8,73','8,19','7,23','5,52');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-40','30','7,97','9,52','10,3','11,1','11,9','12,7','13,4','14,1','14,7','15,1','15,5','15,6','15,5','15,1','14,2','12,5','9,53');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-40','35','0,945','1,13','1,23','1,32','1,42','1,52','1,61','1,7','1,78','1,84','1,9','1,94','1,95','1,93','1,87','1,75','1,54');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-40','35','1,63','1,95','2,12','2,29','2,45','2,62','2,78','2,93','3,07','3,19','3,28','3,35','3,37','3,34','3,24','3,03','2,67');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-40','35','2,79','3,34','3,63','3,91','4,2','4,48','4,75','5,01','5,25','5,45','5,62','5,73','5,77','5,71','5,53','5,18','4,56');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-40','35','4,73','5,66','6,14','6,62','7,11','7,58','8,04','8,48','8,88','9,22','9,5','9,69','9,76','9,67','9,37','8,77','7,72');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-40','35','8,16','9,77','10,6','11,4','12,3','13,1','13,9','14,6','15,3','15,9','16,4','16,7','16,9','16,7','16,2','15,1','13,3');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-40','40','0,963','1,16','1,26','1,36','1,46','1,56','1,66','1,75','1,84','1,93','2','2,05','2,08','2,09','2,07','2','1,87');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-40','40','1,66','2','2,17','2,34','2,52','2,7','2,87','3,03','3,19','3,33','3,45','3,54','3,6','3,62','3,58','3,46','3,23');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-40','40','2,85','3,41','3,71','4,01','4,31','4,61','4,9','5,18','5,45','5,69','5,89','6,06','6,16','6,19','6,12','5,91','5,52');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-40','40','4,82','5,78','6,28','6,78','7,29','7,8','8,3','8,77','9,22','9,63','9,98','10,2','10,4','10,5','10,3','10','9,34');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-40','40','8,32','9,98','10,8','11,7','12,6','13,5','14,3','15,2','15,9','16,6','17,2','17,7','18','18,1','17,9','17,3','16,1');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-40','45','0,978','1,18','1,28','1,38','1,49','1,6','1,7','1,81','1,9','2','2,08','2,15','2,2','2,23','2,24','2,21','2,13');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-40','45','1,69','2,03','2,21','2,39','2,57','2,76','2,94','3,12','3,29','3,45','3,59','3,71','3,8','3,86','3,86','3,81','3,67');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-40','45','2,89','3,47','3,78','4,09','4,4','4,72','5,03','5,33','5,62','5,89','6,14','6,34','6,5','6,59','6,61','6,52','6,28');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-40','45','4,89','5,88','6,39','6,92','7,45','7,99','8,51','9,03','9,52','9,98','10,4','10,7','11','11,2','11,2','11','10,6');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-40','45','8,44','10,1','11','12','12,9','13,8','14,7','15,6','16,4','17,2','17,9','18,5','19','19,3','19,3','19,1','18,4');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-40','50','0,988','1,19','1,3','1,41','1,52','1,63','1,74','1,85','1,95','2,05','2,15','2,23','2,3','2,35','2,38','2,38','2,34');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-40','50','1,71','2,06','2,24','2,43','2,62','2,81','3','3,19','3,37','3,55','3,71','3,85','3,97','4,06','4,11','4,11','4,04');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-40','50','2,92','3,52','3,83','4,15','4,48','4,81','5,14','5,46','5,77','6,07','6,34','6,59','6,79','6,94','7,03','7,03','6,92');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-40','50','4,94','5,95','6,48','7,03','7,58','8,14','8,69','9,24','9,77','10,3','10,7','11,1','11,5','11,7','11,9','11,9','11,7');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-40','50','8,53','10,3','11,2','12,1','13,1','14,1','15','16','16,9','17,7','18,5','19,3','19,8','20,3','20,5','20,5','20,2');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-40','55','0,993','1,2','1,31','1,42','1,53','1,65','1,77','1,88','1,99','2,1','2,2','2,3','2,38','2,45','2,5','2,52','2,52');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-40','55','1,72','2,07','2,26','2,45','2,65','2,85','3,05','3,25','3,44','3,63','3,81','3,97','4,11','4,23','4,32','4,36','4,35');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-40','55','2,93','3,54','3,87','4,2','4,53','4,87','5,22','5,56','5,89','6,21','6,51','6,79','7,03','7,24','7,38','7,46','7,44');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-40','55','4,97','6','6,54','7,1','7,67','8,25','8,83','9,4','9,97','10,5','11','11,5','11,9','12,2','12,5','12,6','12,6');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-40','55','8,58','10,4','11,3','12,3','13,3','14,2','15,2','16,2','17,2','18,2','19','19,8','20,6','21,2','21,6','21,8','21,7');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R134a','-40','20','0,526','0,654','0,722','0,791','0,861','0,929','0,995','1,06','1,11','1,15','1,17','1,16','1,11','1,01','0,862','0,92','0,981');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R134a','-40','20','0,909','1,13','1,25','1,37','1,49','1,61','1,72','1,82','1,91','1,98','2,01','2','1,92','1,74','1,49','1,59','1,69');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R134a','-40','20','1,55','1,93','2,13','2,34','2,54','2,75','2,94','3,12','3,27','3,39','3,45','3,43','3,29','2,97','2,55','2,72','2,9');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R134a','-40','20','2,63','3,27','3,61','3,96','4,3','4,65','4,97','5,28','5,53','5,73','5,83','5,8','5,57','5,03','4,31','4,6','4,9');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R134a','-40','20','4,54','5,65','6,23','6,83','7,43','8,03','8,59','9,11','9,56','9,9','10,1','10','9,62','8,69','7,44','7,95','8,47');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R134a','-40','25','0,539','0,672','0,744','0,818','0,893','0,968','1,04','1,11','1,17','1,23','1,27','1,29','1,27','1,22','1,1','0,884','0,943');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R134a','-40','25','0,93','1,16','1,28','1,41','1,54','1,67','1,8','1,92','2,03','2,12','2,19','2,22','2,2','2,11','1,9','1,53','1,63');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R134a','-40','25','1,59','1,99','2,2','2,42','2,64','2,86','3,08','3,28','3,47','3,63','3,74','3,8','3,77','3,61','3,25','2,61','2,78');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R134a','-40','25','2,69','3,36','3,72','4,09','4,46','4,84','5,2','5,55','5,87','6,14','6,33','6,43','6,37','6,1','5,5','4,42','4,71');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R134a','-40','25','4,65','5,81','6,42','7,06','7,71','8,36','8,99','9,59','10,1','10,6','10,9','11,1','11','10,5','9,49','7,63','8,14');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R134a','-40','30','0,548','0,687','0,762','0,84','0,919','1','1,08','1,16','1,23','1,3','1,35','1,39','1,41','1,39','1,33','1,19','0,927');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R134a','-40','30','0,946','1,19','1,32','1,45','1,59','1,73','1,87','2','2,13','2,24','2,34','2,4','2,43','2,41','2,3','2,06','1,6');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R134a','-40','30','1,62','2,03','2,25','2,48','2,72','2,95','3,19','3,42','3,64','3,83','4','4,11','4,16','4,11','3,93','3,53','2,74');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R134a','-40','30','2,74','3,43','3,81','4,2','4,6','5','5,4','5,79','6,16','6,49','6,76','6,96','7,04','6,96','6,65','5,97','4,64');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R134a','-40','30','4,73','5,93','6,58','7,25','7,94','8,64','9,33','10','10,6','11,2','11,7','12','12,2','12','11,5','10,3','8,01');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R134a','-40','35','0,554','0,697','0,775','0,857','0,941','1,03','1,11','1,2','1,28','1,36','1,43','1,48','1,52','1,54','1,51','1,44','1,29');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R134a','-40','35','0,957','1,2','1,34','1,48','1,62','1,77','1,92','2,07','2,21','2,34','2,46','2,56','2,63','2,65','2,62','2,49','2,23');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R134a','-40','35','1,64','2,06','2,29','2,53','2,78','3,03','3,29','3,54','3,78','4,01','4,21','4,38','4,49','4,54','4,47','4,26','3,82');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R134a','-40','35','2,77','3,49','3,88','4,28','4,7','5,13','5,56','5,99','6,4','6,79','7,13','7,41','7,61','7,68','7,57','7,21','6,46');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R134a','-40','35','4,78','6,02','6,7','7,4','8,12','8,86','9,61','10,3','11,1','11,7','12,3','12,8','13,1','13,3','13,1','12,5','11,2');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R134a','-40','40','0,556','0,704','0,784','0,868','0,956','1,05','1,14','1,23','1,32','1,41','1,49','1,56','1,62','1,65','1,66','1,64','1,56');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R134a','-40','40','0,961','1,22','1,35','1,5','1,65','1,81','1,97','2,12','2,28','2,43','2,57','2,69','2,79','2,86','2,88','2,83','2,69');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R134a','-40','40','1,64','2,08','2,32','2,57','2,82','3,09','3,36','3,63','3,9','4,16','4,39','4,6','4,77','4,89','4,92','4,84','4,6');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R134a','-40','40','2,78','3,52','3,92','4,34','4,78','5,23','5,69','6,15','6,6','7,03','7,44','7,79','8,08','8,27','8,32','8,19','7,79');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R134a','-40','40','4,8','6,08','6,77','7,5','8,26','9,03','9,83','10,6','11,4','12,1','12,8','13,5','14','14,3','14,4','14,1','13,4');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R134a','-40','45','0,555','0,705','0,787','0,874','0,965','1,06','1,16','1,25','1,35','1,45','1,54','1,62','1,69','1,75','1,79','1,8','1,76');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R134a','-40','45','0,958','1,22','1,36','1,51','1,67','1,83','2','2,16','2,33','2,5','2,65','2,8','2,93','3,03','3,09','3,1','3,05');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R134a','-40','45','1,64','2,08','2,33','2,58','2,85','3,13','3,41','3,7','3,99','4,27','4,54','4,79','5','5,18','5,29','5,31','5,21');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R134a','-40','45','2,77','3,52','3,94','4,37','4,83','5,3','5,78','6,27','6,75','7,23','7,68','8,1','8,47','8,76','8,94','8,98','8,82');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R134a','-40','45','4,79','6,09','6,8','7,55','8,34','9,15','9,98','10,8','11,7','12,5','13,3','14','14,6','15,1','15,4','15,5','15,2');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R134a','-40','50','0,549','0,701','0,785','0,874','0,968','1,07','1,17','1,27','1,37','1,47','1,57','1,67','1,76','1,83','1,89','1,93','1,93');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R134a','-40','50','0,948','1,21','1,36','1,51','1,67','1,84','2,01','2,19','2,37','2,55','2,72','2,88','3,03','3,16','3,26','3,33','3,33');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R134a','-40','50','1,62','2,07','2,32','2,58','2,86','3,15','3,44','3,75','4,05','4,35','4,65','4,93','5,19','5,41','5,58','5,69','5,7');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R134a','-40','50','2,74','3,51','3,93','4,37','4,84','5,33','5,83','6,34','6,86','7,37','7,87','8,35','8,78','9,16','9,45','9,63','9,65');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R134a','-40','50','4,74','6,06','6,78','7,55','8,36','9,2','10,1','11','11,8','12,7','13,6','14,4','15,2','15,8','16,3','16,6','16,7');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R134a','-40','55','0,538','0,692','0,777','0,868','0,963','1,06','1,17','1,27','1,38','1,49','1,6','1,7','1,8','1,89','1,97','2,03','2,06');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R134a','-40','55','0,93','1,2','1,34','1,5','1,66','1,84','2,02','2,2','2,39','2,58','2,76','2,94','3,11','3,27','3,4','3,5','3,56');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R134a','-40','55','1,59','2,05','2,3','2,56','2,85','3,14','3,45','3,76','4,08','4,41','4,73','5,03','5,33','5,59','5,82','5,99','6,09');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R134a','-40','55','2,69','3,46','3,89','4,34','4,82','5,32','5,84','6,37','6,91','7,46','8','8,52','9,01','9,46','9,85','10,1','10,3');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R134a','-40','55','4,65','5,98','6,71','7,5','8,32','9,18','10,1','11','11,9','12,9','13,8','14,7','15,6','16,3','17','17,5','17,8');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-40','20','0,543','0,666','0,73','0,795','0,859','0,922','0,98','1,03','1,08','1,11','1,12','1,11','1,06','0,947','0,734','0,652','0,693');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-40','20','0,938','1,15','1,26','1,37','1,48','1,59','1,69','1,78','1,86','1,91','1,93','1,91','1,82','1,64','1,27','1,13','1,2');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-40','20','1,6','1,97','2,16','2,35','2,54','2,72','2,9','3,05','3,18','3,27','3,31','3,27','3,12','2,8','2,17','1,93','2,05');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-40','20','2,71','3,33','3,65','3,98','4,3','4,61','4,9','5,16','5,38','5,54','5,6','5,53','5,28','4,73','3,67','3,26','3,46');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-40','20','4,69','5,75','6,31','6,87','7,42','7,96','8,47','8,92','9,3','9,56','9,67','9,55','9,11','8,18','6,34','5,63','5,98');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-40','25','0,537','0,663','0,73','0,798','0,866','0,933','0,998','1,06','1,11','1,16','1,19','1,2','1,18','1,12','1,01','0,779','0,655');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-40','25','0,928','1,15','1,26','1,38','1,5','1,61','1,72','1,83','1,92','2','2,05','2,07','2,04','1,94','1,74','1,34','1,13');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-40','25','1,59','1,96','2,16','2,36','2,56','2,76','2,95','3,13','3,29','3,42','3,51','3,54','3,49','3,32','2,97','2,3','1,94');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-40','25','2,69','3,32','3,65','3,99','4,33','4,67','4,99','5,3','5,57','5,79','5,94','5,99','5,9','5,62','5,03','3,89','3,28');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-40','25','4,64','5,73','6,3','6,89','7,48','8,06','8,62','9,15','9,61','9,99','10,3','10,3','10,2','9,71','8,69','6,72','5,66');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-40','30','0,526','0,654','0,722','0,793','0,864','0,936','1,01','1,07','1,14','1,19','1,24','1,27','1,27','1,25','1,19','1,06','0,822');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-40','30','0,908','1,13','1,25','1,37','1,49','1,62','1,74','1,85','1,96','2,06','2,13','2,19','2,2','2,16','2,06','1,84','1,42');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-40','30','1,55','1,93','2,13','2,34','2,55','2,76','2,97','3,17','3,36','3,52','3,65','3,74','3,76','3,7','3,52','3,14','2,43');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-40','30','2,63','3,27','3,61','3,96','4,32','4,68','5,03','5,37','5,68','5,96','6,18','6,33','6,37','6,27','5,95','5,32','4,11');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-40','30','4,54','5,65','6,24','6,84','7,46','8,08','8,69','9,27','9,81','10,3','10,7','10,9','11','10,8','10,3','9,19','7,1');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-40','35','0,509','0,638','0,707','0,779','0,853','0,928','1','1,08','1,15','1,21','1,27','1,31','1,34','1,35','1,32','1,25','1,12');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-40','35','0,879','1,1','1,22','1,35','1,47','1,6','1,73','1,86','1,98','2,09','2,19','2,26','2,31','2,33','2,28','2,17','1,93');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-40','35','1,5','1,88','2,09','2,3','2,52','2,74','2,96','3,18','3,38','3,57','3,74','3,87','3,96','3,98','3,91','3,71','3,31');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-40','35','2,54','3,19','3,54','3,9','4,27','4,64','5,01','5,38','5,73','6,05','6,33','6,56','6,7','6,73','6,61','6,27','5,6');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-40','35','4,39','5,51','6,11','6,73','7,37','8,01','8,66','9,29','9,89','10,4','10,9','11,3','11,6','11,6','11,4','10,8','9,66');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-40','40','0,486','0,615','0,684','0,757','0,833','0,91','0,988','1,07','1,14','1,21','1,28','1,34','1,38','1,41','1,41','1,39','1,31');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-40','40','0,839','1,06','1,18','1,31','1,44','1,57','1,71','1,84','1,97','2,1','2,21','2,31','2,39','2,44','2,44','2,4','2,27');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-40','40','1,44','1,82','2,02','2,24','2,46','2,69','2,92','3,15','3,37','3,58','3,78','3,95','4,08','4,17','4,18','4,1','3,88');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-40','40','2,43','3,07','3,42','3,79','4,16','4,55','4,94','5,33','5,71','6,07','6,4','6,68','6,91','7,05','7,07','6,94','6,57');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-40','40','4,2','5,31','5,91','6,54','7,19','7,86','8,53','9,2','9,86','10,5','11,1','11,5','11,9','12,2','12,2','12','11,3');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-40','45','0,456','0,584','0,653','0,727','0,803','0,882','0,962','1,04','1,12','1,2','1,28','1,34','1,4','1,45','1,47','1,48','1,45');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-40','45','0,788','1,01','1,13','1,26','1,39','1,52','1,66','1,8','1,94','2,08','2,2','2,32','2,42','2,5','2,55','2,55','2,5');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-40','45','1,35','1,72','1,93','2,15','2,37','2,61','2,84','3,08','3,32','3,55','3,77','3,97','4,14','4,28','4,36','4,36','4,27');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-40','45','2,28','2,92','3,27','3,63','4,02','4,41','4,81','5,22','5,62','6,01','6,38','6,72','7,01','7,23','7,37','7,39','7,23');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-40','45','3,94','5,04','5,64','6,28','6,94','7,62','8,31','9,01','9,7','10,4','11','11,6','12,1','12,5','12,7','12,8','12,5');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-40','50','0,42','0,545','0,614','0,687','0,763','0,843','0,925','1,01','1,09','1,17','1,26','1,33','1,4','1,46','1,51','1,53','1,53');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-40','50','0,726','0,941','1,06','1,19','1,32','1,46','1,6','1,74','1,89','2,03','2,17','2,3','2,42','2,52','2,6','2,65','2,65');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-40','50','1,24','1,61','1,81','2,03','2,25','2,49','2,73','2,98','3,23','3,47','3,71','3,93','4,14','4,31','4,45','4,53','4,53');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-40','50','2,1','2,73','3,07','3,43','3,82','4,21','4,62','5,04','5,46','5,87','6,28','6,66','7','7,3','7,53','7,66','7,67');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-40','50','3,63','4,71','5,3','5,93','6,59','7,28','7,98','8,7','9,43','10,1','10,8','11,5','12,1','12,6','13','13,2','13,2');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-40','55','0,377','0,498','0,565','0,637','0,713','0,792','0,875','0,959','1,05','1,13','1,22','1,3','1,38','1,45','1,51','1,56','1,58');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-40','55','0,652','0,86','0,977','1,1','1,23','1,37','1,51','1,66','1,81','1,96','2,1','2,25','2,38','2,5','2,61','2,69','2,73');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-40','55','1,11','1,47','1,67','1,88','2,11','2,34','2,58','2,83','3,09','3,34','3,6','3,84','4,07','4,28','4,46','4,6','4,67');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-40','55','1,89','2,49','2,83','3,19','3,56','3,96','4,37','4,8','5,23','5,66','6,09','6,5','6,89','7,24','7,55','7,78','7,91');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-40','55','3,26','4,3','4,88','5,5','6,16','6,84','7,55','8,29','9,03','9,78','10,5','11,2','11,9','12,5','13','13,4','13,7');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R407C','-40','20','0,816','0,981','1,07','1,15','1,23','1,31','1,38','1,45','1,5','1,53','1,53','1,5','1,43','1,27','0,98','0,899','0,95');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R407C','-40','20','1,41','1,7','1,84','1,99','2,13','2,26','2,39','2,5','2,58','2,64','2,65','2,6','2,46','2,2','1,69','1,55','1,64');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R407C','-40','20','2,41','2,9','3,15','3,4','3,64','3,87','4,09','4,27','4,42','4,51','4,53','4,45','4,21','3,76','2,9','2,66','2,81');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R407C','-40','20','4,08','4,91','5,33','5,75','6,16','6,55','6,91','7,23','7,48','7,63','7,67','7,52','7,13','6,36','4,9','4,49','4,75');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R407C','-40','20','7,05','8,48','9,2','9,93','10,6','11,3','11,9','12,5','12,9','13,2','13,2','13','12,3','11','8,46','7,76','8,2');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R407C','-40','25','0,834','1,01','1,1','1,19','1,27','1,36','1,44','1,52','1,58','1,63','1,66','1,66','1,63','1,54','1,37','1,05','0,913');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R407C','-40','25','1,44','1,74','1,89','2,05','2,2','2,35','2,49','2,62','2,73','2,82','2,87','2,87','2,81','2,66','2,36','1,82','1,58');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R407C','-40','25','2,47','2,97','3,24','3,5','3,77','4,02','4,26','4,48','4,67','4,82','4,91','4,91','4,81','4,55','4,04','3,11','2,7');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R407C','-40','25','4,17','5,03','5,48','5,93','6,37','6,81','7,21','7,59','7,91','8,16','8,3','8,31','8,14','7,69','6,84','5,26','4,57');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R407C','-40','25','7,21','8,7','9,47','10,2','11','11,8','12,5','13,1','13,7','14,1','14,3','14,4','14,1','13,3','11,8','9,08','7,89');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R407C','-40','30','0,848','1,03','1,12','1,22','1,31','1,4','1,49','1,58','1,66','1,72','1,77','1,8','1,79','1,75','1,65','1,47','1,12');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R407C','-40','30','1,46','1,77','1,94','2,1','2,26','2,42','2,58','2,73','2,86','2,97','3,06','3,1','3,1','3,03','2,85','2,53','1,94');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R407C','-40','30','2,51','3,04','3,31','3,59','3,87','4,15','4,41','4,66','4,89','5,08','5,23','5,31','5,3','5,17','4,88','4,33','3,32');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R407C','-40','30','4,24','5,14','5,6','6,08','6,55','7,02','7,47','7,89','8,28','8,6','8,85','8,98','8,97','8,76','8,26','7,33','5,62');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R407C','-40','30','7,32','8,87','9,68','10,5','11,3','12,1','12,9','13,6','14,3','14,9','15,3','15,5','15,5','15,1','14,3','12,7','9,71');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R407C','-40','35','0,857','1,04','1,14','1,24','1,34','1,44','1,54','1,63','1,72','1,8','1,86','1,91','1,93','1,93','1,88','1,77','1,56');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R407C','-40','35','1,48','1,8','1,97','2,14','2,31','2,48','2,65','2,82','2,97','3,1','3,21','3,3','3,34','3,33','3,24','3,05','2,7');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R407C','-40','35','2,53','3,08','3,37','3,66','3,95','4,25','4,54','4,82','5,07','5,31','5,5','5,64','5,71','5,69','5,54','5,22','4,62');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R407C','-40','35','4,29','5,21','5,7','6,19','6,69','7,19','7,68','8,15','8,59','8,98','9,3','9,54','9,67','9,63','9,38','8,83','7,82');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R407C','-40','35','7,4','9','9,84','10,7','11,6','12,4','13,3','14,1','14,8','15,5','16,1','16,5','16,7','16,6','16,2','15,2','13,5');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R407C','-40','40','0,862','1,05','1,15','1,25','1,36','1,46','1,57','1,67','1,77','1,86','1,94','2','2,05','2,07','2,06','2','1,88');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R407C','-40','40','1,49','1,82','1,99','2,17','2,35','2,53','2,71','2,89','3,05','3,21','3,35','3,46','3,54','3,58','3,55','3,45','3,24');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R407C','-40','40','2,55','3,11','3,4','3,71','4,02','4,33','4,63','4,94','5,22','5,49','5,72','5,92','6,05','6,12','6,08','5,91','5,55');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R407C','-40','40','4,31','5,26','5,76','6,27','6,8','7,32','7,84','8,35','8,84','9,29','9,68','10','10,2','10,4','10,3','10','9,39');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R407C','-40','40','7,44','9,08','9,95','10,8','11,7','12,6','13,5','14,4','15,3','16','16,7','17,3','17,7','17,9','17,8','17,3','16,2');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R407C','-40','45','0,861','1,05','1,16','1,26','1,37','1,48','1,59','1,7','1,81','1,91','2','2,08','2,14','2,19','2,21','2,19','2,12');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R407C','-40','45','1,49','1,82','2','2,18','2,37','2,56','2,75','2,94','3,12','3,29','3,45','3,59','3,7','3,78','3,81','3,78','3,67');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R407C','-40','45','2,54','3,12','3,42','3,73','4,05','4,38','4,7','5,02','5,33','5,63','5,9','6,14','6,33','6,47','6,52','6,47','6,27');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R407C','-40','45','4,3','5,27','5,79','6,32','6,86','7,41','7,96','8,5','9,03','9,53','9,99','10,4','10,7','10,9','11','10,9','10,6');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R407C','-40','45','7,44','9,11','9,99','10,9','11,8','12,8','13,7','14,7','15,6','16,5','17,3','17,9','18,5','18,9','19,1','18,9','18,3');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R407C','-40','50','0,855','1,05','1,16','1,26','1,38','1,49','1,6','1,72','1,83','1,94','2,04','2,14','2,22','2,28','2,33','2,34','2,32');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R407C','-40','50','1,48','1,82','2','2,18','2,38','2,57','2,77','2,97','3,16','3,35','3,53','3,69','3,83','3,94','4,02','4,04','4');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R407C','-40','50','2,53','3,1','3,41','3,74','4,07','4,4','4,74','5,08','5,41','5,73','6,04','6,31','6,55','6,75','6,87','6,92','6,85');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R407C','-40','50','4,27','5,25','5,78','6,32','6,88','7,45','8,02','8,6','9,16','9,7','10,2','10,7','11,1','11,4','11,6','11,7','11,6');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R407C','-40','50','7,38','9,08','9,98','10,9','11,9','12,9','13,9','14,8','15,8','16,8','17,6','18,5','19,2','19,7','20,1','20,2','20');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R407C','-40','55','0,843','1,04','1,15','1,26','1,37','1,49','1,61','1,73','1,85','1,96','2,07','2,18','2,27','2,36','2,42','2,46','2,47');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R407C','-40','55','1,46','1,8','1,98','2,17','2,37','2,57','2,78','2,98','3,19','3,39','3,58','3,76','3,93','4,07','4,18','4,25','4,27');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R407C','-40','55','2,49','3,07','3,39','3,72','4,05','4,4','4,75','5,1','5,45','5,8','6,13','6,44','6,72','6,96','7,15','7,27','7,3');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R407C','-40','55','4,21','5,2','5,73','6,29','6,86','7,44','8,04','8,63','9,23','9,81','10,4','10,9','11,4','11,8','12,1','12,3','12,4');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R407C','-40','55','7,28','8,99','9,9','10,9','11,8','12,9','13,9','14,9','15,9','16,9','17,9','18,8','19,6','20,3','20,9','21,3','21,3');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-40','20','0,554','0,679','0,743','0,809','0,874','0,936','0,995','1,05','1,09','1,12','1,13','1,12','1,07','0,957','0,741','0,65','0,69');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-40','20','0,957','1,17','1,28','1,4','1,51','1,62','1,72','1,81','1,89','1,94','1,96','1,93','1,84','1,65','1,28','1,12','1,19');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-40','20','1,64','2','2,2','2,39','2,58','2,77','2,94','3,1','3,22','3,31','3,35','3,31','3,15','2,83','2,19','1,92','2,04');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-40','20','2,77','3,39','3,72','4,04','4,37','4,68','4,98','5,24','5,46','5,61','5,67','5,6','5,34','4,79','3,71','3,25','3,45');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-40','20','4,78','5,86','6,42','6,98','7,54','8,09','8,6','9,05','9,43','9,69','9,79','9,67','9,22','8,27','6,4','5,61','5,96');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-40','25','0,548','0,675','0,743','0,811','0,88','0,948','1,01','1,07','1,13','1,17','1,2','1,21','1,19','1,14','1,02','0,786','0,652');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-40','25','0,946','1,17','1,28','1,4','1,52','1,64','1,75','1,86','1,95','2,02','2,08','2,09','2,06','1,96','1,76','1,36','1,13');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-40','25','1,62','2','2,19','2,4','2,6','2,8','2,99','3,17','3,33','3,46','3,55','3,58','3,53','3,36','3','2,32','1,93');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-40','25','2,74','3,38','3,71','4,06','4,4','4,74','5,07','5,37','5,64','5,86','6,01','6,06','5,97','5,68','5,08','3,93','3,26');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-40','25','4,73','5,83','6,41','7,01','7,6','8,19','8,75','9,28','9,74','10,1','10,4','10,5','10,3','9,81','8,78','6,79','5,63');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-40','30','0,536','0,666','0,735','0,806','0,878','0,95','1,02','1,09','1,15','1,21','1,25','1,28','1,29','1,27','1,2','1,07','0,829');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-40','30','0,926','1,15','1,27','1,39','1,52','1,64','1,76','1,88','1,99','2,08','2,16','2,21','2,22','2,19','2,08','1,85','1,43');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-40','30','1,58','1,97','2,17','2,38','2,59','2,81','3,02','3,22','3,4','3,56','3,69','3,78','3,8','3,74','3,55','3,17','2,45');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-40','30','2,68','3,33','3,67','4,03','4,39','4,75','5,1','5,44','5,76','6,03','6,25','6,4','6,44','6,33','6,01','5,37','4,14');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-40','30','4,63','5,75','6,34','6,96','7,58','8,2','8,81','9,4','9,94','10,4','10,8','11,1','11,1','10,9','10,4','9,27','7,16');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-40','35','0,518','0,649','0,719','0,792','0,866','0,942','1,02','1,09','1,16','1,22','1,28','1,33','1,35','1,36','1,33','1,27','1,13');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-40','35','0,896','1,12','1,24','1,37','1,5','1,63','1,76','1,88','2','2,12','2,21','2,29','2,34','2,35','2,31','2,19','1,95');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-40','35','1,53','1,92','2,12','2,34','2,56','2,78','3','3,22','3,43','3,62','3,79','3,92','4','4,02','3,94','3,74','3,33');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-40','35','2,59','3,25','3,6','3,96','4,33','4,71','5,08','5,45','5,8','6,12','6,41','6,63','6,77','6,8','6,67','6,33','5,64');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-40','35','4,48','5,61','6,21','6,84','7,48','8,13','8,78','9,42','10','10,6','11,1','11,4','11,7','11,7','11,5','10,9','9,74');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-40','40','0,495','0,625','0,696','0,769','0,846','0,923','1','1,08','1,16','1,23','1,29','1,35','1,4','1,42','1,43','1,4','1,32');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-40','40','0,855','1,08','1,2','1,33','1,46','1,59','1,73','1,87','2','2,12','2,24','2,33','2,41','2,46','2,47','2,42','2,29');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-40','40','1,46','1,85','2,06','2,27','2,5','2,73','2,96','3,19','3,41','3,63','3,82','3,99','4,12','4,21','4,22','4,13','3,91');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-40','40','2,47','3,13','3,48','3,85','4,23','4,62','5,01','5,4','5,78','6,14','6,47','6,76','6,98','7,12','7,14','7','6,62');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-40','40','4,27','5,4','6,01','6,64','7,3','7,97','8,65','9,33','9,98','10,6','11,2','11,7','12,1','12,3','12,3','12,1','11,4');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-40','45','0,465','0,594','0,664','0,738','0,815','0,894','0,975','1,06','1,14','1,22','1,29','1,36','1,42','1,46','1,49','1,49','1,46');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-40','45','0,803','1,03','1,15','1,27','1,41','1,54','1,68','1,83','1,96','2,1','2,23','2,35','2,45','2,52','2,57','2,57','2,52');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-40','45','1,37','1,75','1,96','2,18','2,41','2,64','2,88','3,12','3,36','3,59','3,81','4,01','4,18','4,32','4,39','4,4','4,31');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-40','45','2,32','2,97','3,32','3,69','4,07','4,47','4,88','5,28','5,69','6,08','6,45','6,79','7,08','7,3','7,44','7,45','7,29');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-40','45','4,01','5,13','5,73','6,37','7,04','7,72','8,42','9,13','9,82','10,5','11,1','11,7','12,2','12,6','12,8','12,9','12,6');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-40','50','0,428','0,554','0,624','0,697','0,774','0,854','0,937','1,02','1,1','1,19','1,27','1,34','1,41','1,47','1,52','1,54','1,55');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-40','50','0,739','0,957','1,08','1,2','1,34','1,48','1,62','1,76','1,91','2,05','2,19','2,32','2,44','2,54','2,62','2,67','2,67');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-40','50','1,26','1,64','1,84','2,06','2,29','2,52','2,77','3,02','3,26','3,51','3,75','3,97','4,18','4,35','4,49','4,56','4,57');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-40','50','2,14','2,77','3,12','3,49','3,87','4,27','4,68','5,1','5,52','5,94','6,34','6,72','7,07','7,37','7,59','7,72','7,73');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-40','50','3,7','4,78','5,39','6,02','6,69','7,38','8,09','8,81','9,54','10,3','11','11,6','12,2','12,7','13,1','13,3','13,3');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-40','55','0,384','0,506','0,574','0,647','0,723','0,803','0,886','0,971','1,06','1,14','1,23','1,31','1,39','1,46','1,52','1,57','1,59');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-40','55','0,663','0,874','0,992','1,12','1,25','1,39','1,53','1,68','1,83','1,98','2,13','2,27','2,4','2,53','2,63','2,71','2,75');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-40','55','1,13','1,5','1,7','1,91','2,14','2,37','2,62','2,87','3,13','3,38','3,64','3,88','4,11','4,32','4,5','4,63','4,71');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-40','55','1,92','2,53','2,87','3,23','3,62','4,02','4,43','4,86','5,29','5,72','6,15','6,57','6,96','7,31','7,61','7,84','7,97');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-40','55','3,32','4,37','4,96','5,58','6,24','6,94','7,65','8,39','9,14','9,89','10,6','11,3','12','12,6','13,1','13,5','13,8');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-60','20','1,18','1,4','1,51','1,62','1,72','1,82','1,91','1,99','2,05','2,08','2,08','2,03','1,91','1,7','1,3','1,25','1,31');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-60','20','2,03','2,41','2,61','2,79','2,98','3,15','3,3','3,43','3,53','3,59','3,58','3,5','3,3','2,93','2,25','2,16','2,27');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-60','20','3,48','4,13','4,46','4,78','5,09','5,39','5,65','5,87','6,04','6,14','6,13','5,99','5,65','5,01','3,84','3,69','3,88');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-60','20','5,89','6,99','7,54','8,09','8,62','9,11','9,56','9,94','10,2','10,4','10,4','10,1','9,56','8,48','6,51','6,25','6,57');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-60','20','10,2','12,1','13','14','14,9','15,7','16,5','17,2','17,7','17,9','17,9','17,5','16,5','14,7','11,2','10,8','11,3');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-60','25','1,22','1,45','1,57','1,68','1,8','1,91','2,01','2,1','2,18','2,23','2,26','2,25','2,19','2,06','1,83','1,4','1,27');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-60','25','2,1','2,5','2,7','2,91','3,11','3,3','3,47','3,63','3,76','3,86','3,91','3,89','3,79','3,57','3,16','2,41','2,2');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-60','25','3,59','4,28','4,63','4,97','5,31','5,64','5,94','6,21','6,44','6,6','6,69','6,66','6,48','6,1','5,4','4,13','3,75');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-60','25','6,08','7,24','7,83','8,42','8,99','9,54','10,1','10,5','10,9','11,2','11,3','11,3','11','10,3','9,14','6,99','6,35');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-60','25','10,5','12,5','13,5','14,5','15,5','16,5','17,4','18,2','18,8','19,3','19,5','19,5','19','17,8','15,8','12,1','11');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-60','30','1,25','1,49','1,62','1,74','1,87','1,99','2,1','2,21','2,3','2,37','2,43','2,45','2,44','2,37','2,22','1,96','1,5');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-60','30','2,16','2,58','2,79','3,01','3,22','3,43','3,63','3,81','3,97','4,1','4,19','4,23','4,21','4,09','3,83','3,38','2,58');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-60','30','3,7','4,41','4,78','5,15','5,51','5,87','6,2','6,52','6,79','7,02','7,17','7,24','7,2','6,99','6,56','5,79','4,42');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-60','30','6,25','7,46','8,09','8,71','9,33','9,93','10,5','11','11,5','11,9','12,1','12,3','12,2','11,8','11,1','9,8','7,48');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-60','30','10,8','12,9','14','15','16,1','17,1','18,1','19','19,9','20,5','21','21,2','21','20,4','19,2','16,9','12,9');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-60','35','1,28','1,53','1,66','1,79','1,92','2,05','2,18','2,3','2,4','2,5','2,57','2,63','2,64','2,62','2,54','2,38','2,09');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-60','35','2,21','2,65','2,87','3,1','3,32','3,55','3,76','3,97','4,15','4,32','4,45','4,53','4,57','4,52','4,38','4,1','3,61');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-60','35','3,78','4,53','4,91','5,3','5,69','6,07','6,44','6,79','7,11','7,38','7,61','7,76','7,81','7,74','7,5','7,02','6,18');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-60','35','6,4','7,66','8,31','8,97','9,62','10,3','10,9','11,5','12','12,5','12,9','13,1','13,2','13,1','12,7','11,9','10,5');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-60','35','11,1','13,2','14,4','15,5','16,6','17,7','18,8','19,8','20,8','21,6','22,2','22,7','22,8','22,6','21,9','20,5','18,1');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-60','40','1,3','1,57','1,7','1,84','1,98','2,11','2,25','2,38','2,5','2,61','2,7','2,78','2,82','2,84','2,8','2,71','2,53');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-60','40','2,25','2,7','2,94','3,17','3,41','3,65','3,88','4,11','4,32','4,5','4,67','4,8','4,88','4,9','4,84','4,68','4,37');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-60','40','3,86','4,62','5,02','5,43','5,84','6,24','6,64','7,02','7,38','7,71','7,98','8,2','8,34','8,38','8,28','8,01','7,48');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-60','40','6,52','7,83','8,5','9,19','9,88','10,6','11,2','11,9','12,5','13','13,5','13,9','14,1','14,2','14','13,5','12,7');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-60','40','11,3','13,5','14,7','15,9','17,1','18,3','19,4','20,5','21,6','22,5','23,3','24','24,4','24,5','24,2','23,4','21,9');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-60','45','1,32','1,59','1,73','1,87','2,02','2,16','2,31','2,45','2,58','2,7','2,81','2,91','2,98','3,02','3,03','2,99','2,88');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-60','45','2,29','2,75','2,99','3,24','3,49','3,74','3,98','4,22','4,45','4,67','4,86','5,02','5,15','5,22','5,23','5,16','4,98');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-60','45','3,91','4,7','5,12','5,54','5,97','6,39','6,81','7,23','7,62','7,98','8,31','8,59','8,8','8,93','8,95','8,83','8,51');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-60','45','6,62','7,96','8,66','9,37','10,1','10,8','11,5','12,2','12,9','13,5','14,1','14,5','14,9','15,1','15,1','14,9','14,4');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-60','45','11,4','13,7','15','16,2','17,4','18,7','19,9','21,1','22,3','23,3','24,3','25,1','25,7','26,1','26,2','25,8','24,9');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R22','-60','50','1,34','1,61','1,76','1,9','2,05','2,2','2,35','2,5','2,65','2,78','2,91','3,02','3,11','3,18','3,22','3,22','3,17');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R22','-60','50','2,31','2,78','3,03','3,29','3,55','3,81','4,07','4,32','4,57','4,81','5,02','5,22','5,38','5,5','5,57','5,56','5,48');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R22','-60','50','3,95','4,76','5,19','5,62','6,07','6,51','6,96','7,39','7,82','8,22','8,59','8,92','9,2','9,4','9,52','9,52','9,37');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R22','-60','50','6,69','8,06','8,78','9,52','10,3','11','11,8','12,5','13,2','13,9','14,5','15,1','15,6','15,9','16,1','16,1','15,9');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R22','-60','50','11,6','13,9','15,2','16,4','17,7','19','20,3','21,6','22,8','24','25,1','26,1','26,9','27,5','27,8','27,8','27,4');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-60','20','0,738','0,906','0,993','1,08','1,17','1,25','1,33','1,4','1,46','1,51','1,52','1,5','1,43','1,29','0,998','0,887','0,942');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-60','20','1,28','1,56','1,72','1,87','2,02','2,16','2,3','2,43','2,53','2,6','2,63','2,6','2,48','2,22','1,72','1,53','1,63');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-60','20','2,18','2,68','2,93','3,19','3,45','3,7','3,94','4,15','4,32','4,45','4,5','4,44','4,24','3,8','2,95','2,62','2,78');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-60','20','3,69','4,53','4,96','5,41','5,84','6,27','6,67','7,02','7,32','7,53','7,61','7,52','7,17','6,44','4,99','4,43','4,71');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-60','20','6,38','7,82','8,58','9,34','10,1','10,8','11,5','12,1','12,6','13','13,1','13','12,4','11,1','8,62','7,66','8,14');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-60','25','0,73','0,902','0,992','1,08','1,18','1,27','1,36','1,44','1,51','1,57','1,61','1,63','1,61','1,53','1,37','1,06','0,891');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-60','25','1,26','1,56','1,71','1,87','2,03','2,19','2,35','2,49','2,61','2,72','2,79','2,81','2,77','2,64','2,36','1,83','1,54');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-60','25','2,16','2,66','2,93','3,2','3,48','3,75','4,01','4,26','4,47','4,65','4,77','4,81','4,74','4,52','4,04','3,13','2,63');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-60','25','3,65','4,51','4,96','5,42','5,89','6,35','6,79','7,2','7,57','7,87','8,07','8,14','8,03','7,64','6,84','5,29','4,45');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-60','25','6,31','7,79','8,57','9,37','10,2','11','11,7','12,4','13,1','13,6','13,9','14,1','13,9','13,2','11,8','9,14','7,69');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-60','30','0,715','0,889','0,982','1,08','1,17','1,27','1,37','1,46','1,54','1,62','1,68','1,72','1,73','1,7','1,62','1,45','1,12');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-60','30','1,23','1,54','1,7','1,86','2,03','2,2','2,36','2,52','2,67','2,8','2,9','2,97','2,99','2,94','2,8','2,5','1,93');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-60','30','2,11','2,63','2,9','3,18','3,47','3,76','4,04','4,31','4,56','4,79','4,96','5,08','5,12','5,03','4,78','4,28','3,3');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-60','30','3,57','4,45','4,91','5,39','5,87','6,36','6,84','7,3','7,72','8,1','8,4','8,6','8,66','8,52','8,1','7,23','5,59');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-60','30','6,17','7,68','8,48','9,31','10,1','11','11,8','12,6','13,3','14','14,5','14,9','15','14,7','14','12,5','9,65');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-60','35','0,692','0,867','0,962','1,06','1,16','1,26','1,36','1,46','1,56','1,65','1,72','1,78','1,82','1,83','1,8','1,71','1,52');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-60','35','1,2','1,5','1,66','1,83','2','2,18','2,35','2,53','2,69','2,84','2,97','3,08','3,15','3,16','3,11','2,95','2,63');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-60','35','2,04','2,56','2,84','3,13','3,43','3,73','4,03','4,32','4,6','4,86','5,09','5,27','5,38','5,41','5,31','5,04','4,5');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-60','35','3,46','4,34','4,81','5,3','5,8','6,31','6,82','7,31','7,79','8,23','8,61','8,91','9,11','9,15','8,99','8,53','7,61');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-60','35','5,98','7,49','8,31','9,15','10','10,9','11,8','12,6','13,5','14,2','14,9','15,4','15,7','15,8','15,5','14,7','13,1');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-60','40','0,661','0,836','0,931','1,03','1,13','1,24','1,34','1,45','1,55','1,65','1,74','1,82','1,88','1,92','1,92','1,89','1,79');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-60','40','1,14','1,44','1,61','1,78','1,96','2,14','2,32','2,5','2,68','2,85','3,01','3,14','3,25','3,31','3,32','3,26','3,09');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-60','40','1,95','2,47','2,75','3,04','3,35','3,66','3,97','4,28','4,59','4,87','5,14','5,37','5,55','5,66','5,68','5,57','5,28');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-60','40','3,3','4,18','4,65','5,15','5,66','6,19','6,72','7,25','7,76','8,25','8,7','9,09','9,39','9,59','9,62','9,43','8,93');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-60','40','5,7','7,22','8,04','8,89','9,78','10,7','11,6','12,5','13,4','14,2','15','15,7','16,2','16,6','16,6','16,3','15,4');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-60','45','0,621','0,794','0,889','0,988','1,09','1,2','1,31','1,42','1,53','1,63','1,73','1,83','1,91','1,97','2','2,01','1,97');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-60','45','1,07','1,37','1,53','1,71','1,89','2,07','2,26','2,45','2,64','2,82','3','3,16','3,29','3,4','3,46','3,47','3,4');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-60','45','1,83','2,35','2,63','2,92','3,23','3,54','3,87','4,19','4,51','4,83','5,13','5,4','5,63','5,81','5,92','5,94','5,81');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-60','45','3,1','3,97','4,44','4,94','5,46','6','6,54','7,09','7,64','8,17','8,67','9,13','9,53','9,84','10','10','9,84');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-60','45','5,36','6,86','7,67','8,53','9,43','10,4','11,3','12,3','13,2','14,1','15','15,8','16,5','17','17,3','17,3','17');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R404A','-60','50','0,572','0,741','0,835','0,934','1,04','1,15','1,26','1,37','1,48','1,6','1,71','1,81','1,9','1,98','2,05','2,08','2,09');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R404A','-60','50','0,987','1,28','1,44','1,61','1,79','1,98','2,17','2,37','2,56','2,76','2,95','3,13','3,29','3,43','3,54','3,6','3,6');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R404A','-60','50','1,69','2,19','2,47','2,76','3,07','3,39','3,71','4,05','4,39','4,72','5,04','5,35','5,63','5,86','6,05','6,16','6,16');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R404A','-60','50','2,86','3,71','4,17','4,67','5,19','5,73','6,29','6,85','7,42','7,99','8,53','9,05','9,52','9,92','10,2','10,4','10,4');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R404A','-60','50','4,94','6,4','7,21','8,06','8,96','9,9','10,9','11,8','12,8','13,8','14,7','15,6','16,4','17,1','17,7','18','18');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-60','20','0,75','0,919','1,01','1,1','1,18','1,27','1,35','1,42','1,48','1,52','1,53','1,52','1,45','1,3','1','0,879','0,934');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-60','20','1,3','1,59','1,74','1,89','2,04','2,19','2,33','2,45','2,55','2,62','2,65','2,62','2,5','2,24','1,73','1,52','1,61');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-60','20','2,22','2,71','2,97','3,24','3,49','3,75','3,98','4,19','4,37','4,49','4,53','4,48','4,27','3,83','2,97','2,6','2,76');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-60','20','3,75','4,59','5,03','5,48','5,91','6,34','6,74','7,09','7,39','7,59','7,67','7,58','7,23','6,48','5,02','4,4','4,67');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-60','20','6,48','7,93','8,69','9,46','10,2','11','11,6','12,3','12,8','13,1','13,3','13,1','12,5','11,2','8,67','7,6','8,07');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-60','25','0,742','0,914','1,01','1,1','1,19','1,28','1,37','1,45','1,53','1,59','1,63','1,64','1,62','1,54','1,38','1,06','0,883');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-60','25','1,28','1,58','1,74','1,9','2,06','2,22','2,37','2,51','2,64','2,74','2,81','2,83','2,79','2,66','2,38','1,84','1,53');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-60','25','2,19','2,7','2,97','3,25','3,52','3,79','4,05','4,3','4,51','4,69','4,81','4,85','4,78','4,54','4,07','3,14','2,61');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-60','25','3,71','4,57','5,03','5,49','5,96','6,42','6,86','7,27','7,64','7,94','8,14','8,2','8,08','7,69','6,88','5,32','4,42');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-60','25','6,41','7,9','8,68','9,49','10,3','11,1','11,8','12,6','13,2','13,7','14,1','14,2','14','13,3','11,9','9,19','7,63');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-60','30','0,726','0,901','0,995','1,09','1,19','1,29','1,38','1,47','1,56','1,63','1,69','1,73','1,74','1,71','1,63','1,45','1,12');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-60','30','1,25','1,56','1,72','1,88','2,05','2,22','2,39','2,55','2,69','2,82','2,92','2,99','3,01','2,96','2,81','2,51','1,94');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-60','30','2,14','2,66','2,94','3,22','3,51','3,8','4,08','4,35','4,61','4,83','5','5,12','5,15','5,06','4,81','4,3','3,32');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-60','30','3,63','4,51','4,97','5,45','5,94','6,43','6,91','7,37','7,79','8,17','8,47','8,66','8,72','8,57','8,14','7,27','5,61');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-60','30','6,27','7,78','8,59','9,42','10,3','11,1','11,9','12,7','13,5','14,1','14,6','15','15,1','14,8','14,1','12,6','9,69');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-60','35','0,702','0,879','0,974','1,07','1,17','1,27','1,38','1,48','1,57','1,66','1,73','1,79','1,83','1,84','1,81','1,71','1,53');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-60','35','1,21','1,52','1,68','1,85','2,03','2,2','2,38','2,55','2,71','2,86','3','3,1','3,17','3,18','3,12','2,96','2,64');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-60','35','2,07','2,6','2,88','3,17','3,47','3,77','4,07','4,36','4,64','4,9','5,13','5,3','5,42','5,44','5,34','5,06','4,51');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-60','35','3,51','4,39','4,87','5,36','5,86','6,37','6,88','7,38','7,86','8,29','8,67','8,97','9,17','9,21','9,04','8,57','7,64');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-60','35','6,06','7,59','8,41','9,26','10,1','11','11,9','12,7','13,6','14,3','15','15,5','15,8','15,9','15,6','14,8','13,2');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-60','40','0,67','0,846','0,942','1,04','1,14','1,25','1,36','1,46','1,56','1,66','1,75','1,83','1,89','1,93','1,93','1,89','1,79');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-60','40','1,16','1,46','1,63','1,8','1,98','2,16','2,34','2,53','2,7','2,87','3,03','3,16','3,27','3,33','3,34','3,27','3,1');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-60','40','1,98','2,5','2,78','3,08','3,38','3,69','4,01','4,32','4,62','4,91','5,18','5,41','5,58','5,69','5,71','5,6','5,3');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-60','40','3,35','4,23','4,71','5,21','5,72','6,25','6,78','7,31','7,82','8,31','8,76','9,15','9,45','9,64','9,66','9,47','8,97');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-60','40','5,79','7,31','8,14','9','9,89','10,8','11,7','12,6','13,5','14,4','15,1','15,8','16,3','16,6','16,7','16,4','15,5');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-60','45','0,629','0,804','0,899','0,999','1,1','1,21','1,32','1,43','1,54','1,65','1,75','1,84','1,92','1,98','2,01','2,02','1,97');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-60','45','1,09','1,39','1,55','1,73','1,91','2,09','2,28','2,47','2,66','2,84','3,02','3,18','3,31','3,42','3,48','3,48','3,41');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-60','45','1,86','2,37','2,66','2,95','3,26','3,58','3,9','4,23','4,55','4,86','5,16','5,43','5,66','5,84','5,95','5,96','5,83');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-60','45','3,15','4,02','4,5','5','5,52','6,05','6,6','7,15','7,7','8,23','8,73','9,19','9,59','9,89','10,1','10,1','9,87');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-60','45','5,43','6,94','7,76','8,63','9,53','10,5','11,4','12,4','13,3','14,2','15,1','15,9','16,6','17,1','17,4','17,4','17,1');
-INSERT INTO "RFGB_CAPACITY" VALUES ('1','G-1','1,1','R507','-60','50','0,579','0,75','0,844','0,944','1,05','1,16','1,27','1,38','1,5','1,61','1,72','1,82','1,91','1,99','2,06','2,09','2,09');
-INSERT INTO "RFGB_CAPACITY" VALUES ('2','G-2','1,4','R507','-60','50','1','1,3','1,46','1,63','1,81','2','2,19','2,39','2,58','2,78','2,97','3,15','3,31','3,45','3,55','3,61','3,61');
-INSERT INTO "RFGB_CAPACITY" VALUES ('3','G-3','1,9','R507','-60','50','1,71','2,22','2,49','2,79','3,1','3,42','3,75','4,08','4,42','4,75','5,08','5,38','5,66','5,89','6,07','6,18','6,18');
-INSERT INTO "RFGB_CAPACITY" VALUES ('4','G-4','2,4','R507','-60','50','2,9','3,75','4,22','4,72','5,24','5,78','6,34','6,91','7,48','8,04','8,59','9,11','9,57','9,97','10,3','10,5','10,5');
-INSERT INTO "RFGB_CAPACITY" VALUES ('5','G-5','3,2','R507','-60','50','5','6,48','7,29','8,15','9,05','9,99','11','11,9','12,9','13,9','14,8','15,7','16,5','17,2','17,8','18,1','18,1');
+INSERT INTO "RFGB_CAPACITY" VALUES
+('Size','Orifice code','Orifice diameter (mm)','Refrigerant','Range','Tcond','-60','-50','-45','-40','-35','-30','-25','-20','-15','-10','-5','0','5','10','15','20','25'),
+('1','G-1','Orifice 1,1 mm','R22','-40','20','0,87','1,03','1,11','1,19','1,27','1,35','1,41','1,47','1,51','1,53','1,53','1,5','1,41','1,25','0,961','0,922','0,97'),
+('2','G-2','Orifice 1,4 mm','R22','-40','20','1,5','1,78','1,92','2,06','2,2','2,32','2,44','2,54','2,61','2,65','2,65','2,58','2,44','2,16','1,66','1,59','1,68'),
+('3','G-3','Orifice 1,9 mm','R22','-40','20','2,57','3,05','3,29','3,53','3,76','3,98','4,17','4,34','4,46','4,53','4,53','4,42','4,17','3,7','2,84','2,72','2,87'),
+('4','G-4','Orifice 2,4 mm','R22','-40','20','4,35','5,16','5,57','5,97','6,36','6,73','7,06','7,34','7,55','7,67','7,66','7,48','7,06','6,26','4,8','4,61','4,85'),
+('5','G-5','Orifice 3,2 mm','R22','-40','20','7,51','8,91','9,62','10,3','11','11,6','12,2','12,7','13','13,2','13,2','12,9','12,2','10,8','8,3','7,96','8,38'),
+('1','G-1','Orifice 1,1 mm','R22','-40','30','0,923','1,1','1,19','1,29','1,38','1,47','1,55','1,63','1,7','1,75','1,79','1,81','1,8','1,75','1,64','1,45','1,1'),
+('2','G-2','Orifice 1,4 mm','R22','-40','30','1,59','1,9','2,06','2,22','2,38','2,53','2,68','2,81','2,93','3,03','3,1','3,13','3,11','3,02','2,83','2,5','1,91'),
+('3','G-3','Orifice 1,9 mm','R22','-40','30','2,73','3,26','3,53','3,8','4,07','4,33','4,58','4,81','5,01','5,18','5,3','5,35','5,31','5,16','4,84','4,27','3,26'),
+('4','G-4','Orifice 2,4 mm','R22','-40','30','4,62','5,51','5,97','6,43','6,89','7,33','7,75','8,14','8,48','8,77','8,96','9,05','8,99','8,73','8,19','7,23','5,52'),
+('5','G-5','Orifice 3,2 mm','R22','-40','30','7,97','9,52','10,3','11,1','11,9','12,7','13,4','14,1','14,7','15,1','15,5','15,6','15,5','15,1','14,2','12,5','9,53'),
+('1','G-1','Orifice 1,1 mm','R22','-40','40','0,963','1,16','1,26','1,36','1,46','1,56','1,66','1,75','1,84','1,93','2','2,05','2,08','2,09','2,07','2','1,87'),
+('2','G-2','Orifice 1,4 mm','R22','-40','40','1,66','2','2,17','2,34','2,52','2,7','2,87','3,03','3,19','3,33','3,45','3,54','3,6','3,62','3,58','3,46','3,23'),
+('3','G-3','Orifice 1,9 mm','R22','-40','40','2,85','3,41','3,71','4,01','4,31','4,61','4,9','5,18','5,45','5,69','5,89','6,06','6,16','6,19','6,12','5,91','5,52'),
+('4','G-4','Orifice 2,4 mm','R22','-40','40','4,82','5,78','6,28','6,78','7,29','7,8','8,3','8,77','9,22','9,63','9,98','10,2','10,4','10,5','10,3','10','9,34'),
+('5','G-5','Orifice 3,2 mm','R22','-40','40','8,32','9,98','10,8','11,7','12,6','13,5','14,3','15,2','15,9','16,6','17,2','17,7','18','18,1','17,9','17,3','16,1'),
+('1','G-1','Orifice 1,1 mm','R22','-40','50','0,988','1,19','1,3','1,41','1,52','1,63','1,74','1,85','1,95','2,05','2,15','2,23','2,3','2,35','2,38','2,38','2,34'),
+('2','G-2','Orifice 1,4 mm','R22','-40','50','1,71','2,06','2,24','2,43','2,62','2,81','3','3,19','3,37','3,55','3,71','3,85','3,97','4,06','4,11','4,11','4,04'),
+('3','G-3','Orifice 1,9 mm','R22','-40','50','2,92','3,52','3,83','4,15','4,48','4,81','5,14','5,46','5,77','6,07','6,34','6,59','6,79','6,94','7,03','7,03','6,92'),
+('4','G-4','Orifice 2,4 mm','R22','-40','50','4,94','5,95','6,48','7,03','7,58','8,14','8,69','9,24','9,77','10,3','10,7','11,1','11,5','11,7','11,9','11,9','11,7'),
+('5','G-5','Orifice 3,2 mm','R22','-40','50','8,53','10,3','11,2','12,1','13,1','14,1','15','16','16,9','17,7','18,5','19,3','19,8','20,3','20,5','20,5','20,2'),
+('1','G-1','Orifice 1,1 mm','R22','-40','55','0,993','1,2','1,31','1,42','1,53','1,65','1,77','1,88','1,99','2,1','2,2','2,3','2,38','2,45','2,5','2,52','2,52'),
+('2','G-2','Orifice 1,4 mm','R22','-40','55','1,72','2,07','2,26','2,45','2,65','2,85','3,05','3,25','3,44','3,63','3,81','3,97','4,11','4,23','4,32','4,36','4,35'),
+('3','G-3','Orifice 1,9 mm','R22','-40','55','2,93','3,54','3,87','4,2','4,53','4,87','5,22','5,56','5,89','6,21','6,51','6,79','7,03','7,24','7,38','7,46','7,44'),
+('4','G-4','Orifice 2,4 mm','R22','-40','55','4,97','6','6,54','7,1','7,67','8,25','8,83','9,4','9,97','10,5','11','11,5','11,9','12,2','12,5','12,6','12,6'),
+('5','G-5','Orifice 3,2 mm','R22','-40','55','8,58','10,4','11,3','12,3','13,3','14,2','15,2','16,2','17,2','18,2','19','19,8','20,6','21,2','21,6','21,8','21,7'),
+('1','G-1','Orifice 1,1 mm','R134a','-40','20','0,526','0,654','0,722','0,791','0,861','0,929','0,995','1,06','1,11','1,15','1,17','1,16','1,11','1,01','0,862','0,92','0,981'),
+('2','G-2','Orifice 1,4 mm','R134a','-40','20','0,909','1,13','1,25','1,37','1,49','1,61','1,72','1,82','1,91','1,98','2,01','2','1,92','1,74','1,49','1,59','1,69'),
+('3','G-3','Orifice 1,9 mm','R134a','-40','20','1,55','1,93','2,13','2,34','2,54','2,75','2,94','3,12','3,27','3,39','3,45','3,43','3,29','2,97','2,55','2,72','2,9'),
+('4','G-4','Orifice 2,4 mm','R134a','-40','20','2,63','3,27','3,61','3,96','4,3','4,65','4,97','5,28','5,53','5,73','5,83','5,8','5,57','5,03','4,31','4,6','4,9'),
+('5','G-5','Orifice 3,2 mm','R134a','-40','20','4,54','5,65','6,23','6,83','7,43','8,03','8,59','9,11','9,56','9,9','10,1','10','9,62','8,69','7,44','7,95','8,47'),
+('1','G-1','Orifice 1,1 mm','R134a','-40','30','0,548','0,687','0,762','0,84','0,919','1','1,08','1,16','1,23','1,3','1,35','1,39','1,41','1,39','1,33','1,19','0,927'),
+('2','G-2','Orifice 1,4 mm','R134a','-40','30','0,946','1,19','1,32','1,45','1,59','1,73','1,87','2','2,13','2,24','2,34','2,4','2,43','2,41','2,3','2,06','1,6'),
+('3','G-3','Orifice 1,9 mm','R134a','-40','30','1,62','2,03','2,25','2,48','2,72','2,95','3,19','3,42','3,64','3,83','4','4,11','4,16','4,11','3,93','3,53','2,74'),
+('4','G-4','Orifice 2,4 mm','R134a','-40','30','2,74','3,43','3,81','4,2','4,6','5','5,4','5,79','6,16','6,49','6,76','6,96','7,04','6,96','6,65','5,97','4,64'),
+('5','G-5','Orifice 3,2 mm','R134a','-40','30','4,73','5,93','6,58','7,25','7,94','8,64','9,33','10','10,6','11,2','11,7','12','12,2','12','11,5','10,3','8,01'),
+('1','G-1','Orifice 1,1 mm','R134a','-40','40','0,556','0,704','0,784','0,868','0,956','1,05','1,14','1,23','1,32','1,41','1,49','1,56','1,62','1,65','1,66','1,64','1,56'),
+('2','G-2','Orifice 1,4 mm','R134a','-40','40','0,961','1,22','1,35','1,5','1,65','1,81','1,97','2,12','2,28','2,43','2,57','2,69','2,79','2,86','2,88','2,83','2,69'),
+('3','G-3','Orifice 1,9 mm','R134a','-40','40','1,64','2,08','2,32','2,57','2,82','3,09','3,36','3,63','3,9','4,16','4,39','4,6','4,77','4,89','4,92','4,84','4,6'),
+('4','G-4','Orifice 2,4 mm','R134a','-40','40','2,78','3,52','3,92','4,34','4,78','5,23','5,69','6,15','6,6','7,03','7,44','7,79','8,08','8,27','8,32','8,19','7,79'),
+('5','G-5','Orifice 3,2 mm','R134a','-40','40','4,8','6,08','6,77','7,5','8,26','9,03','9,83','10,6','11,4','12,1','12,8','13,5','14','14,3','14,4','14,1','13,4'),
+('1','G-1','Orifice 1,1 mm','R134a','-40','50','0,549','0,701','0,785','0,874','0,968','1,07','1,17','1,27','1,37','1,47','1,57','1,67','1,76','1,83','1,89','1,93','1,93'),
+('2','G-2','Orifice 1,4 mm','R134a','-40','50','0,948','1,21','1,36','1,51','1,67','1,84','2,01','2,19','2,37','2,55','2,72','2,88','3,03','3,16','3,26','3,33','3,33'),
+('3','G-3','Orifice 1,9 mm','R134a','-40','50','1,62','2,07','2,32','2,58','2,86','3,15','3,44','3,75','4,05','4,35','4,65','4,93','5,19','5,41','5,58','5,69','5,7'),
+('4','G-4','Orifice 2,4 mm','R134a','-40','50','2,74','3,51','3,93','4,37','4,84','5,33','5,83','6,34','6,86','7,37','7,87','8,35','8,78','9,16','9,45','9,63','9,65'),
+('5','G-5','Orifice 3,2 mm','R134a','-40','50','4,74','6,06','6,78','7,55','8,36','9,2','10,1','11','11,8','12,7','13,6','14,4','15,2','15,8','16,3','16,6','16,7'),
+('1','G-1','Orifice 1,1 mm','R134a','-40','55','0,538','0,692','0,777','0,868','0,963','1,06','1,17','1,27','1,38','1,49','1,6','1,7','1,8','1,89','1,97','2,03','2,06'),
+('2','G-2','Orifice 1,4 mm','R134a','-40','55','0,93','1,2','1,34','1,5','1,66','1,84','2,02','2,2','2,39','2,58','2,76','2,94','3,11','3,27','3,4','3,5','3,56'),
+('3','G-3','Orifice 1,9 mm','R134a','-40','55','1,59','2,05','2,3','2,56','2,85','3,14','3,45','3,76','4,08','4,41','4,73','5,03','5,33','5,59','5,82','5,99','6,09'),
+('4','G-4','Orifice 2,4 mm','R134a','-40','55','2,69','3,46','3,89','4,34','4,82','5,32','5,84','6,37','6,91','7,46','8','8,52','9,01','9,46','9,85','10,1','10,3'),
+('5','G-5','Orifice 3,2 mm','R134a','-40','55','4,65','5,98','6,71','7,5','8,32','9,18','10,1','11','11,9','12,9','13,8','14,7','15,6','16,3','17','17,5','17,8'),
+('1','G-1','Orifice 1,1 mm','R404A','-40','20','0,543','0,666','0,73','0,795','0,859','0,922','0,98','1,03','1,08','1,11','1,12','1,11','1,06','0,947','0,734','0,652','0,693'),
+('2','G-2','Orifice 1,4 mm','R404A','-40','20','0,938','1,15','1,26','1,37','1,48','1,59','1,69','1,78','1,86','1,91','1,93','1,91','1,82','1,64','1,27','1,13','1,2'),
+('3','G-3','Orifice 1,9 mm','R404A','-40','20','1,6','1,97','2,16','2,35','2,54','2,72','2,9','3,05','3,18','3,27','3,31','3,27','3,12','2,8','2,17','1,93','2,05'),
+('4','G-4','Orifice 2,4 mm','R404A','-40','20','2,71','3,33','3,65','3,98','4,3','4,61','4,9','5,16','5,38','5,54','5,6','5,53','5,28','4,73','3,67','3,26','3,46'),
+('5','G-5','Orifice 3,2 mm','R404A','-40','20','4,69','5,75','6,31','6,87','7,42','7,96','8,47','8,92','9,3','9,56','9,67','9,55','9,11','8,18','6,34','5,63','5,98'),
+('1','G-1','Orifice 1,1 mm','R404A','-40','30','0,526','0,654','0,722','0,793','0,864','0,936','1,01','1,07','1,14','1,19','1,24','1,27','1,27','1,25','1,19','1,06','0,822'),
+('2','G-2','Orifice 1,4 mm','R404A','-40','30','0,908','1,13','1,25','1,37','1,49','1,62','1,74','1,85','1,96','2,06','2,13','2,19','2,2','2,16','2,06','1,84','1,42'),
+('3','G-3','Orifice 1,9 mm','R404A','-40','30','1,55','1,93','2,13','2,34','2,55','2,76','2,97','3,17','3,36','3,52','3,65','3,74','3,76','3,7','3,52','3,14','2,43'),
+('4','G-4','Orifice 2,4 mm','R404A','-40','30','2,63','3,27','3,61','3,96','4,32','4,68','5,03','5,37','5,68','5,96','6,18','6,33','6,37','6,27','5,95','5,32','4,11'),
+('5','G-5','Orifice 3,2 mm','R404A','-40','30','4,54','5,65','6,24','6,84','7,46','8,08','8,69','9,27','9,81','10,3','10,7','10,9','11','10,8','10,3','9,19','7,1'),
+('1','G-1','Orifice 1,1 mm','R404A','-40','40','0,486','0,615','0,684','0,757','0,833','0,91','0,988','1,07','1,14','1,21','1,28','1,34','1,38','1,41','1,41','1,39','1,31'),
+('2','G-2','Orifice 1,4 mm','R404A','-40','40','0,839','1,06','1,18','1,31','1,44','1,57','1,71','1,84','1,97','2,1','2,21','2,31','2,39','2,44','2,44','2,4','2,27'),
+('3','G-3','Orifice 1,9 mm','R404A','-40','40','1,44','1,82','2,02','2,24','2,46','2,69','2,92','3,15','3,37','3,58','3,78','3,95','4,08','4,17','4,18','4,1','3,88'),
+('4','G-4','Orifice 2,4 mm','R404A','-40','40','2,43','3,07','3,42','3,79','4,16','4,55','4,94','5,33','5,71','6,07','6,4','6,68','6,91','7,05','7,07','6,94','6,57'),
+('5','G-5','Orifice 3,2 mm','R404A','-40','40','4,2','5,31','5,91','6,54','7,19','7,86','8,53','9,2','9,86','10,5','11,1','11,5','11,9','12,2','12,2','12','11,3'),
+('1','G-1','Orifice 1,1 mm','R404A','-40','50','0,42','0,545','0,614','0,687','0,763','0,843','0,925','1,01','1,09','1,17','1,26','1,33','1,4','1,46','1,51','1,53','1,53'),
+('2','G-2','Orifice 1,4 mm','R404A','-40','50','0,726','0,941','1,06','1,19','1,32','1,46','1,6','1,74','1,89','2,03','2,17','2,3','2,42','2,52','2,6','2,65','2,65'),
+('3','G-3','Orifice 1,9 mm','R404A','-40','50','1,24','1,61','1,81','2,03','2,25','2,49','2,73','2,98','3,23','3,47','3,71','3,93','4,14','4,31','4,45','4,53','4,53'),
+('4','G-4','Orifice 2,4 mm','R404A','-40','50','2,1','2,73','3,07','3,43','3,82','4,21','4,62','5,04','5,46','5,87','6,28','6,66','7','7,3','7,53','7,66','7,67'),
+('5','G-5','Orifice 3,2 mm','R404A','-40','50','3,63','4,71','5,3','5,93','6,59','7,28','7,98','8,7','9,43','10,1','10,8','11,5','12,1','12,6','13','13,2','13,2'),
+('1','G-1','Orifice 1,1 mm','R404A','-40','55','0,377','0,498','0,565','0,637','0,713','0,792','0,875','0,959','1,05','1,13','1,22','1,3','1,38','1,45','1,51','1,56','1,58'),
+('2','G-2','Orifice 1,4 mm','R404A','-40','55','0,652','0,86','0,977','1,1','1,23','1,37','1,51','1,66','1,81','1,96','2,1','2,25','2,38','2,5','2,61','2,69','2,73'),
+('3','G-3','Orifice 1,9 mm','R404A','-40','55','1,11','1,47','1,67','1,88','2,11','2,34','2,58','2,83','3,09','3,34','3,6','3,84','4,07','4,28','4,46','4,6','4,67'),
+('4','G-4','Orifice 2,4 mm','R404A','-40','55','1,89','2,49','2,83','3,19','3,56','3,96','4,37','4,8','5,23','5,66','6,09','6,5','6,89','7,24','7,55','7,78','7,91'),
+('5','G-5','Orifice 3,2 mm','R404A','-40','55','3,26','4,3','4,88','5,5','6,16','6,84','7,55','8,29','9,03','9,78','10,5','11,2','11,9','12,5','13','13,4','13,7'),
+('1','G-1','Orifice 1,1 mm','R407C','-40','20','0,816','0,981','1,07','1,15','1,23','1,31','1,38','1,45','1,5','1,53','1,53','1,5','1,43','1,27','0,98','0,899','0,95'),
+('2','G-2','Orifice 1,4 mm','R407C','-40','20','1,41','1,7','1,84','1,99','2,13','2,26','2,39','2,5','2,58','2,64','2,65','2,6','2,46','2,2','1,69','1,55','1,64'),
+('3','G-3','Orifice 1,9 mm','R407C','-40','20','2,41','2,9','3,15','3,4','3,64','3,87','4,09','4,27','4,42','4,51','4,53','4,45','4,21','3,76','2,9','2,66','2,81'),
+('4','G-4','Orifice 2,4 mm','R407C','-40','20','4,08','4,91','5,33','5,75','6,16','6,55','6,91','7,23','7,48','7,63','7,67','7,52','7,13','6,36','4,9','4,49','4,75'),
+('5','G-5','Orifice 3,2 mm','R407C','-40','20','7,05','8,48','9,2','9,93','10,6','11,3','11,9','12,5','12,9','13,2','13,2','13','12,3','11','8,46','7,76','8,2'),
+('1','G-1','Orifice 1,1 mm','R407C','-40','30','0,848','1,03','1,12','1,22','1,31','1,4','1,49','1,58','1,66','1,72','1,77','1,8','1,79','1,75','1,65','1,47','1,12'),
+('2','G-2','Orifice 1,4 mm','R407C','-40','30','1,46','1,77','1,94','2,1','2,26','2,42','2,58','2,73','2,86','2,97','3,06','3,1','3,1','3,03','2,85','2,53','1,94'),
+('3','G-3','Orifice 1,9 mm','R407C','-40','30','2,51','3,04','3,31','3,59','3,87','4,15','4,41','4,66','4,89','5,08','5,23','5,31','5,3','5,17','4,88','4,33','3,32'),
+('4','G-4','Orifice 2,4 mm','R407C','-40','30','4,24','5,14','5,6','6,08','6,55','7,02','7,47','7,89','8,28','8,6','8,85','8,98','8,97','8,76','8,26','7,33','5,62'),
+('5','G-5','Orifice 3,2 mm','R407C','-40','30','7,32','8,87','9,68','10,5','11,3','12,1','12,9','13,6','14,3','14,9','15,3','15,5','15,5','15,1','14,3','12,7','9,71'),
+('1','G-1','Orifice 1,1 mm','R407C','-40','40','0,862','1,05','1,15','1,25','1,36','1,46','1,57','1,67','1,77','1,86','1,94','2','2,05','2,07','2,06','2','1,88'),
+('2','G-2','Orifice 1,4 mm','R407C','-40','40','1,49','1,82','1,99','2,17','2,35','2,53','2,71','2,89','3,05','3,21','3,35','3,46','3,54','3,58','3,55','3,45','3,24'),
+('3','G-3','Orifice 1,9 mm','R407C','-40','40','2,55','3,11','3,4','3,71','4,02','4,33','4,63','4,94','5,22','5,49','5,72','5,92','6,05','6,12','6,08','5,91','5,55'),
+('4','G-4','Orifice 2,4 mm','R407C','-40','40','4,31','5,26','5,76','6,27','6,8','7,32','7,84','8,35','8,84','9,29','9,68','10','10,2','10,4','10,3','10','9,39'),
+('5','G-5','Orifice 3,2 mm','R407C','-40','40','7,44','9,08','9,95','10,8','11,7','12,6','13,5','14,4','15,3','16','16,7','17,3','17,7','17,9','17,8','17,3','16,2'),
+('1','G-1','Orifice 1,1 mm','R407C','-40','50','0,855','1,05','1,16','1,26','1,38','1,49','1,6','1,72','1,83','1,94','2,04','2,14','2,22','2,28','2,33','2,34','2,32'),
+('2','G-2','Orifice 1,4 mm','R407C','-40','50','1,48','1,82','2','2,18','2,38','2,57','2,77','2,97','3,16','3,35','3,53','3,69','3,83','3,94','4,02','4,04','4'),
+('3','G-3','Orifice 1,9 mm','R407C','-40','50','2,53','3,1','3,41','3,74','4,07','4,4','4,74','5,08','5,41','5,73','6,04','6,31','6,55','6,75','6,87','6,92','6,85'),
+('4','G-4','Orifice 2,4 mm','R407C','-40','50','4,27','5,25','5,78','6,32','6,88','7,45','8,02','8,6','9,16','9,7','10,2','10,7','11,1','11,4','11,6','11,7','11,6'),
+('5','G-5','Orifice 3,2 mm','R407C','-40','50','7,38','9,08','9,98','10,9','11,9','12,9','13,9','14,8','15,8','16,8','17,6','18,5','19,2','19,7','20,1','20,2','20'),
+('1','G-1','Orifice 1,1 mm','R407C','-40','55','0,843','1,04','1,15','1,26','1,37','1,49','1,61','1,73','1,85','1,96','2,07','2,18','2,27','2,36','2,42','2,46','2,47'),
+('2','G-2','Orifice 1,4 mm','R407C','-40','55','1,46','1,8','1,98','2,17','2,37','2,57','2,78','2,98','3,19','3,39','3,58','3,76','3,93','4,07','4,18','4,25','4,27'),
+('3','G-3','Orifice 1,9 mm','R407C','-40','55','2,49','3,07','3,39','3,72','4,05','4,4','4,75','5,1','5,45','5,8','6,13','6,44','6,72','6,96','7,15','7,27','7,3'),
+('4','G-4','Orifice 2,4 mm','R407C','-40','55','4,21','5,2','5,73','6,29','6,86','7,44','8,04','8,63','9,23','9,81','10,4','10,9','11,4','11,8','12,1','12,3','12,4'),
+('5','G-5','Orifice 3,2 mm','R407C','-40','55','7,28','8,99','9,9','10,9','11,8','12,9','13,9','14,9','15,9','16,9','17,9','18,8','19,6','20,3','20,9','21,3','21,3'),
+('1','G-1','Orifice 1,1 mm','R507','-40','20','0,554','0,679','0,743','0,809','0,874','0,936','0,995','1,05','1,09','1,12','1,13','1,12','1,07','0,957','0,741','0,65','0,69'),
+('2','G-2','Orifice 1,4 mm','R507','-40','20','0,957','1,17','1,28','1,4','1,51','1,62','1,72','1,81','1,89','1,94','1,96','1,93','1,84','1,65','1,28','1,12','1,19'),
+('3','G-3','Orifice 1,9 mm','R507','-40','20','1,64','2','2,2','2,39','2,58','2,77','2,94','3,1','3,22','3,31','3,35','3,31','3,15','2,83','2,19','1,92','2,04'),
+('4','G-4','Orifice 2,4 mm','R507','-40','20','2,77','3,39','3,72','4,04','4,37','4,68','4,98','5,24','5,46','5,61','5,67','5,6','5,34','4,79','3,71','3,25','3,45'),
+('5','G-5','Orifice 3,2 mm','R507','-40','20','4,78','5,86','6,42','6,98','7,54','8,09','8,6','9,05','9,43','9,69','9,79','9,67','9,22','8,27','6,4','5,61','5,96'),
+('1','G-1','Orifice 1,1 mm','R507','-40','30','0,536','0,666','0,735','0,806','0,878','0,95','1,02','1,09','1,15','1,21','1,25','1,28','1,29','1,27','1,2','1,07','0,829'),
+('2','G-2','Orifice 1,4 mm','R507','-40','30','0,926','1,15','1,27','1,39','1,52','1,64','1,76','1,88','1,99','2,08','2,16','2,21','2,22','2,19','2,08','1,85','1,43'),
+('3','G-3','Orifice 1,9 mm','R507','-40','30','1,58','1,97','2,17','2,38','2,59','2,81','3,02','3,22','3,4','3,56','3,69','3,78','3,8','3,74','3,55','3,17','2,45'),
+('4','G-4','Orifice 2,4 mm','R507','-40','30','2,68','3,33','3,67','4,03','4,39','4,75','5,1','5,44','5,76','6,03','6,25','6,4','6,44','6,33','6,01','5,37','4,14'),
+('5','G-5','Orifice 3,2 mm','R507','-40','30','4,63','5,75','6,34','6,96','7,58','8,2','8,81','9,4','9,94','10,4','10,8','11,1','11,1','10,9','10,4','9,27','7,16'),
+('1','G-1','Orifice 1,1 mm','R507','-40','40','0,495','0,625','0,696','0,769','0,846','0,923','1','1,08','1,16','1,23','1,29','1,35','1,4','1,42','1,43','1,4','1,32'),
+('2','G-2','Orifice 1,4 mm','R507','-40','40','0,855','1,08','1,2','1,33','1,46','1,59','1,73','1,87','2','2,12','2,24','2,33','2,41','2,46','2,47','2,42','2,29'),
+('3','G-3','Orifice 1,9 mm','R507','-40','40','1,46','1,85','2,06','2,27','2,5','2,73','2,96','3,19','3,41','3,63','3,82','3,99','4,12','4,21','4,22','4,13','3,91'),
+('4','G-4','Orifice 2,4 mm','R507','-40','40','2,47','3,13','3,48','3,85','4,23','4,62','5,01','5,4','5,78','6,14','6,47','6,76','6,98','7,12','7,14','7','6,62'),
+('5','G-5','Orifice 3,2 mm','R507','-40','40','4,27','5,4','6,01','6,64','7,3','7,97','8,65','9,33','9,98','10,6','11,2','11,7','12,1','12,3','12,3','12,1','11,4'),
+('1','G-1','Orifice 1,1 mm','R507','-40','50','0,428','0,554','0,624','0,697','0,774','0,854','0,937','1,02','1,1','1,19','1,27','1,34','1,41','1,47','1,52','1,54','1,55'),
+('2','G-2','Orifice 1,4 mm','R507','-40','50','0,739','0,957','1,08','1,2','1,34','1,48','1,62','1,76','1,91','2,05','2,19','2,32','2,44','2,54','2,62','2,67','2,67'),
+('3','G-3','Orifice 1,9 mm','R507','-40','50','1,26','1,64','1,84','2,06','2,29','2,52','2,77','3,02','3,26','3,51','3,75','3,97','4,18','4,35','4,49','4,56','4,57'),
+('4','G-4','Orifice 2,4 mm','R507','-40','50','2,14','2,77','3,12','3,49','3,87','4,27','4,68','5,1','5,52','5,94','6,34','6,72','7,07','7,37','7,59','7,72','7,73'),
+('5','G-5','Orifice 3,2 mm','R507','-40','50','3,7','4,78','5,39','6,02','6,69','7,38','8,09','8,81','9,54','10,3','11','11,6','12,2','12,7','13,1','13,3','13,3'),
+('1','G-1','Orifice 1,1 mm','R507','-40','55','0,384','0,506','0,574','0,647','0,723','0,803','0,886','0,971','1,06','1,14','1,23','1,31','1,39','1,46','1,52','1,57','1,59'),
+('2','G-2','Orifice 1,4 mm','R507','-40','55','0,663','0,874','0,992','1,12','1,25','1,39','1,53','1,68','1,83','1,98','2,13','2,27','2,4','2,53','2,63','2,71','2,75'),
+('3','G-3','Orifice 1,9 mm','R507','-40','55','1,13','1,5','1,7','1,91','2,14','2,37','2,62','2,87','3,13','3,38','3,64','3,88','4,11','4,32','4,5','4,63','4,71'),
+('4','G-4','Orifice 2,4 mm','R507','-40','55','1,92','2,53','2,87','3,23','3,62','4,02','4,43','4,86','5,29','5,72','6,15','6,57','6,96','7,31','7,61','7,84','7,97'),
+('5','G-5','Orifice 3,2 mm','R507','-40','55','3,32','4,37','4,96','5,58','6,24','6,94','7,65','8,39','9,14','9,89','10,6','11,3','12','12,6','13,1','13,5','13,8'),
+('1','G-1','Orifice 1,1 mm','R22','-60','20','1,18','1,4','1,51','1,62','1,72','1,82','1,91','1,99','2,05','2,08','2,08','2,03','1,91','1,7','1,3','1,25','1,31'),
+('2','G-2','Orifice 1,4 mm','R22','-60','20','2,03','2,41','2,61','2,79','2,98','3,15','3,3','3,43','3,53','3,59','3,58','3,5','3,3','2,93','2,25','2,16','2,27'),
+('3','G-3','Orifice 1,9 mm','R22','-60','20','3,48','4,13','4,46','4,78','5,09','5,39','5,65','5,87','6,04','6,14','6,13','5,99','5,65','5,01','3,84','3,69','3,88'),
+('4','G-4','Orifice 2,4 mm','R22','-60','20','5,89','6,99','7,54','8,09','8,62','9,11','9,56','9,94','10,2','10,4','10,4','10,1','9,56','8,48','6,51','6,25','6,57'),
+('5','G-5','Orifice 3,2 mm','R22','-60','20','10,2','12,1','13','14','14,9','15,7','16,5','17,2','17,7','17,9','17,9','17,5','16,5','14,7','11,2','10,8','11,3'),
+('1','G-1','Orifice 1,1 mm','R22','-60','35','1,28','1,53','1,66','1,79','1,92','2,05','2,18','2,3','2,4','2,5','2,57','2,63','2,64','2,62','2,54','2,38','2,09'),
+('2','G-2','Orifice 1,4 mm','R22','-60','35','2,21','2,65','2,87','3,1','3,32','3,55','3,76','3,97','4,15','4,32','4,45','4,53','4,57','4,52','4,38','4,1','3,61'),
+('3','G-3','Orifice 1,9 mm','R22','-60','35','3,78','4,53','4,91','5,3','5,69','6,07','6,44','6,79','7,11','7,38','7,61','7,76','7,81','7,74','7,5','7,02','6,18'),
+('4','G-4','Orifice 2,4 mm','R22','-60','35','6,4','7,66','8,31','8,97','9,62','10,3','10,9','11,5','12','12,5','12,9','13,1','13,2','13,1','12,7','11,9','10,5'),
+('5','G-5','Orifice 3,2 mm','R22','-60','35','11,1','13,2','14,4','15,5','16,6','17,7','18,8','19,8','20,8','21,6','22,2','22,7','22,8','22,6','21,9','20,5','18,1'),
+('1','G-1','Orifice 1,1 mm','R22','-60','50','1,34','1,61','1,76','1,9','2,05','2,2','2,35','2,5','2,65','2,78','2,91','3,02','3,11','3,18','3,22','3,22','3,17'),
+('2','G-2','Orifice 1,4 mm','R22','-60','50','2,31','2,78','3,03','3,29','3,55','3,81','4,07','4,32','4,57','4,81','5,02','5,22','5,38','5,5','5,57','5,56','5,48'),
+('3','G-3','Orifice 1,9 mm','R22','-60','50','3,95','4,76','5,19','5,62','6,07','6,51','6,96','7,39','7,82','8,22','8,59','8,92','9,2','9,4','9,52','9,52','9,37'),
+('4','G-4','Orifice 2,4 mm','R22','-60','50','6,69','8,06','8,78','9,52','10,3','11','11,8','12,5','13,2','13,9','14,5','15,1','15,6','15,9','16,1','16,1','15,9'),
+('5','G-5','Orifice 3,2 mm','R22','-60','50','11,6','13,9','15,2','16,4','17,7','19','20,3','21,6','22,8','24','25,1','26,1','26,9','27,5','27,8','27,8','27,4');
 CREATE TABLE "RFKA_F_SUB" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT);
-INSERT INTO "RFKA_F_SUB" VALUES ('0','0,957','0,956','0,95','0,948','0,926','0,92');
-INSERT INTO "RFKA_F_SUB" VALUES ('2','0,978','0,978','0,975','0,974','0,963','0,96');
-INSERT INTO "RFKA_F_SUB" VALUES ('4','1','1','1','1','1','1');
-INSERT INTO "RFKA_F_SUB" VALUES ('6','1,022','1,022','1,026','1,027','1,038','1,04');
-INSERT INTO "RFKA_F_SUB" VALUES ('8','1,044','1,045','1,051','1,053','1,075','1,081');
-INSERT INTO "RFKA_F_SUB" VALUES ('10','1,066','1,068','1,077','1,08','1,114','1,122');
-INSERT INTO "RFKA_F_SUB" VALUES ('12','1,089','1,091','1,104','1,108','1,152','1,164');
-INSERT INTO "RFKA_F_SUB" VALUES ('15','1,123','1,126','1,143','1,149','1,211','1,227');
-INSERT INTO "RFKA_F_SUB" VALUES ('20','1,181','1,185','1,211','1,219','1,311','1,334');
-INSERT INTO "RFKA_F_SUB" VALUES ('25','1,24','1,245','1,28','1,291','1,413','1,444');
-INSERT INTO "RFKA_F_SUB" VALUES ('30','1,3','1,306','1,35','1,365','1,517','1,557');
-INSERT INTO "RFKA_F_SUB" VALUES ('40','1,424','1,433','1,495','1,516','1,733','1,789');
-INSERT INTO "RFKA_F_SUB" VALUES ('50','1,553','1,564','1,646','1,673','1,958','2,032');
+INSERT INTO "RFKA_F_SUB" VALUES
+('0','0,957','0,956','0,95','0,948','0,926','0,92'),
+('2','0,978','0,978','0,975','0,974','0,963','0,96'),
+('4','1','1','1','1','1','1'),
+('6','1,022','1,022','1,026','1,027','1,038','1,04'),
+('8','1,044','1,045','1,051','1,053','1,075','1,081'),
+('10','1,066','1,068','1,077','1,08','1,114','1,122'),
+('12','1,089','1,091','1,104','1,108','1,152','1,164'),
+('15','1,123','1,126','1,143','1,149','1,211','1,227'),
+('20','1,181','1,185','1,211','1,219','1,311','1,334'),
+('25','1,24','1,245','1,28','1,291','1,413','1,444'),
+('30','1,3','1,306','1,35','1,365','1,517','1,557'),
+('40','1,424','1,433','1,495','1,516','1,733','1,789'),
+('50','1,553','1,564','1,646','1,673','1,958','2,032');
 CREATE TABLE "RFKA_F_DP" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT, campo15 TEXT, campo16 TEXT, campo17 TEXT, campo18 TEXT, campo19 TEXT, campo20 TEXT);
-INSERT INTO "RFKA_F_DP" VALUES ('Refrigerant','Range','Distributor pressure drop (bar)','-60','-50','-45','-40','-35','-30','-25','-20','-15','-10','-5','0','5','10','15','20','25');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-40','0','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,03','1,04','1,04','1,06');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-40','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-40','1','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,97','0,96','0,96','0,94');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-40','1,5','0,96','0,96','0,96','0,96','0,96','0,96','0,96','0,96','0,96','0,95','0,95','0,95','0,94','0,94','0,93','0,91','0,88');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-40','2','0,95','0,95','0,94','0,94','0,94','0,94','0,94','0,94','0,93','0,93','0,93','0,92','0,91','0,9','0,89','0,86','0,81');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-40','3','0,91','0,91','0,91','0,9','0,9','0,9','0,9','0,89','0,89','0,88','0,87','0,86','0,85','0,83','0,8','0,75','0,66');
-INSERT INTO "RFKA_F_DP" VALUES ('R134a','-40','0','1,03','1,03','1,03','1,03','1,03','1,03','1,03','1,03','1,03','1,03','1,03','1,04','1,04','1,04','1,05','1,06','1,08');
-INSERT INTO "RFKA_F_DP" VALUES ('R134a','-40','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1');
-INSERT INTO "RFKA_F_DP" VALUES ('R134a','-40','1','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,96','0,96','0,96','0,95','0,95','0,93','0,91');
-INSERT INTO "RFKA_F_DP" VALUES ('R134a','-40','1,5','0,95','0,94','0,94','0,94','0,94','0,94','0,94','0,94','0,94','0,93','0,93','0,92','0,92','0,91','0,89','0,87','0,82');
-INSERT INTO "RFKA_F_DP" VALUES ('R134a','-40','2','0,92','0,92','0,92','0,91','0,91','0,91','0,91','0,91','0,9','0,9','0,89','0,88','0,87','0,85','0,83','0,79','0,71');
-INSERT INTO "RFKA_F_DP" VALUES ('R134a','-40','3','0,86','0,86','0,85','0,85','0,85','0,85','0,84','0,84','0,83','0,82','0,81','0,79','0,77','0,74','0,69','0,61','0,6');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-40','0','1,01','1,01','1,01','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,04','1,05');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-40','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-40','1','0,99','0,99','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,96','0,95');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-40','1,5','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,96','0,96','0,96','0,96','0,95','0,95','0,94','0,93','0,9');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-40','2','0,96','0,95','0,95','0,95','0,95','0,95','0,95','0,95','0,95','0,94','0,94','0,93','0,93','0,92','0,91','0,89','0,85');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-40','3','0,92','0,92','0,92','0,92','0,92','0,92','0,91','0,91','0,91','0,9','0,9','0,89','0,88','0,86','0,84','0,8','0,73');
-INSERT INTO "RFKA_F_DP" VALUES ('R407C','-40','0','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,04','1,05');
-INSERT INTO "RFKA_F_DP" VALUES ('R407C','-40','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1');
-INSERT INTO "RFKA_F_DP" VALUES ('R407C','-40','1','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,97','0,96','0,95');
-INSERT INTO "RFKA_F_DP" VALUES ('R407C','-40','1,5','0,97','0,97','0,97','0,97','0,97','0,97','0,96','0,96','0,96','0,96','0,96','0,95','0,95','0,94','0,93','0,92','0,89');
-INSERT INTO "RFKA_F_DP" VALUES ('R407C','-40','2','0,95','0,95','0,95','0,95','0,95','0,95','0,95','0,94','0,94','0,94','0,93','0,93','0,92','0,91','0,9','0,88','0,83');
-INSERT INTO "RFKA_F_DP" VALUES ('R407C','-40','3','0,92','0,92','0,92','0,91','0,91','0,91','0,91','0,9','0,9','0,89','0,89','0,88','0,87','0,85','0,82','0,78','0,7');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-40','0','1,01','1,01','1,01','1,01','1,01','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,04');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-40','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-40','1','0,99','0,99','0,99','0,99','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,96','0,95');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-40','1,5','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,96','0,96','0,96','0,95','0,95','0,94','0,93','0,9');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-40','2','0,96','0,96','0,96','0,95','0,95','0,95','0,95','0,95','0,95','0,94','0,94','0,94','0,93','0,92','0,91','0,89','0,85');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-40','3','0,93','0,93','0,92','0,92','0,92','0,92','0,92','0,91','0,91','0,91','0,9','0,89','0,88','0,87','0,84','0,81','0,74');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-60','0','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,03','1,03','1,04','1,05','1,06','1,09');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-60','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-60','1','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,97','0,97','0,96','0,96','0,95','0,93','0,9');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-60','1,5','0,96','0,96','0,96','0,96','0,96','0,95','0,95','0,95','0,95','0,95','0,94','0,94','0,93','0,92','0,9','0,86','0,79');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-60','2','0,94','0,94','0,94','0,94','0,93','0,93','0,93','0,93','0,92','0,92','0,91','0,9','0,89','0,87','0,84','0,79','0,65');
-INSERT INTO "RFKA_F_DP" VALUES ('R22','-60','3','0,9','0,89','0,89','0,89','0,89','0,88','0,88','0,87','0,87','0,86','0,85','0,83','0,81','0,77','0,72','0,61','0,6');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-60','0','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,03','1,04','1,05','1,07');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-60','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-60','1','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,97','0,96','0,95','0,92');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-60','1,5','0,97','0,97','0,97','0,96','0,96','0,96','0,96','0,96','0,96','0,96','0,95','0,95','0,94','0,93','0,92','0,89','0,83');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-60','2','0,95','0,95','0,95','0,95','0,94','0,94','0,94','0,94','0,94','0,93','0,93','0,92','0,91','0,9','0,87','0,83','0,73');
-INSERT INTO "RFKA_F_DP" VALUES ('R404A','-60','3','0,91','0,91','0,91','0,91','0,91','0,9','0,9','0,9','0,89','0,88','0,87','0,86','0,84','0,82','0,78','0,69','0,6');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-60','0','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,04','1,05','1,07');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-60','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-60','1','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,97','0,96','0,95','0,92');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-60','1,5','0,97','0,97','0,97','0,97','0,96','0,96','0,96','0,96','0,96','0,96','0,95','0,95','0,94','0,93','0,92','0,89','0,84');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-60','2','0,95','0,95','0,95','0,95','0,95','0,95','0,94','0,94','0,94','0,93','0,93','0,92','0,91','0,9','0,88','0,84','0,74');
-INSERT INTO "RFKA_F_DP" VALUES ('R507','-60','3','0,92','0,91','0,91','0,91','0,91','0,91','0,9','0,9','0,89','0,89','0,88','0,87','0,85','0,82','0,78','0,7','0,6');
+INSERT INTO "RFKA_F_DP" VALUES
+('Refrigerant','Range','Distributor pressure drop (bar)','-60','-50','-45','-40','-35','-30','-25','-20','-15','-10','-5','0','5','10','15','20','25'),
+('R22','-40','0','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,03','1,04','1,04','1,06'),
+('R22','-40','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1'),
+('R22','-40','1','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,97','0,96','0,96','0,94'),
+('R22','-40','1,5','0,96','0,96','0,96','0,96','0,96','0,96','0,96','0,96','0,96','0,95','0,95','0,95','0,94','0,94','0,93','0,91','0,88'),
+('R22','-40','2','0,95','0,95','0,94','0,94','0,94','0,94','0,94','0,94','0,93','0,93','0,93','0,92','0,91','0,9','0,89','0,86','0,81'),
+('R22','-40','3','0,91','0,91','0,91','0,9','0,9','0,9','0,9','0,89','0,89','0,88','0,87','0,86','0,85','0,83','0,8','0,75','0,66'),
+('R134a','-40','0','1,03','1,03','1,03','1,03','1,03','1,03','1,03','1,03','1,03','1,03','1,03','1,04','1,04','1,04','1,05','1,06','1,08'),
+('R134a','-40','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1'),
+('R134a','-40','1','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,96','0,96','0,96','0,95','0,95','0,93','0,91'),
+('R134a','-40','1,5','0,95','0,94','0,94','0,94','0,94','0,94','0,94','0,94','0,94','0,93','0,93','0,92','0,92','0,91','0,89','0,87','0,82'),
+('R134a','-40','2','0,92','0,92','0,92','0,91','0,91','0,91','0,91','0,91','0,9','0,9','0,89','0,88','0,87','0,85','0,83','0,79','0,71'),
+('R134a','-40','3','0,86','0,86','0,85','0,85','0,85','0,85','0,84','0,84','0,83','0,82','0,81','0,79','0,77','0,74','0,69','0,61','0,6'),
+('R404A','-40','0','1,01','1,01','1,01','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,04','1,05'),
+('R404A','-40','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1'),
+('R404A','-40','1','0,99','0,99','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,96','0,95'),
+('R404A','-40','1,5','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,96','0,96','0,96','0,96','0,95','0,95','0,94','0,93','0,9'),
+('R404A','-40','2','0,96','0,95','0,95','0,95','0,95','0,95','0,95','0,95','0,95','0,94','0,94','0,93','0,93','0,92','0,91','0,89','0,85'),
+('R404A','-40','3','0,92','0,92','0,92','0,92','0,92','0,92','0,91','0,91','0,91','0,9','0,9','0,89','0,88','0,86','0,84','0,8','0,73'),
+('R407C','-40','0','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,04','1,05'),
+('R407C','-40','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1'),
+('R407C','-40','1','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,97','0,96','0,95'),
+('R407C','-40','1,5','0,97','0,97','0,97','0,97','0,97','0,97','0,96','0,96','0,96','0,96','0,96','0,95','0,95','0,94','0,93','0,92','0,89'),
+('R407C','-40','2','0,95','0,95','0,95','0,95','0,95','0,95','0,95','0,94','0,94','0,94','0,93','0,93','0,92','0,91','0,9','0,88','0,83'),
+('R407C','-40','3','0,92','0,92','0,92','0,91','0,91','0,91','0,91','0,9','0,9','0,89','0,89','0,88','0,87','0,85','0,82','0,78','0,7'),
+('R507','-40','0','1,01','1,01','1,01','1,01','1,01','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,04'),
+('R507','-40','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1'),
+('R507','-40','1','0,99','0,99','0,99','0,99','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,96','0,95'),
+('R507','-40','1,5','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,97','0,96','0,96','0,96','0,95','0,95','0,94','0,93','0,9'),
+('R507','-40','2','0,96','0,96','0,96','0,95','0,95','0,95','0,95','0,95','0,95','0,94','0,94','0,94','0,93','0,92','0,91','0,89','0,85'),
+('R507','-40','3','0,93','0,93','0,92','0,92','0,92','0,92','0,92','0,91','0,91','0,91','0,9','0,89','0,88','0,87','0,84','0,81','0,74'),
+('R22','-60','0','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,02','1,03','1,03','1,03','1,03','1,04','1,05','1,06','1,09'),
+('R22','-60','0,5','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1','1'),
+('R22','-60','1','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,98','0,97','0,97','0,97','0,97','0,96','0,96','0,95','0,93','0,9'),
+('R22','-60','1,5','0,96','0,96','0,96','0,96','0,96','0,95','0,95','0,95','0,95','0,95','0,94','0,94','0,93','0,92','0,9','0,86','0,79'),
+('R22','-60','2','0,94','0,94','0,94','0,94','0,93','0,93','0,93','0,93','0,92','0,92','0,91','0,9','0,89','0,87','0,84','0,79','0,65'),
+('R22','-60','3','0,9','0,89','0,89','0,89','0,89','0,88','0,88','0,87','0,87','0,86','0,85','0,83','0,81','0,77','0,72','0,61','0,6');
 -- Tables 4WAYSVALVE, COIL_SHF, DTG_B, DTG_F, STG_B, STG_F, HTG, SIGHTGLASS (Form5/6/7)
 CREATE TABLE "4WAYSVALVE" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT);
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-7','Reversing valve, standard, Kv 2,2','-','2,2','3/8 x 1/2','7','3,2','0,9','0,1','CE - low-differential pilot','-');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-11','Reversing valve, standard, Kv 3,5','-','3,5','1/2 x 5/8','11','4,5','3,2','0,1','CE / UL','-');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-18','Reversing valve, standard, Kv 5,5','-','5,5','1/2 x 3/4','17,5','4,5','3,2','0,1','CE / UL','-');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-26','Reversing valve, standard, Kv 8','-','8','5/8 x 7/8','26','4,5','3,2','0,1','CE / UL','-');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-37','Reversing valve, standard, Kv 11,5','-','11,5','3/4 x 7/8','37','4,5','3,2','0,1','CE / UL','-');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-51','Reversing valve, standard, Kv 16','-','16','7/8 x 1-1/8','51','4,5','3,2','0,1','CE / UL','-');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-70','Reversing valve, standard, Kv 22','-','22','7/8 x 1-3/8','70','4,5','3,2','0,1','CE / UL','-');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-96','Reversing valve, standard, Kv 30','-','30','1-1/8 x 1-3/8','96','4,5','2,8','0,15','CE / UL','-');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-134','Reversing valve, standard, Kv 42','-','42','1-1/8 x 1-5/8','134','4,5','2,8','0,15','CE / UL','-');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-192','Reversing valve, standard, Kv 60','-','60','1-3/8 x 2-1/8','192','4,5','2,8','0,15','CE / UL','-');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-8H','Reversing valve, heat pump (defrost duty), Kv 2,5','-','2,5','3/8 x 1/2','8','4,2','3','0,1','CE / UL - heat pump','HP');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-13H','Reversing valve, heat pump (defrost duty), Kv 4','-','4','1/2 x 5/8','13','4,2','3','0,1','CE / UL - heat pump','HP');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-19H','Reversing valve, heat pump (defrost duty), Kv 6','-','6','1/2 x 3/4','19','4,2','3','0,1','CE / UL - heat pump','HP');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-29H','Reversing valve, heat pump (defrost duty), Kv 9','-','9','5/8 x 7/8','29','4,2','3','0,1','CE / UL - heat pump','HP');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-38H','Reversing valve, heat pump (defrost duty), Kv 12','-','12','3/4 x 7/8','38','4,2','3','0,1','CE / UL - heat pump','HP');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-58H','Reversing valve, heat pump (defrost duty), Kv 18','-','18','7/8 x 1-1/8','58','4,2','3','0,1','CE / UL - heat pump','HP');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-83H','Reversing valve, heat pump (defrost duty), Kv 26','-','26','1-1/8 x 1-3/8','83','4,2','3','0,15','CE / UL - heat pump','HP');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-122H','Reversing valve, heat pump (defrost duty), Kv 38','-','38','1-1/8 x 1-5/8','122','4,2','3','0,15','CE / UL - heat pump','HP');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-176H','Reversing valve, heat pump (defrost duty), Kv 55','-','55','1-3/8 x 2-1/8','176','4,2','3','0,15','CE / UL - heat pump','HP');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-9R','Reversing valve, interchangeable version, Kv 2,8','-','2,8','3/8 x 1/2','9','3,2','2,8','0,12','CE - retrofit','RANCO');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-14R','Reversing valve, interchangeable version, Kv 4,5','-','4,5','1/2 x 5/8','14,5','3,2','2,8','0,12','CE - retrofit','RANCO');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-22R','Reversing valve, interchangeable version, Kv 7','-','7','1/2 x 3/4','22','3,2','2,8','0,12','CE - retrofit','RANCO');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-34R','Reversing valve, interchangeable version, Kv 10,5','-','10,5','3/4 x 7/8','34','3,2','2,8','0,12','CE - retrofit','RANCO');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-45R','Reversing valve, interchangeable version, Kv 14','-','14','7/8 x 1-1/8','45','3,2','2,8','0,12','CE - retrofit','RANCO');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-64R','Reversing valve, interchangeable version, Kv 20','-','20','7/8 x 1-3/8','64','3,2','2,8','0,12','CE - retrofit','RANCO');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-96R','Reversing valve, interchangeable version, Kv 30','-','30','1-1/8 x 1-3/8','96','3,2','2,8','0,15','CE - retrofit','RANCO');
-INSERT INTO "4WAYSVALVE" VALUES ('SHF-144R','Reversing valve, interchangeable version, Kv 45','-','45','1-1/8 x 1-5/8','144','3,2','2,8','0,15','CE - retrofit','RANCO');
-
+INSERT INTO "4WAYSVALVE" VALUES
+('SHF-7','Reversing valve, standard, Kv 2,2','-','2,2','3/8 x 1/2','7','3,2','0,9','0,1','CE - low-differential pilot','-'),
+('SHF-11','Reversing valve, standard, Kv 3,5','-','3,5','1/2 x 5/8','11','4,5','3,2','0,1','CE / UL','-'),
+('SHF-18','Reversing valve, standard, Kv 5,5','-','5,5','1/2 x 3/4','17,5','4,5','3,2','0,1','CE / UL','-'),
+('SHF-26','Reversing valve, standard, Kv 8','-','8','5/8 x 7/8','26','4,5','3,2','0,1','CE / UL','-'),
+('SHF-37','Reversing valve, standard, Kv 11,5','-','11,5','3/4 x 7/8','37','4,5','3,2','0,1','CE / UL','-'),
+('SHF-51','Reversing valve, standard, Kv 16','-','16','7/8 x 1-1/8','51','4,5','3,2','0,1','CE / UL','-'),
+('SHF-70','Reversing valve, standard, Kv 22','-','22','7/8 x 1-3/8','70','4,5','3,2','0,1','CE / UL','-'),
+('SHF-96','Reversing valve, standard, Kv 30','-','30','1-1/8 x 1-3/8','96','4,5','2,8','0,15','CE / UL','-'),
+('SHF-134','Reversing valve, standard, Kv 42','-','42','1-1/8 x 1-5/8','134','4,5','2,8','0,15','CE / UL','-'),
+('SHF-192','Reversing valve, standard, Kv 60','-','60','1-3/8 x 2-1/8','192','4,5','2,8','0,15','CE / UL','-'),
+('SHF-8H','Reversing valve, heat pump (defrost duty), Kv 2,5','-','2,5','3/8 x 1/2','8','4,2','3','0,1','CE / UL - heat pump','HP'),
+('SHF-13H','Reversing valve, heat pump (defrost duty), Kv 4','-','4','1/2 x 5/8','13','4,2','3','0,1','CE / UL - heat pump','HP'),
+('SHF-19H','Reversing valve, heat pump (defrost duty), Kv 6','-','6','1/2 x 3/4','19','4,2','3','0,1','CE / UL - heat pump','HP'),
+('SHF-29H','Reversing valve, heat pump (defrost duty), Kv 9','-','9','5/8 x 7/8','29','4,2','3','0,1','CE / UL - heat pump','HP'),
+('SHF-38H','Reversing valve, heat pump (defrost duty), Kv 12','-','12','3/4 x 7/8','38','4,2','3','0,1','CE / UL - heat pump','HP'),
+('SHF-58H','Reversing valve, heat pump (defrost duty), Kv 18','-','18','7/8 x 1-1/8','58','4,2','3','0,1','CE / UL - heat pump','HP'),
+('SHF-83H','Reversing valve, heat pump (defrost duty), Kv 26','-','26','1-1/8 x 1-3/8','83','4,2','3','0,15','CE / UL - heat pump','HP'),
+('SHF-122H','Reversing valve, heat pump (defrost duty), Kv 38','-','38','1-1/8 x 1-5/8','122','4,2','3','0,15','CE / UL - heat pump','HP'),
+('SHF-176H','Reversing valve, heat pump (defrost duty), Kv 55','-','55','1-3/8 x 2-1/8','176','4,2','3','0,15','CE / UL - heat pump','HP'),
+('SHF-9R','Reversing valve, interchangeable version, Kv 2,8','-','2,8','3/8 x 1/2','9','3,2','2,8','0,12','CE - retrofit','RANCO'),
+('SHF-14R','Reversing valve, interchangeable version, Kv 4,5','-','4,5','1/2 x 5/8','14,5','3,2','2,8','0,12','CE - retrofit','RANCO'),
+('SHF-22R','Reversing valve, interchangeable version, Kv 7','-','7','1/2 x 3/4','22','3,2','2,8','0,12','CE - retrofit','RANCO'),
+('SHF-34R','Reversing valve, interchangeable version, Kv 10,5','-','10,5','3/4 x 7/8','34','3,2','2,8','0,12','CE - retrofit','RANCO'),
+('SHF-45R','Reversing valve, interchangeable version, Kv 14','-','14','7/8 x 1-1/8','45','3,2','2,8','0,12','CE - retrofit','RANCO'),
+('SHF-64R','Reversing valve, interchangeable version, Kv 20','-','20','7/8 x 1-3/8','64','3,2','2,8','0,12','CE - retrofit','RANCO'),
+('SHF-96R','Reversing valve, interchangeable version, Kv 30','-','30','1-1/8 x 1-3/8','96','3,2','2,8','0,15','CE - retrofit','RANCO'),
+('SHF-144R','Reversing valve, interchangeable version, Kv 45','-','45','1-1/8 x 1-5/8','144','3,2','2,8','0,15','CE - retrofit','RANCO');
 CREATE TABLE "COIL_SHF" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT);
-INSERT INTO "COIL_SHF" VALUES ('SHC-D024A','Pilot coil 24 V AC, DIN plug','DIN plug','IP65','AC','24','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D115A','Pilot coil 110 to 120 V AC, DIN plug','DIN plug','IP65','AC','110 to 120','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D230A','Pilot coil 220 to 240 V AC, DIN plug','DIN plug','IP65','AC','220 to 240','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D270A','Pilot coil 265 to 277 V AC, DIN plug','DIN plug','IP65','AC','265 to 277','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D100A','Pilot coil 100 V AC, DIN plug','DIN plug','IP65','AC','100','8,5','7,5','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D200A','Pilot coil 200 V AC, DIN plug','DIN plug','IP65','AC','200','8,5','7,5','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D220A','Pilot coil 220 V AC, DIN plug','DIN plug','IP65','AC','220','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C024A','Pilot coil 24 V AC, Cable','Cable','IP67','AC','24','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C115A','Pilot coil 110 to 120 V AC, Cable','Cable','IP67','AC','110 to 120','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C230A','Pilot coil 220 to 240 V AC, Cable','Cable','IP67','AC','220 to 240','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C270A','Pilot coil 265 to 277 V AC, Cable','Cable','IP67','AC','265 to 277','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C100A','Pilot coil 100 V AC, Cable','Cable','IP67','AC','100','8,5','7,5','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C200A','Pilot coil 200 V AC, Cable','Cable','IP67','AC','200','8,5','7,5','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C220A','Pilot coil 220 V AC, Cable','Cable','IP67','AC','220','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J024A','Pilot coil 24 V AC, Junction box','Junction box','IP66','AC','24','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J115A','Pilot coil 110 to 120 V AC, Junction box','Junction box','IP66','AC','110 to 120','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J230A','Pilot coil 220 to 240 V AC, Junction box','Junction box','IP66','AC','220 to 240','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J270A','Pilot coil 265 to 277 V AC, Junction box','Junction box','IP66','AC','265 to 277','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J100A','Pilot coil 100 V AC, Junction box','Junction box','IP66','AC','100','8,5','7,5','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J200A','Pilot coil 200 V AC, Junction box','Junction box','IP66','AC','200','8,5','7,5','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J220A','Pilot coil 220 V AC, Junction box','Junction box','IP66','AC','220','8','7','-','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D024D','Pilot coil 24 V DC, DIN plug','DIN plug','IP65','DC','24','-','-','10','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D115D','Pilot coil 110 to 120 V DC, DIN plug','DIN plug','IP65','DC','110 to 120','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D230D','Pilot coil 220 to 240 V DC, DIN plug','DIN plug','IP65','DC','220 to 240','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D270D','Pilot coil 265 to 277 V DC, DIN plug','DIN plug','IP65','DC','265 to 277','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D100D','Pilot coil 100 V DC, DIN plug','DIN plug','IP65','DC','100','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D200D','Pilot coil 200 V DC, DIN plug','DIN plug','IP65','DC','200','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D220D','Pilot coil 220 V DC, DIN plug','DIN plug','IP65','DC','220','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C024D','Pilot coil 24 V DC, Cable','Cable','IP67','DC','24','-','-','10','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C115D','Pilot coil 110 to 120 V DC, Cable','Cable','IP67','DC','110 to 120','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C230D','Pilot coil 220 to 240 V DC, Cable','Cable','IP67','DC','220 to 240','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C270D','Pilot coil 265 to 277 V DC, Cable','Cable','IP67','DC','265 to 277','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C100D','Pilot coil 100 V DC, Cable','Cable','IP67','DC','100','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C200D','Pilot coil 200 V DC, Cable','Cable','IP67','DC','200','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C220D','Pilot coil 220 V DC, Cable','Cable','IP67','DC','220','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J024D','Pilot coil 24 V DC, Junction box','Junction box','IP66','DC','24','-','-','10','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J115D','Pilot coil 110 to 120 V DC, Junction box','Junction box','IP66','DC','110 to 120','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J230D','Pilot coil 220 to 240 V DC, Junction box','Junction box','IP66','DC','220 to 240','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J270D','Pilot coil 265 to 277 V DC, Junction box','Junction box','IP66','DC','265 to 277','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J100D','Pilot coil 100 V DC, Junction box','Junction box','IP66','DC','100','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J200D','Pilot coil 200 V DC, Junction box','Junction box','IP66','DC','200','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J220D','Pilot coil 220 V DC, Junction box','Junction box','IP66','DC','220','-','-','9','-','-','-','-');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D024A-H','Pilot coil 24 V AC, DIN plug, heat pump','DIN plug','IP65','AC','24','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D115A-H','Pilot coil 110 to 120 V AC, DIN plug, heat pump','DIN plug','IP65','AC','110 to 120','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D230A-H','Pilot coil 220 to 240 V AC, DIN plug, heat pump','DIN plug','IP65','AC','220 to 240','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D270A-H','Pilot coil 265 to 277 V AC, DIN plug, heat pump','DIN plug','IP65','AC','265 to 277','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D100A-H','Pilot coil 100 V AC, DIN plug, heat pump','DIN plug','IP65','AC','100','8,5','7,5','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D200A-H','Pilot coil 200 V AC, DIN plug, heat pump','DIN plug','IP65','AC','200','8,5','7,5','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D220A-H','Pilot coil 220 V AC, DIN plug, heat pump','DIN plug','IP65','AC','220','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C024A-H','Pilot coil 24 V AC, Cable, heat pump','Cable','IP67','AC','24','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C115A-H','Pilot coil 110 to 120 V AC, Cable, heat pump','Cable','IP67','AC','110 to 120','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C230A-H','Pilot coil 220 to 240 V AC, Cable, heat pump','Cable','IP67','AC','220 to 240','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C270A-H','Pilot coil 265 to 277 V AC, Cable, heat pump','Cable','IP67','AC','265 to 277','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C100A-H','Pilot coil 100 V AC, Cable, heat pump','Cable','IP67','AC','100','8,5','7,5','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C200A-H','Pilot coil 200 V AC, Cable, heat pump','Cable','IP67','AC','200','8,5','7,5','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C220A-H','Pilot coil 220 V AC, Cable, heat pump','Cable','IP67','AC','220','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J024A-H','Pilot coil 24 V AC, Junction box, heat pump','Junction box','IP66','AC','24','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J115A-H','Pilot coil 110 to 120 V AC, Junction box, heat pump','Junction box','IP66','AC','110 to 120','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J230A-H','Pilot coil 220 to 240 V AC, Junction box, heat pump','Junction box','IP66','AC','220 to 240','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J270A-H','Pilot coil 265 to 277 V AC, Junction box, heat pump','Junction box','IP66','AC','265 to 277','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J100A-H','Pilot coil 100 V AC, Junction box, heat pump','Junction box','IP66','AC','100','8,5','7,5','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J200A-H','Pilot coil 200 V AC, Junction box, heat pump','Junction box','IP66','AC','200','8,5','7,5','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J220A-H','Pilot coil 220 V AC, Junction box, heat pump','Junction box','IP66','AC','220','8','7','-','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D024D-H','Pilot coil 24 V DC, DIN plug, heat pump','DIN plug','IP65','DC','24','-','-','10','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D115D-H','Pilot coil 110 to 120 V DC, DIN plug, heat pump','DIN plug','IP65','DC','110 to 120','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D230D-H','Pilot coil 220 to 240 V DC, DIN plug, heat pump','DIN plug','IP65','DC','220 to 240','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D270D-H','Pilot coil 265 to 277 V DC, DIN plug, heat pump','DIN plug','IP65','DC','265 to 277','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D100D-H','Pilot coil 100 V DC, DIN plug, heat pump','DIN plug','IP65','DC','100','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D200D-H','Pilot coil 200 V DC, DIN plug, heat pump','DIN plug','IP65','DC','200','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D220D-H','Pilot coil 220 V DC, DIN plug, heat pump','DIN plug','IP65','DC','220','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C024D-H','Pilot coil 24 V DC, Cable, heat pump','Cable','IP67','DC','24','-','-','10','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C115D-H','Pilot coil 110 to 120 V DC, Cable, heat pump','Cable','IP67','DC','110 to 120','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C230D-H','Pilot coil 220 to 240 V DC, Cable, heat pump','Cable','IP67','DC','220 to 240','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C270D-H','Pilot coil 265 to 277 V DC, Cable, heat pump','Cable','IP67','DC','265 to 277','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C100D-H','Pilot coil 100 V DC, Cable, heat pump','Cable','IP67','DC','100','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C200D-H','Pilot coil 200 V DC, Cable, heat pump','Cable','IP67','DC','200','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C220D-H','Pilot coil 220 V DC, Cable, heat pump','Cable','IP67','DC','220','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J024D-H','Pilot coil 24 V DC, Junction box, heat pump','Junction box','IP66','DC','24','-','-','10','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J115D-H','Pilot coil 110 to 120 V DC, Junction box, heat pump','Junction box','IP66','DC','110 to 120','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J230D-H','Pilot coil 220 to 240 V DC, Junction box, heat pump','Junction box','IP66','DC','220 to 240','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J270D-H','Pilot coil 265 to 277 V DC, Junction box, heat pump','Junction box','IP66','DC','265 to 277','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J100D-H','Pilot coil 100 V DC, Junction box, heat pump','Junction box','IP66','DC','100','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J200D-H','Pilot coil 200 V DC, Junction box, heat pump','Junction box','IP66','DC','200','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J220D-H','Pilot coil 220 V DC, Junction box, heat pump','Junction box','IP66','DC','220','-','-','9','-','-','-','HP');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D024A-R','RC-EQ-D024A','DIN plug','IP65','AC','24','8','7','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D115A-R','RC-EQ-D115A','DIN plug','IP65','AC','110 to 120','8','7','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D230A-R','RC-EQ-D230A','DIN plug','IP65','AC','220 to 240','8','7','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D270A-R','RC-EQ-D270A','DIN plug','IP65','AC','265 to 277','8','7','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D100A-R','RC-EQ-D100A','DIN plug','IP65','AC','100','8,5','7,5','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D200A-R','RC-EQ-D200A','DIN plug','IP65','AC','200','8,5','7,5','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D220A-R','RC-EQ-D220A','DIN plug','IP65','AC','220','8','7','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C024A-R','RC-EQ-C024A','Cable','IP67','AC','24','8','7','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C115A-R','RC-EQ-C115A','Cable','IP67','AC','110 to 120','8','7','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C230A-R','RC-EQ-C230A','Cable','IP67','AC','220 to 240','8','7','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-C270A-R','RC-EQ-C270A','Cable','IP67','AC','265 to 277','8','7','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-J230A-R','RC-EQ-J230A','Junction box','IP66','AC','220 to 240','8','7','-','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D024D-R','RC-EQ-D024D','DIN plug','IP65','DC','24','-','-','10','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D115D-R','RC-EQ-D115D','DIN plug','IP65','DC','110 to 120','-','-','9','-','-','-','RANCO');
-INSERT INTO "COIL_SHF" VALUES ('SHC-D230D-R','RC-EQ-D230D','DIN plug','IP65','DC','220 to 240','-','-','9','-','-','-','RANCO');
-
+INSERT INTO "COIL_SHF" VALUES
+('SHC-D024A','Pilot coil 24 V AC, DIN plug','DIN plug','IP65','AC','24','8','7','-','-','-','-','-'),
+('SHC-D115A','Pilot coil 110 to 120 V AC, DIN plug','DIN plug','IP65','AC','110 to 120','8','7','-','-','-','-','-'),
+('SHC-D230A','Pilot coil 220 to 240 V AC, DIN plug','DIN plug','IP65','AC','220 to 240','8','7','-','-','-','-','-'),
+('SHC-D270A','Pilot coil 265 to 277 V AC, DIN plug','DIN plug','IP65','AC','265 to 277','8','7','-','-','-','-','-'),
+('SHC-D100A','Pilot coil 100 V AC, DIN plug','DIN plug','IP65','AC','100','8,5','7,5','-','-','-','-','-'),
+('SHC-D200A','Pilot coil 200 V AC, DIN plug','DIN plug','IP65','AC','200','8,5','7,5','-','-','-','-','-'),
+('SHC-D220A','Pilot coil 220 V AC, DIN plug','DIN plug','IP65','AC','220','8','7','-','-','-','-','-'),
+('SHC-C024A','Pilot coil 24 V AC, Cable','Cable','IP67','AC','24','8','7','-','-','-','-','-'),
+('SHC-C115A','Pilot coil 110 to 120 V AC, Cable','Cable','IP67','AC','110 to 120','8','7','-','-','-','-','-'),
+('SHC-C230A','Pilot coil 220 to 240 V AC, Cable','Cable','IP67','AC','220 to 240','8','7','-','-','-','-','-'),
+('SHC-C270A','Pilot coil 265 to 277 V AC, Cable','Cable','IP67','AC','265 to 277','8','7','-','-','-','-','-'),
+('SHC-C100A','Pilot coil 100 V AC, Cable','Cable','IP67','AC','100','8,5','7,5','-','-','-','-','-'),
+('SHC-C200A','Pilot coil 200 V AC, Cable','Cable','IP67','AC','200','8,5','7,5','-','-','-','-','-'),
+('SHC-C220A','Pilot coil 220 V AC, Cable','Cable','IP67','AC','220','8','7','-','-','-','-','-'),
+('SHC-J024A','Pilot coil 24 V AC, Junction box','Junction box','IP66','AC','24','8','7','-','-','-','-','-'),
+('SHC-J115A','Pilot coil 110 to 120 V AC, Junction box','Junction box','IP66','AC','110 to 120','8','7','-','-','-','-','-'),
+('SHC-J230A','Pilot coil 220 to 240 V AC, Junction box','Junction box','IP66','AC','220 to 240','8','7','-','-','-','-','-'),
+('SHC-J270A','Pilot coil 265 to 277 V AC, Junction box','Junction box','IP66','AC','265 to 277','8','7','-','-','-','-','-'),
+('SHC-J100A','Pilot coil 100 V AC, Junction box','Junction box','IP66','AC','100','8,5','7,5','-','-','-','-','-'),
+('SHC-J200A','Pilot coil 200 V AC, Junction box','Junction box','IP66','AC','200','8,5','7,5','-','-','-','-','-'),
+('SHC-J220A','Pilot coil 220 V AC, Junction box','Junction box','IP66','AC','220','8','7','-','-','-','-','-'),
+('SHC-D024D','Pilot coil 24 V DC, DIN plug','DIN plug','IP65','DC','24','-','-','10','-','-','-','-'),
+('SHC-D115D','Pilot coil 110 to 120 V DC, DIN plug','DIN plug','IP65','DC','110 to 120','-','-','9','-','-','-','-'),
+('SHC-D230D','Pilot coil 220 to 240 V DC, DIN plug','DIN plug','IP65','DC','220 to 240','-','-','9','-','-','-','-'),
+('SHC-D270D','Pilot coil 265 to 277 V DC, DIN plug','DIN plug','IP65','DC','265 to 277','-','-','9','-','-','-','-'),
+('SHC-D100D','Pilot coil 100 V DC, DIN plug','DIN plug','IP65','DC','100','-','-','9','-','-','-','-'),
+('SHC-D200D','Pilot coil 200 V DC, DIN plug','DIN plug','IP65','DC','200','-','-','9','-','-','-','-'),
+('SHC-D220D','Pilot coil 220 V DC, DIN plug','DIN plug','IP65','DC','220','-','-','9','-','-','-','-'),
+('SHC-C024D','Pilot coil 24 V DC, Cable','Cable','IP67','DC','24','-','-','10','-','-','-','-'),
+('SHC-C115D','Pilot coil 110 to 120 V DC, Cable','Cable','IP67','DC','110 to 120','-','-','9','-','-','-','-'),
+('SHC-C230D','Pilot coil 220 to 240 V DC, Cable','Cable','IP67','DC','220 to 240','-','-','9','-','-','-','-'),
+('SHC-C270D','Pilot coil 265 to 277 V DC, Cable','Cable','IP67','DC','265 to 277','-','-','9','-','-','-','-'),
+('SHC-C100D','Pilot coil 100 V DC, Cable','Cable','IP67','DC','100','-','-','9','-','-','-','-'),
+('SHC-C200D','Pilot coil 200 V DC, Cable','Cable','IP67','DC','200','-','-','9','-','-','-','-'),
+('SHC-C220D','Pilot coil 220 V DC, Cable','Cable','IP67','DC','220','-','-','9','-','-','-','-'),
+('SHC-J024D','Pilot coil 24 V DC, Junction box','Junction box','IP66','DC','24','-','-','10','-','-','-','-'),
+('SHC-J115D','Pilot coil 110 to 120 V DC, Junction box','Junction box','IP66','DC','110 to 120','-','-','9','-','-','-','-'),
+('SHC-J230D','Pilot coil 220 to 240 V DC, Junction box','Junction box','IP66','DC','220 to 240','-','-','9','-','-','-','-'),
+('SHC-J270D','Pilot coil 265 to 277 V DC, Junction box','Junction box','IP66','DC','265 to 277','-','-','9','-','-','-','-'),
+('SHC-J100D','Pilot coil 100 V DC, Junction box','Junction box','IP66','DC','100','-','-','9','-','-','-','-'),
+('SHC-J200D','Pilot coil 200 V DC, Junction box','Junction box','IP66','DC','200','-','-','9','-','-','-','-'),
+('SHC-J220D','Pilot coil 220 V DC, Junction box','Junction box','IP66','DC','220','-','-','9','-','-','-','-'),
+('SHC-D024A-H','Pilot coil 24 V AC, DIN plug, heat pump','DIN plug','IP65','AC','24','8','7','-','-','-','-','HP'),
+('SHC-D115A-H','Pilot coil 110 to 120 V AC, DIN plug, heat pump','DIN plug','IP65','AC','110 to 120','8','7','-','-','-','-','HP'),
+('SHC-D230A-H','Pilot coil 220 to 240 V AC, DIN plug, heat pump','DIN plug','IP65','AC','220 to 240','8','7','-','-','-','-','HP'),
+('SHC-D270A-H','Pilot coil 265 to 277 V AC, DIN plug, heat pump','DIN plug','IP65','AC','265 to 277','8','7','-','-','-','-','HP'),
+('SHC-D100A-H','Pilot coil 100 V AC, DIN plug, heat pump','DIN plug','IP65','AC','100','8,5','7,5','-','-','-','-','HP'),
+('SHC-D200A-H','Pilot coil 200 V AC, DIN plug, heat pump','DIN plug','IP65','AC','200','8,5','7,5','-','-','-','-','HP'),
+('SHC-D220A-H','Pilot coil 220 V AC, DIN plug, heat pump','DIN plug','IP65','AC','220','8','7','-','-','-','-','HP'),
+('SHC-C024A-H','Pilot coil 24 V AC, Cable, heat pump','Cable','IP67','AC','24','8','7','-','-','-','-','HP'),
+('SHC-C115A-H','Pilot coil 110 to 120 V AC, Cable, heat pump','Cable','IP67','AC','110 to 120','8','7','-','-','-','-','HP'),
+('SHC-C230A-H','Pilot coil 220 to 240 V AC, Cable, heat pump','Cable','IP67','AC','220 to 240','8','7','-','-','-','-','HP'),
+('SHC-C270A-H','Pilot coil 265 to 277 V AC, Cable, heat pump','Cable','IP67','AC','265 to 277','8','7','-','-','-','-','HP'),
+('SHC-C100A-H','Pilot coil 100 V AC, Cable, heat pump','Cable','IP67','AC','100','8,5','7,5','-','-','-','-','HP'),
+('SHC-C200A-H','Pilot coil 200 V AC, Cable, heat pump','Cable','IP67','AC','200','8,5','7,5','-','-','-','-','HP'),
+('SHC-C220A-H','Pilot coil 220 V AC, Cable, heat pump','Cable','IP67','AC','220','8','7','-','-','-','-','HP'),
+('SHC-J024A-H','Pilot coil 24 V AC, Junction box, heat pump','Junction box','IP66','AC','24','8','7','-','-','-','-','HP'),
+('SHC-J115A-H','Pilot coil 110 to 120 V AC, Junction box, heat pump','Junction box','IP66','AC','110 to 120','8','7','-','-','-','-','HP'),
+('SHC-J230A-H','Pilot coil 220 to 240 V AC, Junction box, heat pump','Junction box','IP66','AC','220 to 240','8','7','-','-','-','-','HP'),
+('SHC-J270A-H','Pilot coil 265 to 277 V AC, Junction box, heat pump','Junction box','IP66','AC','265 to 277','8','7','-','-','-','-','HP'),
+('SHC-J100A-H','Pilot coil 100 V AC, Junction box, heat pump','Junction box','IP66','AC','100','8,5','7,5','-','-','-','-','HP'),
+('SHC-J200A-H','Pilot coil 200 V AC, Junction box, heat pump','Junction box','IP66','AC','200','8,5','7,5','-','-','-','-','HP'),
+('SHC-J220A-H','Pilot coil 220 V AC, Junction box, heat pump','Junction box','IP66','AC','220','8','7','-','-','-','-','HP'),
+('SHC-D024D-H','Pilot coil 24 V DC, DIN plug, heat pump','DIN plug','IP65','DC','24','-','-','10','-','-','-','HP'),
+('SHC-D115D-H','Pilot coil 110 to 120 V DC, DIN plug, heat pump','DIN plug','IP65','DC','110 to 120','-','-','9','-','-','-','HP'),
+('SHC-D230D-H','Pilot coil 220 to 240 V DC, DIN plug, heat pump','DIN plug','IP65','DC','220 to 240','-','-','9','-','-','-','HP'),
+('SHC-D270D-H','Pilot coil 265 to 277 V DC, DIN plug, heat pump','DIN plug','IP65','DC','265 to 277','-','-','9','-','-','-','HP'),
+('SHC-D100D-H','Pilot coil 100 V DC, DIN plug, heat pump','DIN plug','IP65','DC','100','-','-','9','-','-','-','HP'),
+('SHC-D200D-H','Pilot coil 200 V DC, DIN plug, heat pump','DIN plug','IP65','DC','200','-','-','9','-','-','-','HP'),
+('SHC-D220D-H','Pilot coil 220 V DC, DIN plug, heat pump','DIN plug','IP65','DC','220','-','-','9','-','-','-','HP'),
+('SHC-C024D-H','Pilot coil 24 V DC, Cable, heat pump','Cable','IP67','DC','24','-','-','10','-','-','-','HP'),
+('SHC-C115D-H','Pilot coil 110 to 120 V DC, Cable, heat pump','Cable','IP67','DC','110 to 120','-','-','9','-','-','-','HP'),
+('SHC-C230D-H','Pilot coil 220 to 240 V DC, Cable, heat pump','Cable','IP67','DC','220 to 240','-','-','9','-','-','-','HP'),
+('SHC-C270D-H','Pilot coil 265 to 277 V DC, Cable, heat pump','Cable','IP67','DC','265 to 277','-','-','9','-','-','-','HP'),
+('SHC-C100D-H','Pilot coil 100 V DC, Cable, heat pump','Cable','IP67','DC','100','-','-','9','-','-','-','HP'),
+('SHC-C200D-H','Pilot coil 200 V DC, Cable, heat pump','Cable','IP67','DC','200','-','-','9','-','-','-','HP'),
+('SHC-C220D-H','Pilot coil 220 V DC, Cable, heat pump','Cable','IP67','DC','220','-','-','9','-','-','-','HP'),
+('SHC-J024D-H','Pilot coil 24 V DC, Junction box, heat pump','Junction box','IP66','DC','24','-','-','10','-','-','-','HP'),
+('SHC-J115D-H','Pilot coil 110 to 120 V DC, Junction box, heat pump','Junction box','IP66','DC','110 to 120','-','-','9','-','-','-','HP'),
+('SHC-J230D-H','Pilot coil 220 to 240 V DC, Junction box, heat pump','Junction box','IP66','DC','220 to 240','-','-','9','-','-','-','HP'),
+('SHC-J270D-H','Pilot coil 265 to 277 V DC, Junction box, heat pump','Junction box','IP66','DC','265 to 277','-','-','9','-','-','-','HP'),
+('SHC-J100D-H','Pilot coil 100 V DC, Junction box, heat pump','Junction box','IP66','DC','100','-','-','9','-','-','-','HP'),
+('SHC-J200D-H','Pilot coil 200 V DC, Junction box, heat pump','Junction box','IP66','DC','200','-','-','9','-','-','-','HP'),
+('SHC-J220D-H','Pilot coil 220 V DC, Junction box, heat pump','Junction box','IP66','DC','220','-','-','9','-','-','-','HP'),
+('SHC-D024A-R','RC-EQ-D024A','DIN plug','IP65','AC','24','8','7','-','-','-','-','RANCO'),
+('SHC-D115A-R','RC-EQ-D115A','DIN plug','IP65','AC','110 to 120','8','7','-','-','-','-','RANCO'),
+('SHC-D230A-R','RC-EQ-D230A','DIN plug','IP65','AC','220 to 240','8','7','-','-','-','-','RANCO'),
+('SHC-D270A-R','RC-EQ-D270A','DIN plug','IP65','AC','265 to 277','8','7','-','-','-','-','RANCO'),
+('SHC-D100A-R','RC-EQ-D100A','DIN plug','IP65','AC','100','8,5','7,5','-','-','-','-','RANCO'),
+('SHC-D200A-R','RC-EQ-D200A','DIN plug','IP65','AC','200','8,5','7,5','-','-','-','-','RANCO'),
+('SHC-D220A-R','RC-EQ-D220A','DIN plug','IP65','AC','220','8','7','-','-','-','-','RANCO'),
+('SHC-C024A-R','RC-EQ-C024A','Cable','IP67','AC','24','8','7','-','-','-','-','RANCO'),
+('SHC-C115A-R','RC-EQ-C115A','Cable','IP67','AC','110 to 120','8','7','-','-','-','-','RANCO'),
+('SHC-C230A-R','RC-EQ-C230A','Cable','IP67','AC','220 to 240','8','7','-','-','-','-','RANCO'),
+('SHC-C270A-R','RC-EQ-C270A','Cable','IP67','AC','265 to 277','8','7','-','-','-','-','RANCO'),
+('SHC-J230A-R','RC-EQ-J230A','Junction box','IP66','AC','220 to 240','8','7','-','-','-','-','RANCO'),
+('SHC-D024D-R','RC-EQ-D024D','DIN plug','IP65','DC','24','-','-','10','-','-','-','RANCO'),
+('SHC-D115D-R','RC-EQ-D115D','DIN plug','IP65','DC','110 to 120','-','-','9','-','-','-','RANCO'),
+('SHC-D230D-R','RC-EQ-D230D','DIN plug','IP65','DC','220 to 240','-','-','9','-','-','-','RANCO');
 CREATE TABLE "DTG_B" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT, campo15 TEXT, campo16 TEXT, campo17 TEXT, campo18 TEXT, campo19 TEXT);
-INSERT INTO "DTG_B" VALUES ('DTG-B-032','Bi-flow filter drier, 100% 3A, 49 cm3, flare SAE 1/4 in','Flare SAE','1/4','49','4,2','4','3','4,5','4,5','4,5','4,1','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-033','Bi-flow filter drier, 100% 3A, 49 cm3, flare SAE 3/8 in','Flare SAE','3/8','49','4,2','5,5','4','6,5','6','6','5,4','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-083','Bi-flow filter drier, 100% 3A, 131 cm3, flare SAE 3/8 in','Flare SAE','3/8','131','4,2','9','7','10,5','10','10','9,1','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-084','Bi-flow filter drier, 100% 3A, 131 cm3, flare SAE 1/2 in','Flare SAE','1/2','131','4,2','12,5','9,5','14,5','14','14','12,7','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-163','Bi-flow filter drier, 100% 3A, 262 cm3, flare SAE 3/8 in','Flare SAE','3/8','262','4,2','11','8,5','13','12','12,5','11,3','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-164','Bi-flow filter drier, 100% 3A, 262 cm3, flare SAE 1/2 in','Flare SAE','1/2','262','4,2','16,5','12,5','19,5','18','18,5','16,8','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-165','Bi-flow filter drier, 100% 3A, 262 cm3, flare SAE 5/8 in','Flare SAE','5/8','262','4,2','22,5','17,5','26,5','25','25','22,7','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-304','Bi-flow filter drier, 100% 3A, 492 cm3, flare SAE 1/2 in','Flare SAE','1/2','492','4,2','18','14','21','20','20','18,2','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-305','Bi-flow filter drier, 100% 3A, 492 cm3, flare SAE 5/8 in','Flare SAE','5/8','492','4,2','22,5','17,5','26,5','25','25','22,7','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-306','Bi-flow filter drier, 100% 3A, 492 cm3, flare SAE 3/4 in','Flare SAE','3/4','492','4,2','24,5','19','28,5','27','27,5','25','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-03M6','Bi-flow filter drier, 100% 3A, 49 cm3, solder ODF 6 mm','Solder ODF (mm)','6','49','4,5','4','3','4,5','4,5','4,5','4,1','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-03M10','Bi-flow filter drier, 100% 3A, 49 cm3, solder ODF 10 mm','Solder ODF (mm)','10','49','4,5','6','4,5','7','6,5','6,5','5,9','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-08M10','Bi-flow filter drier, 100% 3A, 131 cm3, solder ODF 10 mm','Solder ODF (mm)','10','131','4,5','9,5','7,5','11','10,5','10,5','9,5','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-08M12','Bi-flow filter drier, 100% 3A, 131 cm3, solder ODF 12 mm','Solder ODF (mm)','12','131','4,5','13','10','15','14,5','14,5','13,2','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-16M10','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 10 mm','Solder ODF (mm)','10','262','4,5','11,5','9','13,5','12,5','13','11,8','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-16M12','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 12 mm','Solder ODF (mm)','12','262','4,5','17','13','20','18,5','19','17,3','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-16M16','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 16 mm','Solder ODF (mm)','16','262','4,5','22','17','25,5','24','24,5','22,2','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-30M12','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 12 mm','Solder ODF (mm)','12','492','4,5','18,5','14','21,5','20,5','20,5','18,6','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-30M16','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 16 mm','Solder ODF (mm)','16','492','4,5','23','17,5','27','25,5','26','23,6','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-30M18','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 18 mm','Solder ODF (mm)','18','492','4,5','25','19','29','27,5','28','25,4','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-30M22','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 22 mm','Solder ODF (mm)','22','492','4,5','28','21,5','33','31','31,5','28,6','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-41M22','Bi-flow filter drier, 100% 3A, 672 cm3, solder ODF 22 mm','Solder ODF (mm)','22','672','4,5','31','24','36,5','34','34,5','31,3','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-41M28','Bi-flow filter drier, 100% 3A, 672 cm3, solder ODF 28 mm','Solder ODF (mm)','28','672','4,5','38','29,5','44','42','43','39','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-032S','Bi-flow filter drier, 100% 3A, 49 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','49','4,5','4','3','4,5','4,5','4,5','4,1','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-033S','Bi-flow filter drier, 100% 3A, 49 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','49','4,5','6','4,5','7','6,5','6,5','5,9','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-083S','Bi-flow filter drier, 100% 3A, 131 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','131','4,5','9,5','7,5','11','10,5','10,5','9,5','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-084S','Bi-flow filter drier, 100% 3A, 131 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','131','4,5','13','10','15','14,5','14,5','13,2','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-163S','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','262','4,5','11,5','9','13,5','12,5','13','11,8','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-164S','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','262','4,5','17','13','20','18,5','19','17,3','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-165S','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','262','4,5','22','17','25,5','24','24,5','22,2','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-304S','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','492','4,5','18,5','14','21,5','20,5','20,5','18,6','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-305S','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','492','4,5','23','17,5','27','25,5','26','23,6','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-306S','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 3/4 in','Solder ODF (inch)','3/4','492','4,5','25','19','29','27,5','28','25,4','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-307S','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','492','4,5','28','21,5','33','31','31,5','28,6','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-417S','Bi-flow filter drier, 100% 3A, 672 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','672','4,5','31','24','36,5','34','34,5','31,3','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "DTG_B" VALUES ('DTG-B-419S','Bi-flow filter drier, 100% 3A, 672 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','672','4,5','38','29,5','44','42','43','39','53,8','48,4','47','41,7','39','32,3','-');
-
+INSERT INTO "DTG_B" VALUES
+('DTG-B-032','Bi-flow filter drier, 100% 3A, 49 cm3, flare SAE 1/4 in','Flare SAE','1/4','49','4,2','4','3','4,5','4,5','4,5','4,1','3,9','3,5','3,4','3','2,8','2,4','-'),
+('DTG-B-033','Bi-flow filter drier, 100% 3A, 49 cm3, flare SAE 3/8 in','Flare SAE','3/8','49','4,2','5,5','4','6,5','6','6','5,4','3,9','3,5','3,4','3','2,8','2,4','-'),
+('DTG-B-083','Bi-flow filter drier, 100% 3A, 131 cm3, flare SAE 3/8 in','Flare SAE','3/8','131','4,2','9','7','10,5','10','10','9,1','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('DTG-B-084','Bi-flow filter drier, 100% 3A, 131 cm3, flare SAE 1/2 in','Flare SAE','1/2','131','4,2','12,5','9,5','14,5','14','14','12,7','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('DTG-B-163','Bi-flow filter drier, 100% 3A, 262 cm3, flare SAE 3/8 in','Flare SAE','3/8','262','4,2','11','8,5','13','12','12,5','11,3','21','18,9','18,3','16,2','15,2','12,6','-'),
+('DTG-B-164','Bi-flow filter drier, 100% 3A, 262 cm3, flare SAE 1/2 in','Flare SAE','1/2','262','4,2','16,5','12,5','19,5','18','18,5','16,8','21','18,9','18,3','16,2','15,2','12,6','-'),
+('DTG-B-165','Bi-flow filter drier, 100% 3A, 262 cm3, flare SAE 5/8 in','Flare SAE','5/8','262','4,2','22,5','17,5','26,5','25','25','22,7','21','18,9','18,3','16,2','15,2','12,6','-'),
+('DTG-B-304','Bi-flow filter drier, 100% 3A, 492 cm3, flare SAE 1/2 in','Flare SAE','1/2','492','4,2','18','14','21','20','20','18,2','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-305','Bi-flow filter drier, 100% 3A, 492 cm3, flare SAE 5/8 in','Flare SAE','5/8','492','4,2','22,5','17,5','26,5','25','25','22,7','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-306','Bi-flow filter drier, 100% 3A, 492 cm3, flare SAE 3/4 in','Flare SAE','3/4','492','4,2','24,5','19','28,5','27','27,5','25','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-03M6','Bi-flow filter drier, 100% 3A, 49 cm3, solder ODF 6 mm','Solder ODF (mm)','6','49','4,5','4','3','4,5','4,5','4,5','4,1','3,9','3,5','3,4','3','2,8','2,4','-'),
+('DTG-B-03M10','Bi-flow filter drier, 100% 3A, 49 cm3, solder ODF 10 mm','Solder ODF (mm)','10','49','4,5','6','4,5','7','6,5','6,5','5,9','3,9','3,5','3,4','3','2,8','2,4','-'),
+('DTG-B-08M10','Bi-flow filter drier, 100% 3A, 131 cm3, solder ODF 10 mm','Solder ODF (mm)','10','131','4,5','9,5','7,5','11','10,5','10,5','9,5','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('DTG-B-08M12','Bi-flow filter drier, 100% 3A, 131 cm3, solder ODF 12 mm','Solder ODF (mm)','12','131','4,5','13','10','15','14,5','14,5','13,2','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('DTG-B-16M10','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 10 mm','Solder ODF (mm)','10','262','4,5','11,5','9','13,5','12,5','13','11,8','21','18,9','18,3','16,2','15,2','12,6','-'),
+('DTG-B-16M12','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 12 mm','Solder ODF (mm)','12','262','4,5','17','13','20','18,5','19','17,3','21','18,9','18,3','16,2','15,2','12,6','-'),
+('DTG-B-16M16','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 16 mm','Solder ODF (mm)','16','262','4,5','22','17','25,5','24','24,5','22,2','21','18,9','18,3','16,2','15,2','12,6','-'),
+('DTG-B-30M12','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 12 mm','Solder ODF (mm)','12','492','4,5','18,5','14','21,5','20,5','20,5','18,6','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-30M16','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 16 mm','Solder ODF (mm)','16','492','4,5','23','17,5','27','25,5','26','23,6','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-30M18','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 18 mm','Solder ODF (mm)','18','492','4,5','25','19','29','27,5','28','25,4','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-30M22','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 22 mm','Solder ODF (mm)','22','492','4,5','28','21,5','33','31','31,5','28,6','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-41M22','Bi-flow filter drier, 100% 3A, 672 cm3, solder ODF 22 mm','Solder ODF (mm)','22','672','4,5','31','24','36,5','34','34,5','31,3','53,8','48,4','47','41,7','39','32,3','-'),
+('DTG-B-41M28','Bi-flow filter drier, 100% 3A, 672 cm3, solder ODF 28 mm','Solder ODF (mm)','28','672','4,5','38','29,5','44','42','43','39','53,8','48,4','47','41,7','39','32,3','-'),
+('DTG-B-032S','Bi-flow filter drier, 100% 3A, 49 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','49','4,5','4','3','4,5','4,5','4,5','4,1','3,9','3,5','3,4','3','2,8','2,4','-'),
+('DTG-B-033S','Bi-flow filter drier, 100% 3A, 49 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','49','4,5','6','4,5','7','6,5','6,5','5,9','3,9','3,5','3,4','3','2,8','2,4','-'),
+('DTG-B-083S','Bi-flow filter drier, 100% 3A, 131 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','131','4,5','9,5','7,5','11','10,5','10,5','9,5','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('DTG-B-084S','Bi-flow filter drier, 100% 3A, 131 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','131','4,5','13','10','15','14,5','14,5','13,2','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('DTG-B-163S','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','262','4,5','11,5','9','13,5','12,5','13','11,8','21','18,9','18,3','16,2','15,2','12,6','-'),
+('DTG-B-164S','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','262','4,5','17','13','20','18,5','19','17,3','21','18,9','18,3','16,2','15,2','12,6','-'),
+('DTG-B-165S','Bi-flow filter drier, 100% 3A, 262 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','262','4,5','22','17','25,5','24','24,5','22,2','21','18,9','18,3','16,2','15,2','12,6','-'),
+('DTG-B-304S','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','492','4,5','18,5','14','21,5','20,5','20,5','18,6','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-305S','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','492','4,5','23','17,5','27','25,5','26','23,6','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-306S','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 3/4 in','Solder ODF (inch)','3/4','492','4,5','25','19','29','27,5','28','25,4','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-307S','Bi-flow filter drier, 100% 3A, 492 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','492','4,5','28','21,5','33','31','31,5','28,6','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('DTG-B-417S','Bi-flow filter drier, 100% 3A, 672 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','672','4,5','31','24','36,5','34','34,5','31,3','53,8','48,4','47','41,7','39','32,3','-'),
+('DTG-B-419S','Bi-flow filter drier, 100% 3A, 672 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','672','4,5','38','29,5','44','42','43','39','53,8','48,4','47','41,7','39','32,3','-');
 CREATE TABLE "DTG_F" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT, campo15 TEXT, campo16 TEXT, campo17 TEXT, campo18 TEXT, campo19 TEXT);
-INSERT INTO "DTG_F" VALUES ('DTG-F-032','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, flare SAE 1/4 in','Flare SAE','1/4','49','4,2','4','3','4,5','4,5','4,5','4,1','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-033','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, flare SAE 3/8 in','Flare SAE','3/8','49','4,2','5,5','4','6','6','6','5,4','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-083','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, flare SAE 3/8 in','Flare SAE','3/8','131','4,2','8,5','6,5','10','9,5','10','9,1','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-084','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, flare SAE 1/2 in','Flare SAE','1/2','131','4,2','12','9,5','14','13,5','13,5','12,3','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-163','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 3/8 in','Flare SAE','3/8','262','4,2','10,5','8','12,5','11,5','12','10,9','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-164','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 1/2 in','Flare SAE','1/2','262','4,2','16','12,5','18,5','17,5','18','16,3','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-165','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 5/8 in','Flare SAE','5/8','262','4,2','22','17','25,5','24','24,5','22,2','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-304','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, flare SAE 1/2 in','Flare SAE','1/2','492','4,2','17,5','13,5','20,5','19','19,5','17,7','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-305','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, flare SAE 5/8 in','Flare SAE','5/8','492','4,2','22','17','25,5','24','24,5','22,2','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-306','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, flare SAE 3/4 in','Flare SAE','3/4','492','4,2','24','18,5','28','26','26,5','24,1','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-03M6','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 6 mm','Solder ODF (mm)','6','49','4,5','4','3','4,5','4,5','4,5','4,1','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-03M10','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 10 mm','Solder ODF (mm)','10','49','4,5','6','4,5','7','6,5','6,5','5,9','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-08M10','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 10 mm','Solder ODF (mm)','10','131','4,5','9','7','11','10','10,5','9,5','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-08M12','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 12 mm','Solder ODF (mm)','12','131','4,5','12,5','9,5','15','14','14','12,7','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-16M10','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 10 mm','Solder ODF (mm)','10','262','4,5','11','8,5','13','12,5','12,5','11,3','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-16M12','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 12 mm','Solder ODF (mm)','12','262','4,5','16,5','12,5','19,5','18','18,5','16,8','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-16M16','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 16 mm','Solder ODF (mm)','16','262','4,5','21,5','16,5','25','23,5','24','21,8','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-30M12','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 12 mm','Solder ODF (mm)','12','492','4,5','18','14','21','19,5','20','18,2','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-30M16','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 16 mm','Solder ODF (mm)','16','492','4,5','22,5','17','26','24,5','25','22,7','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-30M18','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 18 mm','Solder ODF (mm)','18','492','4,5','24','18,5','28,5','26,5','27','24,5','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-30M22','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 22 mm','Solder ODF (mm)','22','492','4,5','27','21','32','30','30,5','27,7','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-41M22','Bi-flow filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 22 mm','Solder ODF (mm)','22','672','4,5','30','23','35','33','33,5','30,4','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-41M28','Bi-flow filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 28 mm','Solder ODF (mm)','28','672','4,5','37','28,5','43','41','41','37,2','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-032S','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','49','4,5','4','3','4,5','4,5','4,5','4,1','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-033S','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','49','4,5','6','4,5','7','6,5','6,5','5,9','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-083S','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','131','4,5','9','7','11','10','10,5','9,5','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-084S','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','131','4,5','12,5','9,5','15','14','14','12,7','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-163S','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','262','4,5','11','8,5','13','12,5','12,5','11,3','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-164S','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','262','4,5','16,5','12,5','19,5','18','18,5','16,8','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-165S','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','262','4,5','21,5','16,5','25','23,5','24','21,8','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-304S','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','492','4,5','18','14','21','19,5','20','18,2','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-305S','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','492','4,5','22,5','17','26','24,5','25','22,7','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-306S','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 3/4 in','Solder ODF (inch)','3/4','492','4,5','24','18,5','28,5','26,5','27','24,5','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-307S','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','492','4,5','27','21','32','30','30,5','27,7','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-417S','Bi-flow filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','672','4,5','30','23','35','33','33,5','30,4','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "DTG_F" VALUES ('DTG-F-419S','Bi-flow filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','672','4,5','37','28,5','43','41','41','37,2','45,7','41,1','40','35,4','33,1','27,4','-');
-
+INSERT INTO "DTG_F" VALUES
+('DTG-F-032','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, flare SAE 1/4 in','Flare SAE','1/4','49','4,2','4','3','4,5','4,5','4,5','4,1','3,3','3','2,9','2,6','2,4','2','-'),
+('DTG-F-033','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, flare SAE 3/8 in','Flare SAE','3/8','49','4,2','5,5','4','6','6','6','5,4','3,3','3','2,9','2,6','2,4','2','-'),
+('DTG-F-083','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, flare SAE 3/8 in','Flare SAE','3/8','131','4,2','8,5','6,5','10','9,5','10','9,1','8,9','8','7,8','6,9','6,5','5,3','-'),
+('DTG-F-084','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, flare SAE 1/2 in','Flare SAE','1/2','131','4,2','12','9,5','14','13,5','13,5','12,3','8,9','8','7,8','6,9','6,5','5,3','-'),
+('DTG-F-163','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 3/8 in','Flare SAE','3/8','262','4,2','10,5','8','12,5','11,5','12','10,9','17,8','16','15,6','13,8','12,9','10,7','-'),
+('DTG-F-164','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 1/2 in','Flare SAE','1/2','262','4,2','16','12,5','18,5','17,5','18','16,3','17,8','16','15,6','13,8','12,9','10,7','-'),
+('DTG-F-165','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 5/8 in','Flare SAE','5/8','262','4,2','22','17','25,5','24','24,5','22,2','17,8','16','15,6','13,8','12,9','10,7','-'),
+('DTG-F-304','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, flare SAE 1/2 in','Flare SAE','1/2','492','4,2','17,5','13,5','20,5','19','19,5','17,7','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-305','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, flare SAE 5/8 in','Flare SAE','5/8','492','4,2','22','17','25,5','24','24,5','22,2','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-306','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, flare SAE 3/4 in','Flare SAE','3/4','492','4,2','24','18,5','28','26','26,5','24,1','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-03M6','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 6 mm','Solder ODF (mm)','6','49','4,5','4','3','4,5','4,5','4,5','4,1','3,3','3','2,9','2,6','2,4','2','-'),
+('DTG-F-03M10','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 10 mm','Solder ODF (mm)','10','49','4,5','6','4,5','7','6,5','6,5','5,9','3,3','3','2,9','2,6','2,4','2','-'),
+('DTG-F-08M10','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 10 mm','Solder ODF (mm)','10','131','4,5','9','7','11','10','10,5','9,5','8,9','8','7,8','6,9','6,5','5,3','-'),
+('DTG-F-08M12','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 12 mm','Solder ODF (mm)','12','131','4,5','12,5','9,5','15','14','14','12,7','8,9','8','7,8','6,9','6,5','5,3','-'),
+('DTG-F-16M10','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 10 mm','Solder ODF (mm)','10','262','4,5','11','8,5','13','12,5','12,5','11,3','17,8','16','15,6','13,8','12,9','10,7','-'),
+('DTG-F-16M12','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 12 mm','Solder ODF (mm)','12','262','4,5','16,5','12,5','19,5','18','18,5','16,8','17,8','16','15,6','13,8','12,9','10,7','-'),
+('DTG-F-16M16','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 16 mm','Solder ODF (mm)','16','262','4,5','21,5','16,5','25','23,5','24','21,8','17,8','16','15,6','13,8','12,9','10,7','-'),
+('DTG-F-30M12','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 12 mm','Solder ODF (mm)','12','492','4,5','18','14','21','19,5','20','18,2','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-30M16','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 16 mm','Solder ODF (mm)','16','492','4,5','22,5','17','26','24,5','25','22,7','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-30M18','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 18 mm','Solder ODF (mm)','18','492','4,5','24','18,5','28,5','26,5','27','24,5','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-30M22','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 22 mm','Solder ODF (mm)','22','492','4,5','27','21','32','30','30,5','27,7','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-41M22','Bi-flow filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 22 mm','Solder ODF (mm)','22','672','4,5','30','23','35','33','33,5','30,4','45,7','41,1','40','35,4','33,1','27,4','-'),
+('DTG-F-41M28','Bi-flow filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 28 mm','Solder ODF (mm)','28','672','4,5','37','28,5','43','41','41','37,2','45,7','41,1','40','35,4','33,1','27,4','-'),
+('DTG-F-032S','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','49','4,5','4','3','4,5','4,5','4,5','4,1','3,3','3','2,9','2,6','2,4','2','-'),
+('DTG-F-033S','Bi-flow filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','49','4,5','6','4,5','7','6,5','6,5','5,9','3,3','3','2,9','2,6','2,4','2','-'),
+('DTG-F-083S','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','131','4,5','9','7','11','10','10,5','9,5','8,9','8','7,8','6,9','6,5','5,3','-'),
+('DTG-F-084S','Bi-flow filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','131','4,5','12,5','9,5','15','14','14','12,7','8,9','8','7,8','6,9','6,5','5,3','-'),
+('DTG-F-163S','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','262','4,5','11','8,5','13','12,5','12,5','11,3','17,8','16','15,6','13,8','12,9','10,7','-'),
+('DTG-F-164S','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','262','4,5','16,5','12,5','19,5','18','18,5','16,8','17,8','16','15,6','13,8','12,9','10,7','-'),
+('DTG-F-165S','Bi-flow filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','262','4,5','21,5','16,5','25','23,5','24','21,8','17,8','16','15,6','13,8','12,9','10,7','-'),
+('DTG-F-304S','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','492','4,5','18','14','21','19,5','20','18,2','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-305S','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','492','4,5','22,5','17','26','24,5','25','22,7','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-306S','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 3/4 in','Solder ODF (inch)','3/4','492','4,5','24','18,5','28,5','26,5','27','24,5','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-307S','Bi-flow filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','492','4,5','27','21','32','30','30,5','27,7','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('DTG-F-417S','Bi-flow filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','672','4,5','30','23','35','33','33,5','30,4','45,7','41,1','40','35,4','33,1','27,4','-'),
+('DTG-F-419S','Bi-flow filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','672','4,5','37','28,5','43','41','41','37,2','45,7','41,1','40','35,4','33,1','27,4','-');
 CREATE TABLE "STG_B" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT, campo15 TEXT, campo16 TEXT, campo17 TEXT, campo18 TEXT, campo19 TEXT);
-INSERT INTO "STG_B" VALUES ('STG-B-032','One-way filter drier, 100% 3A, 49 cm3, flare SAE 1/4 in','Flare SAE','1/4','49','4,2','4,5','3,5','5,5','5','5','4,5','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "STG_B" VALUES ('STG-B-033','One-way filter drier, 100% 3A, 49 cm3, flare SAE 3/8 in','Flare SAE','3/8','49','4,2','6,5','5','7,5','7','7,5','6,8','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "STG_B" VALUES ('STG-B-052','One-way filter drier, 100% 3A, 82 cm3, flare SAE 1/4 in','Flare SAE','1/4','82','4,2','5','4','6','5,5','5,5','5','6,6','5,9','5,7','5,1','4,8','3,9','-');
-INSERT INTO "STG_B" VALUES ('STG-B-053','One-way filter drier, 100% 3A, 82 cm3, flare SAE 3/8 in','Flare SAE','3/8','82','4,2','8','6','9,5','9','9','8,2','6,6','5,9','5,7','5,1','4,8','3,9','-');
-INSERT INTO "STG_B" VALUES ('STG-B-083','One-way filter drier, 100% 3A, 131 cm3, flare SAE 3/8 in','Flare SAE','3/8','131','4,2','10,5','8','12,5','11,5','12','10,9','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-084','One-way filter drier, 100% 3A, 131 cm3, flare SAE 1/2 in','Flare SAE','1/2','131','4,2','14,5','11','17','16','16','14,5','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-163','One-way filter drier, 100% 3A, 262 cm3, flare SAE 3/8 in','Flare SAE','3/8','262','4,2','12,5','9,5','14,5','14','14','12,7','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-164','One-way filter drier, 100% 3A, 262 cm3, flare SAE 1/2 in','Flare SAE','1/2','262','4,2','19,5','15','23','21,5','22','20','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-165','One-way filter drier, 100% 3A, 262 cm3, flare SAE 5/8 in','Flare SAE','5/8','262','4,2','22','17','25,5','24','24,5','22,2','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-304','One-way filter drier, 100% 3A, 492 cm3, flare SAE 1/2 in','Flare SAE','1/2','492','4,2','21,5','16,5','25','23,5','24','21,8','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-305','One-way filter drier, 100% 3A, 492 cm3, flare SAE 5/8 in','Flare SAE','5/8','492','4,2','23','17,5','27','25,5','26','23,6','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-415','One-way filter drier, 100% 3A, 672 cm3, flare SAE 5/8 in','Flare SAE','5/8','672','4,2','24,5','19','28,5','27','27,5','25','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-416','One-way filter drier, 100% 3A, 672 cm3, flare SAE 3/4 in','Flare SAE','3/4','672','4,2','28','21,5','33','31','31,5','28,6','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-03M6','One-way filter drier, 100% 3A, 49 cm3, solder ODF 6 mm','Solder ODF (mm)','6','49','4,6','4,5','3,5','5,5','5','5','4,5','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "STG_B" VALUES ('STG-B-03M10','One-way filter drier, 100% 3A, 49 cm3, solder ODF 10 mm','Solder ODF (mm)','10','49','4,6','7','5,5','8','7,5','8','7,3','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "STG_B" VALUES ('STG-B-05M6','One-way filter drier, 100% 3A, 82 cm3, solder ODF 6 mm','Solder ODF (mm)','6','82','4,6','5,5','4','6,5','6','6','5,4','6,6','5,9','5,7','5,1','4,8','3,9','-');
-INSERT INTO "STG_B" VALUES ('STG-B-05M10','One-way filter drier, 100% 3A, 82 cm3, solder ODF 10 mm','Solder ODF (mm)','10','82','4,6','8,5','6,5','10','9,5','9,5','8,6','6,6','5,9','5,7','5,1','4,8','3,9','-');
-INSERT INTO "STG_B" VALUES ('STG-B-08M10','One-way filter drier, 100% 3A, 131 cm3, solder ODF 10 mm','Solder ODF (mm)','10','131','4,6','11','8,5','13','12','12,5','11,3','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-08M12','One-way filter drier, 100% 3A, 131 cm3, solder ODF 12 mm','Solder ODF (mm)','12','131','4,6','15','11,5','17,5','16,5','17','15,4','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-16M10','One-way filter drier, 100% 3A, 262 cm3, solder ODF 10 mm','Solder ODF (mm)','10','262','4,6','13','10','15','14,5','14,5','13,2','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-16M12','One-way filter drier, 100% 3A, 262 cm3, solder ODF 12 mm','Solder ODF (mm)','12','262','4,6','20','15,5','23,5','22','22,5','20,4','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-16M16','One-way filter drier, 100% 3A, 262 cm3, solder ODF 16 mm','Solder ODF (mm)','16','262','4,6','22,5','17,5','26,5','25','25','22,7','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-30M12','One-way filter drier, 100% 3A, 492 cm3, solder ODF 12 mm','Solder ODF (mm)','12','492','4,6','21,5','16,5','25','23,5','24','21,8','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-30M16','One-way filter drier, 100% 3A, 492 cm3, solder ODF 16 mm','Solder ODF (mm)','16','492','4,6','23,5','18','27,5','26','26,5','24,1','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-30M22','One-way filter drier, 100% 3A, 492 cm3, solder ODF 22 mm','Solder ODF (mm)','22','492','4,6','32','24,5','37,5','35','36','32,7','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-41M12','One-way filter drier, 100% 3A, 672 cm3, solder ODF 12 mm','Solder ODF (mm)','12','672','4,6','23','17,5','27','25,5','26','23,6','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-41M16','One-way filter drier, 100% 3A, 672 cm3, solder ODF 16 mm','Solder ODF (mm)','16','672','4,6','25','19','29','27,5','28','25,4','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-41M22','One-way filter drier, 100% 3A, 672 cm3, solder ODF 22 mm','Solder ODF (mm)','22','672','4,6','35','27','41','38,5','39','35,4','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-41M28','One-way filter drier, 100% 3A, 672 cm3, solder ODF 28 mm','Solder ODF (mm)','28','672','4,6','45','34,5','53','50','50','45,4','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-75M22','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 22 mm','Solder ODF (mm)','22','1229','4,6','40','31','47','44','45','40,9','98,3','88,5','86','76,2','71,3','59','-');
-INSERT INTO "STG_B" VALUES ('STG-B-75M28','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 28 mm','Solder ODF (mm)','28','1229','4,6','52','40','61','57','58','52,7','98,3','88,5','86','76,2','71,3','59','-');
-INSERT INTO "STG_B" VALUES ('STG-B-75M35','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 35 mm','Solder ODF (mm)','35','1229','4,6','60','46','70','66','67','60,8','98,3','88,5','86','76,2','71,3','59','-');
-INSERT INTO "STG_B" VALUES ('STG-B-032S','One-way filter drier, 100% 3A, 49 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','49','4,6','4,5','3,5','5,5','5','5','4,5','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "STG_B" VALUES ('STG-B-033S','One-way filter drier, 100% 3A, 49 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','49','4,6','7','5,5','8','7,5','8','7,3','3,9','3,5','3,4','3','2,8','2,4','-');
-INSERT INTO "STG_B" VALUES ('STG-B-052S','One-way filter drier, 100% 3A, 82 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','82','4,6','5,5','4','6,5','6','6','5,4','6,6','5,9','5,7','5,1','4,8','3,9','-');
-INSERT INTO "STG_B" VALUES ('STG-B-053S','One-way filter drier, 100% 3A, 82 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','82','4,6','8,5','6,5','10','9,5','9,5','8,6','6,6','5,9','5,7','5,1','4,8','3,9','-');
-INSERT INTO "STG_B" VALUES ('STG-B-083S','One-way filter drier, 100% 3A, 131 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','131','4,6','11','8,5','13','12','12,5','11,3','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-084S','One-way filter drier, 100% 3A, 131 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','131','4,6','15','11,5','17,5','16,5','17','15,4','10,5','9,4','9,2','8,1','7,6','6,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-163S','One-way filter drier, 100% 3A, 262 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','262','4,6','13','10','15','14,5','14,5','13,2','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-164S','One-way filter drier, 100% 3A, 262 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','262','4,6','20','15,5','23,5','22','22,5','20,4','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-165S','One-way filter drier, 100% 3A, 262 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','262','4,6','22,5','17,5','26,5','25','25','22,7','21','18,9','18,3','16,2','15,2','12,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-304S','One-way filter drier, 100% 3A, 492 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','492','4,6','21,5','16,5','25','23,5','24','21,8','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-305S','One-way filter drier, 100% 3A, 492 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','492','4,6','23,5','18','27,5','26','26,5','24,1','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-307S','One-way filter drier, 100% 3A, 492 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','492','4,6','32','24,5','37,5','35','36','32,7','39,4','35,4','34,4','30,5','28,5','23,6','-');
-INSERT INTO "STG_B" VALUES ('STG-B-414S','One-way filter drier, 100% 3A, 672 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','672','4,6','23','17,5','27','25,5','26','23,6','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-415S','One-way filter drier, 100% 3A, 672 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','672','4,6','25','19','29','27,5','28','25,4','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-417S','One-way filter drier, 100% 3A, 672 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','672','4,6','35','27','41','38,5','39','35,4','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-419S','One-way filter drier, 100% 3A, 672 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','672','4,6','45','34,5','53','50','50','45,4','53,8','48,4','47','41,7','39','32,3','-');
-INSERT INTO "STG_B" VALUES ('STG-B-757S','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','1229','4,6','40','31','47','44','45','40,9','98,3','88,5','86','76,2','71,3','59','-');
-INSERT INTO "STG_B" VALUES ('STG-B-759S','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','1229','4,6','52','40','61','57','58','52,7','98,3','88,5','86','76,2','71,3','59','-');
-INSERT INTO "STG_B" VALUES ('STG-B-7511S','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 1-3/8 in','Solder ODF (inch)','1-3/8','1229','4,6','60','46','70','66','67','60,8','98,3','88,5','86','76,2','71,3','59','-');
-
+INSERT INTO "STG_B" VALUES
+('STG-B-032','One-way filter drier, 100% 3A, 49 cm3, flare SAE 1/4 in','Flare SAE','1/4','49','4,2','4,5','3,5','5,5','5','5','4,5','3,9','3,5','3,4','3','2,8','2,4','-'),
+('STG-B-033','One-way filter drier, 100% 3A, 49 cm3, flare SAE 3/8 in','Flare SAE','3/8','49','4,2','6,5','5','7,5','7','7,5','6,8','3,9','3,5','3,4','3','2,8','2,4','-'),
+('STG-B-052','One-way filter drier, 100% 3A, 82 cm3, flare SAE 1/4 in','Flare SAE','1/4','82','4,2','5','4','6','5,5','5,5','5','6,6','5,9','5,7','5,1','4,8','3,9','-'),
+('STG-B-053','One-way filter drier, 100% 3A, 82 cm3, flare SAE 3/8 in','Flare SAE','3/8','82','4,2','8','6','9,5','9','9','8,2','6,6','5,9','5,7','5,1','4,8','3,9','-'),
+('STG-B-083','One-way filter drier, 100% 3A, 131 cm3, flare SAE 3/8 in','Flare SAE','3/8','131','4,2','10,5','8','12,5','11,5','12','10,9','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('STG-B-084','One-way filter drier, 100% 3A, 131 cm3, flare SAE 1/2 in','Flare SAE','1/2','131','4,2','14,5','11','17','16','16','14,5','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('STG-B-163','One-way filter drier, 100% 3A, 262 cm3, flare SAE 3/8 in','Flare SAE','3/8','262','4,2','12,5','9,5','14,5','14','14','12,7','21','18,9','18,3','16,2','15,2','12,6','-'),
+('STG-B-164','One-way filter drier, 100% 3A, 262 cm3, flare SAE 1/2 in','Flare SAE','1/2','262','4,2','19,5','15','23','21,5','22','20','21','18,9','18,3','16,2','15,2','12,6','-'),
+('STG-B-165','One-way filter drier, 100% 3A, 262 cm3, flare SAE 5/8 in','Flare SAE','5/8','262','4,2','22','17','25,5','24','24,5','22,2','21','18,9','18,3','16,2','15,2','12,6','-'),
+('STG-B-304','One-way filter drier, 100% 3A, 492 cm3, flare SAE 1/2 in','Flare SAE','1/2','492','4,2','21,5','16,5','25','23,5','24','21,8','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('STG-B-305','One-way filter drier, 100% 3A, 492 cm3, flare SAE 5/8 in','Flare SAE','5/8','492','4,2','23','17,5','27','25,5','26','23,6','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('STG-B-415','One-way filter drier, 100% 3A, 672 cm3, flare SAE 5/8 in','Flare SAE','5/8','672','4,2','24,5','19','28,5','27','27,5','25','53,8','48,4','47','41,7','39','32,3','-'),
+('STG-B-416','One-way filter drier, 100% 3A, 672 cm3, flare SAE 3/4 in','Flare SAE','3/4','672','4,2','28','21,5','33','31','31,5','28,6','53,8','48,4','47','41,7','39','32,3','-'),
+('STG-B-03M6','One-way filter drier, 100% 3A, 49 cm3, solder ODF 6 mm','Solder ODF (mm)','6','49','4,6','4,5','3,5','5,5','5','5','4,5','3,9','3,5','3,4','3','2,8','2,4','-'),
+('STG-B-03M10','One-way filter drier, 100% 3A, 49 cm3, solder ODF 10 mm','Solder ODF (mm)','10','49','4,6','7','5,5','8','7,5','8','7,3','3,9','3,5','3,4','3','2,8','2,4','-'),
+('STG-B-05M6','One-way filter drier, 100% 3A, 82 cm3, solder ODF 6 mm','Solder ODF (mm)','6','82','4,6','5,5','4','6,5','6','6','5,4','6,6','5,9','5,7','5,1','4,8','3,9','-'),
+('STG-B-05M10','One-way filter drier, 100% 3A, 82 cm3, solder ODF 10 mm','Solder ODF (mm)','10','82','4,6','8,5','6,5','10','9,5','9,5','8,6','6,6','5,9','5,7','5,1','4,8','3,9','-'),
+('STG-B-08M10','One-way filter drier, 100% 3A, 131 cm3, solder ODF 10 mm','Solder ODF (mm)','10','131','4,6','11','8,5','13','12','12,5','11,3','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('STG-B-08M12','One-way filter drier, 100% 3A, 131 cm3, solder ODF 12 mm','Solder ODF (mm)','12','131','4,6','15','11,5','17,5','16,5','17','15,4','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('STG-B-16M10','One-way filter drier, 100% 3A, 262 cm3, solder ODF 10 mm','Solder ODF (mm)','10','262','4,6','13','10','15','14,5','14,5','13,2','21','18,9','18,3','16,2','15,2','12,6','-'),
+('STG-B-16M12','One-way filter drier, 100% 3A, 262 cm3, solder ODF 12 mm','Solder ODF (mm)','12','262','4,6','20','15,5','23,5','22','22,5','20,4','21','18,9','18,3','16,2','15,2','12,6','-'),
+('STG-B-16M16','One-way filter drier, 100% 3A, 262 cm3, solder ODF 16 mm','Solder ODF (mm)','16','262','4,6','22,5','17,5','26,5','25','25','22,7','21','18,9','18,3','16,2','15,2','12,6','-'),
+('STG-B-30M12','One-way filter drier, 100% 3A, 492 cm3, solder ODF 12 mm','Solder ODF (mm)','12','492','4,6','21,5','16,5','25','23,5','24','21,8','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('STG-B-30M16','One-way filter drier, 100% 3A, 492 cm3, solder ODF 16 mm','Solder ODF (mm)','16','492','4,6','23,5','18','27,5','26','26,5','24,1','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('STG-B-30M22','One-way filter drier, 100% 3A, 492 cm3, solder ODF 22 mm','Solder ODF (mm)','22','492','4,6','32','24,5','37,5','35','36','32,7','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('STG-B-41M12','One-way filter drier, 100% 3A, 672 cm3, solder ODF 12 mm','Solder ODF (mm)','12','672','4,6','23','17,5','27','25,5','26','23,6','53,8','48,4','47','41,7','39','32,3','-'),
+('STG-B-41M16','One-way filter drier, 100% 3A, 672 cm3, solder ODF 16 mm','Solder ODF (mm)','16','672','4,6','25','19','29','27,5','28','25,4','53,8','48,4','47','41,7','39','32,3','-'),
+('STG-B-41M22','One-way filter drier, 100% 3A, 672 cm3, solder ODF 22 mm','Solder ODF (mm)','22','672','4,6','35','27','41','38,5','39','35,4','53,8','48,4','47','41,7','39','32,3','-'),
+('STG-B-41M28','One-way filter drier, 100% 3A, 672 cm3, solder ODF 28 mm','Solder ODF (mm)','28','672','4,6','45','34,5','53','50','50','45,4','53,8','48,4','47','41,7','39','32,3','-'),
+('STG-B-75M22','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 22 mm','Solder ODF (mm)','22','1229','4,6','40','31','47','44','45','40,9','98,3','88,5','86','76,2','71,3','59','-'),
+('STG-B-75M28','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 28 mm','Solder ODF (mm)','28','1229','4,6','52','40','61','57','58','52,7','98,3','88,5','86','76,2','71,3','59','-'),
+('STG-B-75M35','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 35 mm','Solder ODF (mm)','35','1229','4,6','60','46','70','66','67','60,8','98,3','88,5','86','76,2','71,3','59','-'),
+('STG-B-032S','One-way filter drier, 100% 3A, 49 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','49','4,6','4,5','3,5','5,5','5','5','4,5','3,9','3,5','3,4','3','2,8','2,4','-'),
+('STG-B-033S','One-way filter drier, 100% 3A, 49 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','49','4,6','7','5,5','8','7,5','8','7,3','3,9','3,5','3,4','3','2,8','2,4','-'),
+('STG-B-052S','One-way filter drier, 100% 3A, 82 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','82','4,6','5,5','4','6,5','6','6','5,4','6,6','5,9','5,7','5,1','4,8','3,9','-'),
+('STG-B-053S','One-way filter drier, 100% 3A, 82 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','82','4,6','8,5','6,5','10','9,5','9,5','8,6','6,6','5,9','5,7','5,1','4,8','3,9','-'),
+('STG-B-083S','One-way filter drier, 100% 3A, 131 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','131','4,6','11','8,5','13','12','12,5','11,3','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('STG-B-084S','One-way filter drier, 100% 3A, 131 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','131','4,6','15','11,5','17,5','16,5','17','15,4','10,5','9,4','9,2','8,1','7,6','6,3','-'),
+('STG-B-163S','One-way filter drier, 100% 3A, 262 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','262','4,6','13','10','15','14,5','14,5','13,2','21','18,9','18,3','16,2','15,2','12,6','-'),
+('STG-B-164S','One-way filter drier, 100% 3A, 262 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','262','4,6','20','15,5','23,5','22','22,5','20,4','21','18,9','18,3','16,2','15,2','12,6','-'),
+('STG-B-165S','One-way filter drier, 100% 3A, 262 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','262','4,6','22,5','17,5','26,5','25','25','22,7','21','18,9','18,3','16,2','15,2','12,6','-'),
+('STG-B-304S','One-way filter drier, 100% 3A, 492 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','492','4,6','21,5','16,5','25','23,5','24','21,8','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('STG-B-305S','One-way filter drier, 100% 3A, 492 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','492','4,6','23,5','18','27,5','26','26,5','24,1','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('STG-B-307S','One-way filter drier, 100% 3A, 492 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','492','4,6','32','24,5','37,5','35','36','32,7','39,4','35,4','34,4','30,5','28,5','23,6','-'),
+('STG-B-414S','One-way filter drier, 100% 3A, 672 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','672','4,6','23','17,5','27','25,5','26','23,6','53,8','48,4','47','41,7','39','32,3','-'),
+('STG-B-415S','One-way filter drier, 100% 3A, 672 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','672','4,6','25','19','29','27,5','28','25,4','53,8','48,4','47','41,7','39','32,3','-'),
+('STG-B-417S','One-way filter drier, 100% 3A, 672 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','672','4,6','35','27','41','38,5','39','35,4','53,8','48,4','47','41,7','39','32,3','-'),
+('STG-B-419S','One-way filter drier, 100% 3A, 672 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','672','4,6','45','34,5','53','50','50','45,4','53,8','48,4','47','41,7','39','32,3','-'),
+('STG-B-757S','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','1229','4,6','40','31','47','44','45','40,9','98,3','88,5','86','76,2','71,3','59','-'),
+('STG-B-759S','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','1229','4,6','52','40','61','57','58','52,7','98,3','88,5','86','76,2','71,3','59','-'),
+('STG-B-7511S','One-way filter drier, 100% 3A, 1229 cm3, solder ODF 1-3/8 in','Solder ODF (inch)','1-3/8','1229','4,6','60','46','70','66','67','60,8','98,3','88,5','86','76,2','71,3','59','-');
 CREATE TABLE "STG_F" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT, campo15 TEXT, campo16 TEXT, campo17 TEXT, campo18 TEXT, campo19 TEXT);
-INSERT INTO "STG_F" VALUES ('STG-F-032','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, flare SAE 1/4 in','Flare SAE','1/4','49','4,2','4,5','3,5','5','5','5','4,5','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "STG_F" VALUES ('STG-F-033','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, flare SAE 3/8 in','Flare SAE','3/8','49','4,2','6,5','5','7,5','7','7','6,4','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "STG_F" VALUES ('STG-F-052','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, flare SAE 1/4 in','Flare SAE','1/4','82','4,2','5','3,5','5,5','5,5','5,5','5','5,6','5','4,9','4,3','4','3,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-053','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, flare SAE 3/8 in','Flare SAE','3/8','82','4,2','8','6','9','8,5','8,5','7,7','5,6','5','4,9','4,3','4','3,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-083','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, flare SAE 3/8 in','Flare SAE','3/8','131','4,2','10','8','12','11','11,5','10,4','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-084','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, flare SAE 1/2 in','Flare SAE','1/2','131','4,2','14','11','16,5','15,5','16','14,5','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-163','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 3/8 in','Flare SAE','3/8','262','4,2','12','9,5','14','13,5','13,5','12,3','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "STG_F" VALUES ('STG-F-164','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 1/2 in','Flare SAE','1/2','262','4,2','19','14,5','22','21','21','19,1','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "STG_F" VALUES ('STG-F-165','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 5/8 in','Flare SAE','5/8','262','4,2','21,5','16,5','25','23,5','24','21,8','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "STG_F" VALUES ('STG-F-304','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, flare SAE 1/2 in','Flare SAE','1/2','492','4,2','21','16','24,5','23','23,5','21,3','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-305','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, flare SAE 5/8 in','Flare SAE','5/8','492','4,2','22,5','17','26','24,5','25','22,7','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-415','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, flare SAE 5/8 in','Flare SAE','5/8','672','4,2','24','18,5','28','26','26,5','24,1','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "STG_F" VALUES ('STG-F-416','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, flare SAE 3/4 in','Flare SAE','3/4','672','4,2','27','21','32','30','30,5','27,7','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "STG_F" VALUES ('STG-F-03M6','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 6 mm','Solder ODF (mm)','6','49','4,6','4,5','3,5','5','5','5','4,5','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "STG_F" VALUES ('STG-F-03M10','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 10 mm','Solder ODF (mm)','10','49','4,6','7','5','8','7,5','7,5','6,8','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "STG_F" VALUES ('STG-F-05M6','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, solder ODF 6 mm','Solder ODF (mm)','6','82','4,6','5,5','4','6','6','6','5,4','5,6','5','4,9','4,3','4','3,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-05M10','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, solder ODF 10 mm','Solder ODF (mm)','10','82','4,6','8','6,5','9,5','9','9','8,2','5,6','5','4,9','4,3','4','3,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-08M10','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 10 mm','Solder ODF (mm)','10','131','4,6','10,5','8','12,5','11,5','12','10,9','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-08M12','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 12 mm','Solder ODF (mm)','12','131','4,6','14,5','11','17','16','16,5','15','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-16M10','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 10 mm','Solder ODF (mm)','10','262','4,6','12,5','9,5','15','14','14','12,7','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "STG_F" VALUES ('STG-F-16M12','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 12 mm','Solder ODF (mm)','12','262','4,6','19,5','15','22,5','21,5','21,5','19,5','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "STG_F" VALUES ('STG-F-16M16','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 16 mm','Solder ODF (mm)','16','262','4,6','22','17','25,5','24','24,5','22,2','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "STG_F" VALUES ('STG-F-30M12','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 12 mm','Solder ODF (mm)','12','492','4,6','21','16','24,5','23','23,5','21,3','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-30M16','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 16 mm','Solder ODF (mm)','16','492','4,6','23','17,5','26,5','25','25,5','23,2','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-30M22','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 22 mm','Solder ODF (mm)','22','492','4,6','31','24','36,5','34','35','31,8','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-41M12','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 12 mm','Solder ODF (mm)','12','672','4,6','22,5','17','26','24,5','25','22,7','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "STG_F" VALUES ('STG-F-41M16','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 16 mm','Solder ODF (mm)','16','672','4,6','24','18,5','28,5','26,5','27','24,5','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "STG_F" VALUES ('STG-F-41M22','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 22 mm','Solder ODF (mm)','22','672','4,6','34','26','39,5','37,5','38','34,5','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "STG_F" VALUES ('STG-F-41M28','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 28 mm','Solder ODF (mm)','28','672','4,6','44','33,5','51','48','49','44,5','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "STG_F" VALUES ('STG-F-75M22','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 22 mm','Solder ODF (mm)','22','1229','4,6','39','30','45','43','43','39','83,6','75,2','73,1','64,8','60,6','50,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-75M28','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 28 mm','Solder ODF (mm)','28','1229','4,6','50','39','59','55','56','50,8','83,6','75,2','73,1','64,8','60,6','50,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-75M35','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 35 mm','Solder ODF (mm)','35','1229','4,6','58','45','68','64','65','59','83,6','75,2','73,1','64,8','60,6','50,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-032S','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','49','4,6','4,5','3,5','5','5','5','4,5','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "STG_F" VALUES ('STG-F-033S','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','49','4,6','7','5','8','7,5','7,5','6,8','3,3','3','2,9','2,6','2,4','2','-');
-INSERT INTO "STG_F" VALUES ('STG-F-052S','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','82','4,6','5,5','4','6','6','6','5,4','5,6','5','4,9','4,3','4','3,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-053S','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','82','4,6','8','6,5','9,5','9','9','8,2','5,6','5','4,9','4,3','4','3,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-083S','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','131','4,6','10,5','8','12,5','11,5','12','10,9','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-084S','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','131','4,6','14,5','11','17','16','16,5','15','8,9','8','7,8','6,9','6,5','5,3','-');
-INSERT INTO "STG_F" VALUES ('STG-F-163S','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','262','4,6','12,5','9,5','15','14','14','12,7','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "STG_F" VALUES ('STG-F-164S','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','262','4,6','19,5','15','22,5','21,5','21,5','19,5','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "STG_F" VALUES ('STG-F-165S','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','262','4,6','22','17','25,5','24','24,5','22,2','17,8','16','15,6','13,8','12,9','10,7','-');
-INSERT INTO "STG_F" VALUES ('STG-F-304S','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','492','4,6','21','16','24,5','23','23,5','21,3','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-305S','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','492','4,6','23','17,5','26,5','25','25,5','23,2','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-307S','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','492','4,6','31','24','36,5','34','35','31,8','33,5','30,1','29,3','25,9','24,3','20,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-414S','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','672','4,6','22,5','17','26','24,5','25','22,7','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "STG_F" VALUES ('STG-F-415S','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','672','4,6','24','18,5','28,5','26,5','27','24,5','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "STG_F" VALUES ('STG-F-417S','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','672','4,6','34','26','39,5','37,5','38','34,5','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "STG_F" VALUES ('STG-F-419S','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','672','4,6','44','33,5','51','48','49','44,5','45,7','41,1','40','35,4','33,1','27,4','-');
-INSERT INTO "STG_F" VALUES ('STG-F-757S','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','1229','4,6','39','30','45','43','43','39','83,6','75,2','73,1','64,8','60,6','50,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-759S','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','1229','4,6','50','39','59','55','56','50,8','83,6','75,2','73,1','64,8','60,6','50,1','-');
-INSERT INTO "STG_F" VALUES ('STG-F-7511S','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 1-3/8 in','Solder ODF (inch)','1-3/8','1229','4,6','58','45','68','64','65','59','83,6','75,2','73,1','64,8','60,6','50,1','-');
-
+INSERT INTO "STG_F" VALUES
+('STG-F-032','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, flare SAE 1/4 in','Flare SAE','1/4','49','4,2','4,5','3,5','5','5','5','4,5','3,3','3','2,9','2,6','2,4','2','-'),
+('STG-F-033','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, flare SAE 3/8 in','Flare SAE','3/8','49','4,2','6,5','5','7,5','7','7','6,4','3,3','3','2,9','2,6','2,4','2','-'),
+('STG-F-052','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, flare SAE 1/4 in','Flare SAE','1/4','82','4,2','5','3,5','5,5','5,5','5,5','5','5,6','5','4,9','4,3','4','3,3','-'),
+('STG-F-053','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, flare SAE 3/8 in','Flare SAE','3/8','82','4,2','8','6','9','8,5','8,5','7,7','5,6','5','4,9','4,3','4','3,3','-'),
+('STG-F-083','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, flare SAE 3/8 in','Flare SAE','3/8','131','4,2','10','8','12','11','11,5','10,4','8,9','8','7,8','6,9','6,5','5,3','-'),
+('STG-F-084','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, flare SAE 1/2 in','Flare SAE','1/2','131','4,2','14','11','16,5','15,5','16','14,5','8,9','8','7,8','6,9','6,5','5,3','-'),
+('STG-F-163','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 3/8 in','Flare SAE','3/8','262','4,2','12','9,5','14','13,5','13,5','12,3','17,8','16','15,6','13,8','12,9','10,7','-'),
+('STG-F-164','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 1/2 in','Flare SAE','1/2','262','4,2','19','14,5','22','21','21','19,1','17,8','16','15,6','13,8','12,9','10,7','-'),
+('STG-F-165','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, flare SAE 5/8 in','Flare SAE','5/8','262','4,2','21,5','16,5','25','23,5','24','21,8','17,8','16','15,6','13,8','12,9','10,7','-'),
+('STG-F-304','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, flare SAE 1/2 in','Flare SAE','1/2','492','4,2','21','16','24,5','23','23,5','21,3','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('STG-F-305','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, flare SAE 5/8 in','Flare SAE','5/8','492','4,2','22,5','17','26','24,5','25','22,7','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('STG-F-415','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, flare SAE 5/8 in','Flare SAE','5/8','672','4,2','24','18,5','28','26','26,5','24,1','45,7','41,1','40','35,4','33,1','27,4','-'),
+('STG-F-416','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, flare SAE 3/4 in','Flare SAE','3/4','672','4,2','27','21','32','30','30,5','27,7','45,7','41,1','40','35,4','33,1','27,4','-'),
+('STG-F-03M6','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 6 mm','Solder ODF (mm)','6','49','4,6','4,5','3,5','5','5','5','4,5','3,3','3','2,9','2,6','2,4','2','-'),
+('STG-F-03M10','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 10 mm','Solder ODF (mm)','10','49','4,6','7','5','8','7,5','7,5','6,8','3,3','3','2,9','2,6','2,4','2','-'),
+('STG-F-05M6','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, solder ODF 6 mm','Solder ODF (mm)','6','82','4,6','5,5','4','6','6','6','5,4','5,6','5','4,9','4,3','4','3,3','-'),
+('STG-F-05M10','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, solder ODF 10 mm','Solder ODF (mm)','10','82','4,6','8','6,5','9,5','9','9','8,2','5,6','5','4,9','4,3','4','3,3','-'),
+('STG-F-08M10','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 10 mm','Solder ODF (mm)','10','131','4,6','10,5','8','12,5','11,5','12','10,9','8,9','8','7,8','6,9','6,5','5,3','-'),
+('STG-F-08M12','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 12 mm','Solder ODF (mm)','12','131','4,6','14,5','11','17','16','16,5','15','8,9','8','7,8','6,9','6,5','5,3','-'),
+('STG-F-16M10','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 10 mm','Solder ODF (mm)','10','262','4,6','12,5','9,5','15','14','14','12,7','17,8','16','15,6','13,8','12,9','10,7','-'),
+('STG-F-16M12','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 12 mm','Solder ODF (mm)','12','262','4,6','19,5','15','22,5','21,5','21,5','19,5','17,8','16','15,6','13,8','12,9','10,7','-'),
+('STG-F-16M16','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 16 mm','Solder ODF (mm)','16','262','4,6','22','17','25,5','24','24,5','22,2','17,8','16','15,6','13,8','12,9','10,7','-'),
+('STG-F-30M12','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 12 mm','Solder ODF (mm)','12','492','4,6','21','16','24,5','23','23,5','21,3','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('STG-F-30M16','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 16 mm','Solder ODF (mm)','16','492','4,6','23','17,5','26,5','25','25,5','23,2','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('STG-F-30M22','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 22 mm','Solder ODF (mm)','22','492','4,6','31','24','36,5','34','35','31,8','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('STG-F-41M12','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 12 mm','Solder ODF (mm)','12','672','4,6','22,5','17','26','24,5','25','22,7','45,7','41,1','40','35,4','33,1','27,4','-'),
+('STG-F-41M16','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 16 mm','Solder ODF (mm)','16','672','4,6','24','18,5','28,5','26,5','27','24,5','45,7','41,1','40','35,4','33,1','27,4','-'),
+('STG-F-41M22','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 22 mm','Solder ODF (mm)','22','672','4,6','34','26','39,5','37,5','38','34,5','45,7','41,1','40','35,4','33,1','27,4','-'),
+('STG-F-41M28','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 28 mm','Solder ODF (mm)','28','672','4,6','44','33,5','51','48','49','44,5','45,7','41,1','40','35,4','33,1','27,4','-'),
+('STG-F-75M22','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 22 mm','Solder ODF (mm)','22','1229','4,6','39','30','45','43','43','39','83,6','75,2','73,1','64,8','60,6','50,1','-'),
+('STG-F-75M28','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 28 mm','Solder ODF (mm)','28','1229','4,6','50','39','59','55','56','50,8','83,6','75,2','73,1','64,8','60,6','50,1','-'),
+('STG-F-75M35','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 35 mm','Solder ODF (mm)','35','1229','4,6','58','45','68','64','65','59','83,6','75,2','73,1','64,8','60,6','50,1','-'),
+('STG-F-032S','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','49','4,6','4,5','3,5','5','5','5','4,5','3,3','3','2,9','2,6','2,4','2','-'),
+('STG-F-033S','One-way filter drier, 80% 3A + 20% alumina, 49 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','49','4,6','7','5','8','7,5','7,5','6,8','3,3','3','2,9','2,6','2,4','2','-'),
+('STG-F-052S','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, solder ODF 1/4 in','Solder ODF (inch)','1/4','82','4,6','5,5','4','6','6','6','5,4','5,6','5','4,9','4,3','4','3,3','-'),
+('STG-F-053S','One-way filter drier, 80% 3A + 20% alumina, 82 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','82','4,6','8','6,5','9,5','9','9','8,2','5,6','5','4,9','4,3','4','3,3','-'),
+('STG-F-083S','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','131','4,6','10,5','8','12,5','11,5','12','10,9','8,9','8','7,8','6,9','6,5','5,3','-'),
+('STG-F-084S','One-way filter drier, 80% 3A + 20% alumina, 131 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','131','4,6','14,5','11','17','16','16,5','15','8,9','8','7,8','6,9','6,5','5,3','-'),
+('STG-F-163S','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 3/8 in','Solder ODF (inch)','3/8','262','4,6','12,5','9,5','15','14','14','12,7','17,8','16','15,6','13,8','12,9','10,7','-'),
+('STG-F-164S','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','262','4,6','19,5','15','22,5','21,5','21,5','19,5','17,8','16','15,6','13,8','12,9','10,7','-'),
+('STG-F-165S','One-way filter drier, 80% 3A + 20% alumina, 262 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','262','4,6','22','17','25,5','24','24,5','22,2','17,8','16','15,6','13,8','12,9','10,7','-'),
+('STG-F-304S','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','492','4,6','21','16','24,5','23','23,5','21,3','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('STG-F-305S','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','492','4,6','23','17,5','26,5','25','25,5','23,2','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('STG-F-307S','One-way filter drier, 80% 3A + 20% alumina, 492 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','492','4,6','31','24','36,5','34','35','31,8','33,5','30,1','29,3','25,9','24,3','20,1','-'),
+('STG-F-414S','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 1/2 in','Solder ODF (inch)','1/2','672','4,6','22,5','17','26','24,5','25','22,7','45,7','41,1','40','35,4','33,1','27,4','-'),
+('STG-F-415S','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 5/8 in','Solder ODF (inch)','5/8','672','4,6','24','18,5','28,5','26,5','27','24,5','45,7','41,1','40','35,4','33,1','27,4','-'),
+('STG-F-417S','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','672','4,6','34','26','39,5','37,5','38','34,5','45,7','41,1','40','35,4','33,1','27,4','-'),
+('STG-F-419S','One-way filter drier, 80% 3A + 20% alumina, 672 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','672','4,6','44','33,5','51','48','49','44,5','45,7','41,1','40','35,4','33,1','27,4','-'),
+('STG-F-757S','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 7/8 in','Solder ODF (inch)','7/8','1229','4,6','39','30','45','43','43','39','83,6','75,2','73,1','64,8','60,6','50,1','-'),
+('STG-F-759S','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','1229','4,6','50','39','59','55','56','50,8','83,6','75,2','73,1','64,8','60,6','50,1','-'),
+('STG-F-7511S','One-way filter drier, 80% 3A + 20% alumina, 1229 cm3, solder ODF 1-3/8 in','Solder ODF (inch)','1-3/8','1229','4,6','58','45','68','64','65','59','83,6','75,2','73,1','64,8','60,6','50,1','-');
 CREATE TABLE "HTG" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT, campo11 TEXT, campo12 TEXT, campo13 TEXT, campo14 TEXT, campo15 TEXT, campo16 TEXT, campo17 TEXT, campo18 TEXT, campo19 TEXT, campo20 TEXT, campo21 TEXT, campo22 TEXT, campo23 TEXT, campo24 TEXT, campo25 TEXT, campo26 TEXT, campo27 TEXT, campo28 TEXT, campo29 TEXT, campo30 TEXT, campo31 TEXT, campo32 TEXT, campo33 TEXT, campo34 TEXT, campo35 TEXT, campo36 TEXT, campo37 TEXT, campo38 TEXT);
-INSERT INTO "HTG" VALUES ('HTG-48-M16','Replaceable-core filter drier shell, 1 core(s), solder ODF 16 mm','Solder ODF (mm)','16','787','3,5','42','32,5','49','46','47','42,7','63','56,7','55,1','48,8','45,6','37,8','-','41','31,5','48','45','46','41,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51');
-INSERT INTO "HTG" VALUES ('HTG-48-M22','Replaceable-core filter drier shell, 1 core(s), solder ODF 22 mm','Solder ODF (mm)','22','787','3,5','62','48','73','68','69','62,6','63','56,7','55,1','48,8','45,6','37,8','-','60','46','70','66','67','60,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51');
-INSERT INTO "HTG" VALUES ('HTG-48-M28','Replaceable-core filter drier shell, 1 core(s), solder ODF 28 mm','Solder ODF (mm)','28','787','3,5','72','55','84','79','81','73,5','63','56,7','55,1','48,8','45,6','37,8','-','70','54','82','77','78','70,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51');
-INSERT INTO "HTG" VALUES ('HTG-96-M28','Replaceable-core filter drier shell, 2 core(s), solder ODF 28 mm','Solder ODF (mm)','28','1574','3,5','80','62','94','88','90','81,7','125,9','113,3','110,2','97,6','91,3','75,6','-','78','60','91','85','87','79','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51');
-INSERT INTO "HTG" VALUES ('HTG-96-M35','Replaceable-core filter drier shell, 2 core(s), solder ODF 35 mm','Solder ODF (mm)','35','1574','3,5','95','73','111','105','106','96,2','125,9','113,3','110,2','97,6','91,3','75,6','-','92','71','108','101','103','93,5','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51');
-INSERT INTO "HTG" VALUES ('HTG-96-M42','Replaceable-core filter drier shell, 2 core(s), solder ODF 42 mm','Solder ODF (mm)','42','1574','3,5','110','85','129','121','123','111,7','125,9','113,3','110,2','97,6','91,3','75,6','-','107','82','125','117','120','108,9','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51');
-INSERT INTO "HTG" VALUES ('HTG-144-M42','Replaceable-core filter drier shell, 3 core(s), solder ODF 42 mm','Solder ODF (mm)','42','2361','3,5','125','96','146','138','140','127,1','188,9','170','165,3','146,4','136,9','113,3','-','121','93','142','133','136','123,5','160,5','144,5','140,5','124,4','116,4','96,3','-','C-48 (48 in3)','-','3','60','3','51');
-INSERT INTO "HTG" VALUES ('HTG-144-M54','Replaceable-core filter drier shell, 3 core(s), solder ODF 54 mm','Solder ODF (mm)','54','2361','3,5','155','119','181','170','174','158','188,9','170','165,3','146,4','136,9','113,3','-','150','116','176','165','168','152,5','160,5','144,5','140,5','124,4','116,4','96,3','-','C-48 (48 in3)','-','3','60','3','51');
-INSERT INTO "HTG" VALUES ('HTG-192-M54','Replaceable-core filter drier shell, 4 core(s), solder ODF 54 mm','Solder ODF (mm)','54','3148','3,5','175','135','205','193','196','177,9','251,8','226,7','220,4','195,2','182,6','151,1','-','170','131','199','187','190','172,5','214,1','192,7','187,3','165,9','155,2','128,4','-','C-48 (48 in3)','-','4','60','4','51');
-INSERT INTO "HTG" VALUES ('HTG-192-M67','Replaceable-core filter drier shell, 4 core(s), solder ODF 67 mm','Solder ODF (mm)','67','3148','3,5','210','162','246','231','235','213,4','251,8','226,7','220,4','195,2','182,6','151,1','-','204','157','238','224','228','207','214,1','192,7','187,3','165,9','155,2','128,4','-','C-48 (48 in3)','-','4','60','4','51');
-INSERT INTO "HTG" VALUES ('HTG-48-5S','Replaceable-core filter drier shell, 1 core(s), solder ODF 5/8 in','Solder ODF (inch)','5/8','787','3,5','42','32,5','49','46','47','42,7','63','56,7','55,1','48,8','45,6','37,8','-','41','31,5','48','45','46','41,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51');
-INSERT INTO "HTG" VALUES ('HTG-48-7S','Replaceable-core filter drier shell, 1 core(s), solder ODF 7/8 in','Solder ODF (inch)','7/8','787','3,5','62','48','73','68','69','62,6','63','56,7','55,1','48,8','45,6','37,8','-','60','46','70','66','67','60,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51');
-INSERT INTO "HTG" VALUES ('HTG-48-9S','Replaceable-core filter drier shell, 1 core(s), solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','787','3,5','72','55','84','79','81','73,5','63','56,7','55,1','48,8','45,6','37,8','-','70','54','82','77','78','70,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51');
-INSERT INTO "HTG" VALUES ('HTG-96-9S','Replaceable-core filter drier shell, 2 core(s), solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','1574','3,5','80','62','94','88','90','81,7','125,9','113,3','110,2','97,6','91,3','75,6','-','78','60','91','85','87','79','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51');
-INSERT INTO "HTG" VALUES ('HTG-96-11S','Replaceable-core filter drier shell, 2 core(s), solder ODF 1-3/8 in','Solder ODF (inch)','1-3/8','1574','3,5','95','73','111','105','106','96,2','125,9','113,3','110,2','97,6','91,3','75,6','-','92','71','108','101','103','93,5','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51');
-INSERT INTO "HTG" VALUES ('HTG-96-13S','Replaceable-core filter drier shell, 2 core(s), solder ODF 1-5/8 in','Solder ODF (inch)','1-5/8','1574','3,5','110','85','129','121','123','111,7','125,9','113,3','110,2','97,6','91,3','75,6','-','107','82','125','117','120','108,9','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51');
-INSERT INTO "HTG" VALUES ('HTG-144-13S','Replaceable-core filter drier shell, 3 core(s), solder ODF 1-5/8 in','Solder ODF (inch)','1-5/8','2361','3,5','125','96','146','138','140','127,1','188,9','170','165,3','146,4','136,9','113,3','-','121','93','142','133','136','123,5','160,5','144,5','140,5','124,4','116,4','96,3','-','C-48 (48 in3)','-','3','60','3','51');
-INSERT INTO "HTG" VALUES ('HTG-144-17S','Replaceable-core filter drier shell, 3 core(s), solder ODF 2-1/8 in','Solder ODF (inch)','2-1/8','2361','3,5','155','119','181','170','174','158','188,9','170','165,3','146,4','136,9','113,3','-','150','116','176','165','168','152,5','160,5','144,5','140,5','124,4','116,4','96,3','-','C-48 (48 in3)','-','3','60','3','51');
-INSERT INTO "HTG" VALUES ('HTG-192-17S','Replaceable-core filter drier shell, 4 core(s), solder ODF 2-1/8 in','Solder ODF (inch)','2-1/8','3148','3,5','175','135','205','193','196','177,9','251,8','226,7','220,4','195,2','182,6','151,1','-','170','131','199','187','190','172,5','214,1','192,7','187,3','165,9','155,2','128,4','-','C-48 (48 in3)','-','4','60','4','51');
-INSERT INTO "HTG" VALUES ('HTG-192-21S','Replaceable-core filter drier shell, 4 core(s), solder ODF 2-5/8 in','Solder ODF (inch)','2-5/8','3148','3,5','210','162','246','231','235','213,4','251,8','226,7','220,4','195,2','182,6','151,1','-','204','157','238','224','228','207','214,1','192,7','187,3','165,9','155,2','128,4','-','C-48 (48 in3)','-','4','60','4','51');
-
+INSERT INTO "HTG" VALUES
+('HTG-48-M16','Replaceable-core filter drier shell, 1 core(s), solder ODF 16 mm','Solder ODF (mm)','16','787','3,5','42','32,5','49','46','47','42,7','63','56,7','55,1','48,8','45,6','37,8','-','41','31,5','48','45','46','41,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51'),
+('HTG-48-M22','Replaceable-core filter drier shell, 1 core(s), solder ODF 22 mm','Solder ODF (mm)','22','787','3,5','62','48','73','68','69','62,6','63','56,7','55,1','48,8','45,6','37,8','-','60','46','70','66','67','60,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51'),
+('HTG-48-M28','Replaceable-core filter drier shell, 1 core(s), solder ODF 28 mm','Solder ODF (mm)','28','787','3,5','72','55','84','79','81','73,5','63','56,7','55,1','48,8','45,6','37,8','-','70','54','82','77','78','70,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51'),
+('HTG-96-M28','Replaceable-core filter drier shell, 2 core(s), solder ODF 28 mm','Solder ODF (mm)','28','1574','3,5','80','62','94','88','90','81,7','125,9','113,3','110,2','97,6','91,3','75,6','-','78','60','91','85','87','79','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51'),
+('HTG-96-M35','Replaceable-core filter drier shell, 2 core(s), solder ODF 35 mm','Solder ODF (mm)','35','1574','3,5','95','73','111','105','106','96,2','125,9','113,3','110,2','97,6','91,3','75,6','-','92','71','108','101','103','93,5','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51'),
+('HTG-96-M42','Replaceable-core filter drier shell, 2 core(s), solder ODF 42 mm','Solder ODF (mm)','42','1574','3,5','110','85','129','121','123','111,7','125,9','113,3','110,2','97,6','91,3','75,6','-','107','82','125','117','120','108,9','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51'),
+('HTG-144-M42','Replaceable-core filter drier shell, 3 core(s), solder ODF 42 mm','Solder ODF (mm)','42','2361','3,5','125','96','146','138','140','127,1','188,9','170','165,3','146,4','136,9','113,3','-','121','93','142','133','136','123,5','160,5','144,5','140,5','124,4','116,4','96,3','-','C-48 (48 in3)','-','3','60','3','51'),
+('HTG-144-M54','Replaceable-core filter drier shell, 3 core(s), solder ODF 54 mm','Solder ODF (mm)','54','2361','3,5','155','119','181','170','174','158','188,9','170','165,3','146,4','136,9','113,3','-','150','116','176','165','168','152,5','160,5','144,5','140,5','124,4','116,4','96,3','-','C-48 (48 in3)','-','3','60','3','51'),
+('HTG-192-M54','Replaceable-core filter drier shell, 4 core(s), solder ODF 54 mm','Solder ODF (mm)','54','3148','3,5','175','135','205','193','196','177,9','251,8','226,7','220,4','195,2','182,6','151,1','-','170','131','199','187','190','172,5','214,1','192,7','187,3','165,9','155,2','128,4','-','C-48 (48 in3)','-','4','60','4','51'),
+('HTG-192-M67','Replaceable-core filter drier shell, 4 core(s), solder ODF 67 mm','Solder ODF (mm)','67','3148','3,5','210','162','246','231','235','213,4','251,8','226,7','220,4','195,2','182,6','151,1','-','204','157','238','224','228','207','214,1','192,7','187,3','165,9','155,2','128,4','-','C-48 (48 in3)','-','4','60','4','51'),
+('HTG-48-5S','Replaceable-core filter drier shell, 1 core(s), solder ODF 5/8 in','Solder ODF (inch)','5/8','787','3,5','42','32,5','49','46','47','42,7','63','56,7','55,1','48,8','45,6','37,8','-','41','31,5','48','45','46','41,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51'),
+('HTG-48-7S','Replaceable-core filter drier shell, 1 core(s), solder ODF 7/8 in','Solder ODF (inch)','7/8','787','3,5','62','48','73','68','69','62,6','63','56,7','55,1','48,8','45,6','37,8','-','60','46','70','66','67','60,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51'),
+('HTG-48-9S','Replaceable-core filter drier shell, 1 core(s), solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','787','3,5','72','55','84','79','81','73,5','63','56,7','55,1','48,8','45,6','37,8','-','70','54','82','77','78','70,8','53,5','48,2','46,8','41,5','38,8','32,1','-','C-48 (48 in3)','-','1','60','1','51'),
+('HTG-96-9S','Replaceable-core filter drier shell, 2 core(s), solder ODF 1-1/8 in','Solder ODF (inch)','1-1/8','1574','3,5','80','62','94','88','90','81,7','125,9','113,3','110,2','97,6','91,3','75,6','-','78','60','91','85','87','79','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51'),
+('HTG-96-11S','Replaceable-core filter drier shell, 2 core(s), solder ODF 1-3/8 in','Solder ODF (inch)','1-3/8','1574','3,5','95','73','111','105','106','96,2','125,9','113,3','110,2','97,6','91,3','75,6','-','92','71','108','101','103','93,5','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51'),
+('HTG-96-13S','Replaceable-core filter drier shell, 2 core(s), solder ODF 1-5/8 in','Solder ODF (inch)','1-5/8','1574','3,5','110','85','129','121','123','111,7','125,9','113,3','110,2','97,6','91,3','75,6','-','107','82','125','117','120','108,9','107','96,3','93,7','82,9','77,6','64,2','-','C-48 (48 in3)','-','2','60','2','51'),
+('HTG-144-13S','Replaceable-core filter drier shell, 3 core(s), solder ODF 1-5/8 in','Solder ODF (inch)','1-5/8','2361','3,5','125','96','146','138','140','127,1','188,9','170','165,3','146,4','136,9','113,3','-','121','93','142','133','136','123,5','160,5','144,5','140,5','124,4','116,4','96,3','-','C-48 (48 in3)','-','3','60','3','51'),
+('HTG-144-17S','Replaceable-core filter drier shell, 3 core(s), solder ODF 2-1/8 in','Solder ODF (inch)','2-1/8','2361','3,5','155','119','181','170','174','158','188,9','170','165,3','146,4','136,9','113,3','-','150','116','176','165','168','152,5','160,5','144,5','140,5','124,4','116,4','96,3','-','C-48 (48 in3)','-','3','60','3','51'),
+('HTG-192-17S','Replaceable-core filter drier shell, 4 core(s), solder ODF 2-1/8 in','Solder ODF (inch)','2-1/8','3148','3,5','175','135','205','193','196','177,9','251,8','226,7','220,4','195,2','182,6','151,1','-','170','131','199','187','190','172,5','214,1','192,7','187,3','165,9','155,2','128,4','-','C-48 (48 in3)','-','4','60','4','51'),
+('HTG-192-21S','Replaceable-core filter drier shell, 4 core(s), solder ODF 2-5/8 in','Solder ODF (inch)','2-5/8','3148','3,5','210','162','246','231','235','213,4','251,8','226,7','220,4','195,2','182,6','151,1','-','204','157','238','224','228','207','214,1','192,7','187,3','165,9','155,2','128,4','-','C-48 (48 in3)','-','4','60','4','51');
 CREATE TABLE "SIGHTGLASS" (campo1 TEXT, campo2 TEXT, campo3 TEXT, campo4 TEXT, campo5 TEXT, campo6 TEXT, campo7 TEXT, campo8 TEXT, campo9 TEXT, campo10 TEXT);
-INSERT INTO "SIGHTGLASS" VALUES ('SGI-2','Sight glass with moisture indicator, 1/4 in / 6 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','1/4','6','1/4','CE / UL','4,6');
-INSERT INTO "SIGHTGLASS" VALUES ('SGI-3','Sight glass with moisture indicator, 3/8 in / 10 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','3/8','10','3/8','CE / UL','4,6');
-INSERT INTO "SIGHTGLASS" VALUES ('SGI-4','Sight glass with moisture indicator, 1/2 in / 12 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','1/2','12','1/2','CE / UL','4,6');
-INSERT INTO "SIGHTGLASS" VALUES ('SGI-5','Sight glass with moisture indicator, 5/8 in / 16 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','5/8','16','5/8','CE / UL','4,6');
-INSERT INTO "SIGHTGLASS" VALUES ('SGI-6','Sight glass with moisture indicator, 3/4 in / 18 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','3/4','18','3/4','CE','4,2');
-INSERT INTO "SIGHTGLASS" VALUES ('SGI-5L','Sight glass with moisture indicator, low-pressure body, 5/8 in / 16 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','5/8','16','5/8','-','0,8');
-INSERT INTO "SIGHTGLASS" VALUES ('SGI-7S','Sight glass with moisture indicator, solder, 7/8 in / 22 mm','Solder ODF (inch)','Solder ODF (mm)','-','7/8','22','-','CE / UL','4,6');
-INSERT INTO "SIGHTGLASS" VALUES ('SGI-9S','Sight glass with moisture indicator, solder, 1-1/8 in / 28 mm','Solder ODF (inch)','Solder ODF (mm)','-','1-1/8','28','-','CE / UL','4,6');
-INSERT INTO "SIGHTGLASS" VALUES ('SGI-11S','Sight glass with moisture indicator, solder, 1-3/8 in / 35 mm','Solder ODF (inch)','Solder ODF (mm)','-','1-3/8','35','-','CE / UL','4,6');
-INSERT INTO "SIGHTGLASS" VALUES ('SGI-13S','Sight glass with moisture indicator, solder, 1-5/8 in / 42 mm','Solder ODF (inch)','Solder ODF (mm)','-','1-5/8','42','-','CE / UL','4,6');
+INSERT INTO "SIGHTGLASS" VALUES
+('SGI-2','Sight glass with moisture indicator, 1/4 in / 6 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','1/4','6','1/4','CE / UL','4,6'),
+('SGI-3','Sight glass with moisture indicator, 3/8 in / 10 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','3/8','10','3/8','CE / UL','4,6'),
+('SGI-4','Sight glass with moisture indicator, 1/2 in / 12 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','1/2','12','1/2','CE / UL','4,6'),
+('SGI-5','Sight glass with moisture indicator, 5/8 in / 16 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','5/8','16','5/8','CE / UL','4,6'),
+('SGI-6','Sight glass with moisture indicator, 3/4 in / 18 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','3/4','18','3/4','CE','4,2'),
+('SGI-5L','Sight glass with moisture indicator, low-pressure body, 5/8 in / 16 mm','Solder ODF (inch)','Solder ODF (mm)','Flare SAE','5/8','16','5/8','-','0,8'),
+('SGI-7S','Sight glass with moisture indicator, solder, 7/8 in / 22 mm','Solder ODF (inch)','Solder ODF (mm)','-','7/8','22','-','CE / UL','4,6'),
+('SGI-9S','Sight glass with moisture indicator, solder, 1-1/8 in / 28 mm','Solder ODF (inch)','Solder ODF (mm)','-','1-1/8','28','-','CE / UL','4,6'),
+('SGI-11S','Sight glass with moisture indicator, solder, 1-3/8 in / 35 mm','Solder ODF (inch)','Solder ODF (mm)','-','1-3/8','35','-','CE / UL','4,6'),
+('SGI-13S','Sight glass with moisture indicator, solder, 1-5/8 in / 42 mm','Solder ODF (inch)','Solder ODF (mm)','-','1-5/8','42','-','CE / UL','4,6');
