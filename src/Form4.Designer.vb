@@ -267,7 +267,7 @@ Partial Class Form4
         Me.GroupBox2.Controls.Add(Me.TextBox8)
         Me.GroupBox2.Location = New System.Drawing.Point(400, 40)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(232, 135)
+        Me.GroupBox2.Size = New System.Drawing.Size(282, 135)
         Me.GroupBox2.TabIndex = 2
         Me.GroupBox2.Text = "Installation"
         '
@@ -282,9 +282,9 @@ Partial Class Form4
         '
         'TextBox5
         '
-        Me.TextBox5.Location = New System.Drawing.Point(145, 20)
+        Me.TextBox5.Location = New System.Drawing.Point(200, 20)
         Me.TextBox5.Name = "TextBox5"
-        Me.TextBox5.Size = New System.Drawing.Size(75, 20)
+        Me.TextBox5.Size = New System.Drawing.Size(70, 20)
         Me.TextBox5.TabIndex = 1
         '
         'Label20
@@ -298,9 +298,9 @@ Partial Class Form4
         '
         'TextBox6
         '
-        Me.TextBox6.Location = New System.Drawing.Point(145, 47)
+        Me.TextBox6.Location = New System.Drawing.Point(200, 47)
         Me.TextBox6.Name = "TextBox6"
-        Me.TextBox6.Size = New System.Drawing.Size(75, 20)
+        Me.TextBox6.Size = New System.Drawing.Size(70, 20)
         Me.TextBox6.TabIndex = 3
         '
         'Label22
@@ -314,9 +314,9 @@ Partial Class Form4
         '
         'TextBox7
         '
-        Me.TextBox7.Location = New System.Drawing.Point(145, 74)
+        Me.TextBox7.Location = New System.Drawing.Point(200, 74)
         Me.TextBox7.Name = "TextBox7"
-        Me.TextBox7.Size = New System.Drawing.Size(75, 20)
+        Me.TextBox7.Size = New System.Drawing.Size(70, 20)
         Me.TextBox7.TabIndex = 5
         '
         'Label24
@@ -330,16 +330,16 @@ Partial Class Form4
         '
         'TextBox8
         '
-        Me.TextBox8.Location = New System.Drawing.Point(145, 101)
+        Me.TextBox8.Location = New System.Drawing.Point(200, 101)
         Me.TextBox8.Name = "TextBox8"
-        Me.TextBox8.Size = New System.Drawing.Size(75, 20)
+        Me.TextBox8.Size = New System.Drawing.Size(70, 20)
         Me.TextBox8.TabIndex = 7
         '
         'PictureBox1
         '
-        Me.PictureBox1.Location = New System.Drawing.Point(640, 36)
+        Me.PictureBox1.Location = New System.Drawing.Point(690, 40)
         Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(148, 148)
+        Me.PictureBox1.Size = New System.Drawing.Size(100, 100)
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.PictureBox1.TabIndex = 3
         Me.PictureBox1.TabStop = False

@@ -47,13 +47,10 @@ Partial Class Form7
         Me.Calculate = New System.Windows.Forms.Button()
         Me.Cycle = New System.Windows.Forms.Button()
         Me.Button2 = New System.Windows.Forms.Button()
-        Me.GroupBox5 = New System.Windows.Forms.GroupBox()
         Me.Label15 = New System.Windows.Forms.Label()
-        Me.Label16 = New System.Windows.Forms.Label()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox3.SuspendLayout()
-        Me.GroupBox5.SuspendLayout()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -285,17 +282,6 @@ Partial Class Form7
         Me.Button2.TabIndex = 5
         Me.Button2.Text = "Back"
         '
-        'GroupBox5
-        '
-        Me.GroupBox5.Controls.Add(Me.Label15)
-        Me.GroupBox5.Controls.Add(Me.Label16)
-        Me.GroupBox5.Location = New System.Drawing.Point(12, 270)
-        Me.GroupBox5.Name = "GroupBox5"
-        Me.GroupBox5.Size = New System.Drawing.Size(776, 48)
-        Me.GroupBox5.TabIndex = 6
-        Me.GroupBox5.Text = ""
-        Me.GroupBox5.Visible = False
-        '
         'Label15
         '
         Me.Label15.AutoSize = True
@@ -304,16 +290,7 @@ Partial Class Form7
         Me.Label15.Size = New System.Drawing.Size(89, 13)
         Me.Label15.TabIndex = 0
         Me.Label15.Text = "Suggested model"
-        '
-        'Label16
-        '
-        Me.Label16.AutoSize = True
-        Me.Label16.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label16.Location = New System.Drawing.Point(150, 18)
-        Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(54, 20)
-        Me.Label16.TabIndex = 1
-        Me.Label16.Text = "Model"
+        Me.Label15.Visible = False
         '
         'DataGridView1
         '
@@ -328,7 +305,7 @@ Partial Class Form7
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(800, 620)
         Me.Controls.Add(Me.DataGridView1)
-        Me.Controls.Add(Me.GroupBox5)
+        Me.Controls.Add(Me.Label15)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Cycle)
         Me.Controls.Add(Me.Calculate)
@@ -342,8 +319,6 @@ Partial Class Form7
         Me.GroupBox1.PerformLayout()
         Me.GroupBox3.ResumeLayout(False)
         Me.GroupBox3.PerformLayout()
-        Me.GroupBox5.ResumeLayout(False)
-        Me.GroupBox5.PerformLayout()
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
@@ -374,9 +349,7 @@ Partial Class Form7
     Friend WithEvents Calculate As System.Windows.Forms.Button
     Friend WithEvents Cycle As System.Windows.Forms.Button
     Friend WithEvents Button2 As System.Windows.Forms.Button
-    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
     Friend WithEvents Label15 As System.Windows.Forms.Label
-    Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 
 End Class

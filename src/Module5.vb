@@ -133,13 +133,13 @@ Module Module5
             ' Table columns 5 to 7 are multiplied by 10 before the comparison, so a table value of
             ' 0.5 is compared against 5. Each later check overwrites the earlier one, so the row
             ' keeps only one message with priority MOP, then Max. OPD, then Min. OPD.
-            If OPD < 10 * DECIMAL_CONVERSION2(output(d, 7)) Then
+            If OPD < 10 * DECIMAL_CONVERSION2(output2(d, 7)) Then
                 Check_Error(d) = "OPD < Min. OPD"
             End If
-            If OPD > 10 * DECIMAL_CONVERSION2(output(d, 6)) Then
+            If OPD > 10 * DECIMAL_CONVERSION2(output2(d, 6)) Then
                 Check_Error(d) = "OPD > Max. OPD"
             End If
-            If Pcond > 10 * DECIMAL_CONVERSION2(output(d, 5)) Then
+            If Pcond > 10 * DECIMAL_CONVERSION2(output2(d, 5)) Then
                 Check_Error(d) = "P cond. > MOP"
             End If
 
@@ -157,7 +157,7 @@ Module Module5
                 output3(d, c) = output2(d, c)
             Next c
 
-            If DP2(d) >= 10 * DECIMAL_CONVERSION2(output(d, 7)) Then
+            If DP2(d) >= 10 * DECIMAL_CONVERSION2(output2(d, 7)) Then
                 alert(d) = ""
             Else
                 alert(d) = "DP < Min. OPD"
@@ -365,13 +365,13 @@ Module Module5
 
             Check_Error(d) = "-"
 
-            If OPD < 10 * DECIMAL_CONVERSION2(output(d, 7)) Then
+            If OPD < 10 * DECIMAL_CONVERSION2(output2(d, 7)) Then
                 Check_Error(d) = "OPD < Min. OPD"
             End If
-            If OPD > 10 * DECIMAL_CONVERSION2(output(d, 6)) Then
+            If OPD > 10 * DECIMAL_CONVERSION2(output2(d, 6)) Then
                 Check_Error(d) = "OPD > Max. OPD"
             End If
-            If Pcond > 10 * DECIMAL_CONVERSION2(output(d, 5)) Then
+            If Pcond > 10 * DECIMAL_CONVERSION2(output2(d, 5)) Then
                 Check_Error(d) = "P cond. > MOP"
             End If
 
@@ -389,7 +389,7 @@ Module Module5
                 output3(d, c) = output2(d, c)
             Next c
 
-            If DP2(d) >= 10 * DECIMAL_CONVERSION2(output(d, 7)) Then
+            If DP2(d) >= 10 * DECIMAL_CONVERSION2(output2(d, 7)) Then
                 alert(d) = ""
             Else
                 alert(d) = "DP < Min. OPD"

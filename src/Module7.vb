@@ -118,9 +118,9 @@ Module Module7
         ' scaled by 10 before comparing.
         For i = 0 To cont2 - 1
             ASPETTO4(i) = "-"
-            If massimo < 10 * DECIMAL_CONVERSION2(output(i, 11)) Then ASPETTO4(i) = "OPD < Min. OPD"
-            If massimo > 10 * DECIMAL_CONVERSION2(output(i, 12)) Then ASPETTO4(i) = "OPD > Max. OPD"
-            If POVD > 10 * DECIMAL_CONVERSION2(output(i, 10)) Then ASPETTO4(i) = "P cond. > MOP"
+            If massimo < 10 * DECIMAL_CONVERSION2(ASPETTO(i, 11)) Then ASPETTO4(i) = "OPD < Min. OPD"
+            If massimo > 10 * DECIMAL_CONVERSION2(ASPETTO(i, 12)) Then ASPETTO4(i) = "OPD > Max. OPD"
+            If POVD > 10 * DECIMAL_CONVERSION2(ASPETTO(i, 10)) Then ASPETTO4(i) = "P cond. > MOP"
             If ASPETTO4(i) <> "-" Then
                 ABC = True
                 contrj = 10

@@ -453,7 +453,7 @@ Module REF_POINTS
         ' appended, and nothing here clears earlier ones.
         For j = 0 To 9
             With Form3.DataGridView1.Rows
-                .Add(j, FormatNumber(METRICTOINCH(Fluid_Points(j, 0), 3), 2), FormatNumber(METRICTOINCH(Fluid_Points(j, 1), 4), 2), FormatNumber(METRICTOINCH(Fluid_Points(j, 2), 6), 3), FormatNumber(METRICTOINCH(Fluid_Points(j, 3), 7), 3), FormatNumber(METRICTOINCH(Fluid_Points(j, 4), 8), 3))
+                .Add(j, FormatNumber(METRICTOINCH(Fluid_Points(j, 0), 2), 2), FormatNumber(METRICTOINCH(Fluid_Points(j, 1), 4), 2), FormatNumber(METRICTOINCH(Fluid_Points(j, 2), 6), 3), FormatNumber(METRICTOINCH(Fluid_Points(j, 3), 7), 3), FormatNumber(METRICTOINCH(Fluid_Points(j, 4), 8), 3))
                 Form3.DataGridView1.Rows.Item(1).ReadOnly = True
             End With
         Next

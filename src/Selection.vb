@@ -53,6 +53,8 @@ Public Class Selection
         ComboBox2.Visible = True
         DataGridView1.Rows.Clear()
         DataGridView2.Visible = False
+        Label20.Visible = False
+        Label21.Visible = False
         GroupBox5.Visible = False
         Me.Hide()
         Form1.Show()
