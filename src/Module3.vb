@@ -214,7 +214,7 @@ Module Module3
             str_interpolationpress(j) = FormatNumber(METRICTOINCH(ValveDT_FULL(j), 3), 2)
             str_interpolationtemp(j) = FormatNumber(METRICTOINCH(capaz_a_pass(j), 4), 2)
 
-            If CDbl(str_interpolationpress(j)) = 1000 Then
+            If ValveDT_FULL(j) = 1000 Then
                 str_interpolationpress(j) = CStr(languages(54))
 
             End If

@@ -227,7 +227,7 @@ Module Module5
 
             ' This catches the 1000 value that stands for "no temperature" and replaces it with
             ' the message text.
-            If DT_output(f) = 1000 Then
+            If DT3(f) = 1000 Then
                 DT_output(f) = languages(54)
             End If
 
@@ -456,7 +456,7 @@ Module Module5
             KV_output(f) = METRICTOINCH(KV3(f), 5)
 
 
-            If DT_output(f) = 1000 Then
+            If DT3(f) = 1000 Then
                 DT_output(f) = languages(54)
             End If
 

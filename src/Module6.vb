@@ -147,7 +147,7 @@ Module Module6
 
             ' The 1000 mark from the pressure check is shown as text, and the DP cell then shows
             ' the same text.
-            If DTs(i) = 1000 Then DTs(i) = languages(54)
+            If DT2(i) = 1000 Then DTs(i) = languages(54)
             If DTs(i) = languages(54) Then DPs2(i) = DTs(i)
 
             If warning = False Then

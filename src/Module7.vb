@@ -174,7 +174,7 @@ Module Module7
             ARRAY_KV2(i) = FormatNumber(METRICTOINCH(ARRAY_DT3(i), 4), 2)
             ARRAY_KV4(i) = FormatNumber(METRICTOINCH(10 * (ASPETTO(i, 11)), 4), 2)
 
-            If ASPETTO1(i) = 1000 Then ASPETTO1(i) = languages(54) ' VALUE NOT FEASIBLE =  -
+            If ARRAY_DT2(i) = 1000 Then ASPETTO1(i) = languages(54) ' VALUE NOT FEASIBLE =  -
             If ASPETTO1(i) = languages(115) Then ARRAY_KV2(i) = ASPETTO1(i)
             If ABC = False Then
 

@@ -117,6 +117,23 @@ Public Class SelectionTests
     End Sub
 
     <Fact>
+    Sub UsUnitsShowPsiFahrenheitAndTheNotFeasibleMark()
+        OnUi(Sub()
+                 StartProgram()
+                 Forms.Form1.ToolStripButton2.PerformClick()
+                 Forms.F1_Options.ComboBox2.SelectedItem = "US (TR)"
+                 Forms.F1_Options.Button1.PerformClick()
+                 Dim form = Calculate(Forms.Form1.Button3)
+                 Assert.Equal("12.8", form.TextBox0.Text)
+                 Assert.Equal(45.0, capacity, 0)
+                 Assert.Equal(5.0, Indata(0), 6)
+                 Assert.Equal({"DP (psi)", "DT (°F)"}, {form.DataGridView1.Columns(5).HeaderText, form.DataGridView1.Columns(6).HeaderText})
+                 ' The smallest valve's drop exceeds the inlet pressure: no temperature drop.
+                 Assert.Equal(languages(54), Rows(form.DataGridView1)(0)(6))
+             End Sub)
+    End Sub
+
+    <Fact>
     Sub CycleMatchesKnownPropertyValues()
         OnUi(Sub()
                  StartProgram()
