@@ -234,7 +234,7 @@ Module Module3
 
             If leakflag = True Then
 
-                Selection.DataGridView1.Rows.Add(New Object() {DATI_RIGA(j, 0), DATI_RIGA(j, 1), DATI_RIGA(j, found_flag), DATI_RIGA(j, found_flag + 3), DATI_RIGA(j, 4), METRICTOINCH(ValveKV_FULL(j), 5), FormatNumber((capaz_a_pass(j)), 3), str_interpolationtemp(j), str_interpolationpress(j), conformita(j)})
+                Selection.DataGridView1.Rows.Add(New Object() {DATI_RIGA(j, 0), DATI_RIGA(j, 1), DATI_RIGA(j, found_flag + 3), METRICTOINCH(ValveKV_FULL(j), 5), str_interpolationtemp(j), str_interpolationpress(j), DATI_RIGA(j, 8), conformita(j)})
 
             End If
             Selection.DataGridView1.Rows(1).ReadOnly = True

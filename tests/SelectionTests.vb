@@ -47,6 +47,12 @@ Public Class SelectionTests
                  Dim form = Calculate(Forms.Form1.Button5)
                  Assert.Equal("SBV-10", form.Label16.Text)
                  Assert.False(form.Button3.Visible)
+                 ' With access valve: one valve breaks its OPD limit and the notes column is added.
+                 form.ComboBox3.SelectedItem = languages(68)
+                 form.Calculate.PerformClick()
+                 Assert.Equal("SBV-10A", form.Label16.Text)
+                 Dim last = Rows(form.DataGridView1).Last()
+                 Assert.Equal({"SBV-42A", "42", "OPD > Max. OPD"}, {last(0), last(2), last(7)})
              End Sub)
     End Sub
 
