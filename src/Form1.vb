@@ -10,6 +10,7 @@ Public Class Form1
         READ_SETTINGS()
         READLANGUAGE()
         TEXTLABELS()
+        FILLOPTIONS()
 
     End Sub
 
@@ -334,6 +335,17 @@ Public Class Form1
 
     Private Sub ToolStripButton2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
 
+        FILLOPTIONS()
+
+        ' Shown modeless, so this form stays usable while the options dialog is open.
+        F1_Options.Show()
+
+    End Sub
+
+    ' Puts the saved settings into the options dialog, whose controls INPUTDATA and INPUT_ERRORS
+    ' read; run at start and by the Options button.
+    Private Sub FILLOPTIONS()
+
         ' Cleared first because the default F1_Options instance is reused; without this every open
         ' would add the nine languages again.
         F1_Options.ComboBox1.Items.Clear()
@@ -397,9 +409,6 @@ Public Class Form1
         If output_settings(0, 3) = languages(135) Then F1_Options.CheckBox2.Checked = False
 
         F1_Options.CheckBox2.Text = output_settings(0, 3)
-
-        ' Shown modeless, so this form stays usable while the options dialog is open.
-        F1_Options.Show()
 
     End Sub
 

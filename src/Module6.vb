@@ -151,11 +151,11 @@ Module Module6
             If DTs(i) = languages(54) Then DPs2(i) = DTs(i)
 
             If warning = False Then
-                Form5.DataGridView1.Rows.Add(output2(i, 0), output2(i, 1), output2(i, 4), output2(i, 5), METRICTOINCH(output2(i, 3), 5), DPs2(i), DTs(i), output2(i, 9))
+                Form5.DataGridView1.Rows.Add(output2(i, 0), output2(i, 1), output2(i, 4), output2(i, 5), METRICTOINCH(KV2(i), 5), DPs2(i), DTs(i), output2(i, 9))
             End If
 
             If warning = True Then
-                Form5.DataGridView1.Rows.Add(output2(i, 0), output2(i, 1), output2(i, 4), output2(i, 5), METRICTOINCH(output2(i, 3), 5), DPs2(i), DTs(i), output2(i, 9), check_error(i))
+                Form5.DataGridView1.Rows.Add(output2(i, 0), output2(i, 1), output2(i, 4), output2(i, 5), METRICTOINCH(KV2(i), 5), DPs2(i), DTs(i), output2(i, 9), check_error(i))
             End If
             Form5.DataGridView1.Rows(1).ReadOnly = True
         Next i

@@ -467,6 +467,7 @@ Partial Class Selection
         Me.Label21.Size = New System.Drawing.Size(83, 13)
         Me.Label21.TabIndex = 3
         Me.Label21.Text = "Suggested coil"
+        Me.Label21.Visible = False
         '
         'Label20
         '
@@ -476,6 +477,7 @@ Partial Class Selection
         Me.Label20.Size = New System.Drawing.Size(25, 13)
         Me.Label20.TabIndex = 4
         Me.Label20.Text = "Coil"
+        Me.Label20.Visible = False
         '
         'DataGridView1
         '

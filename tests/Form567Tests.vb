@@ -42,6 +42,25 @@ Public Class Form567Tests
     End Sub
 
     <Fact>
+    Sub CvOfAKvWithADecimalCommaInUsUnits()
+        OnUi(Sub()
+                 StartProgram()
+                 Forms.Form1.Button4.PerformClick()
+                 Forms.Form5.Calculate.PerformClick()
+                 Dim metric = Rows(Forms.Form5.DataGridView1).First(Function(r) r(0) = "SHF-7")
+                 Assert.Equal("2.2", metric(4))
+                 Forms.Form5.Button2.PerformClick()
+                 Forms.Form1.ToolStripButton2.PerformClick()
+                 Forms.F1_Options.ComboBox2.SelectedItem = "US (TR)"
+                 Forms.F1_Options.Button1.PerformClick()
+                 Forms.Form1.Button4.PerformClick()
+                 Forms.Form5.Calculate.PerformClick()
+                 Dim us = Rows(Forms.Form5.DataGridView1).First(Function(r) r(0) = "SHF-7")
+                 Assert.Equal("2.54", us(4))
+             End Sub)
+    End Sub
+
+    <Fact>
     Sub FilterDrierReadsTheTableOfTheCurrentChoice()
         OnUi(Sub()
                  StartProgram()

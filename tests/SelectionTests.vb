@@ -47,6 +47,7 @@ Public Class SelectionTests
                  Dim form = Calculate(Forms.Form1.Button5)
                  Assert.Equal("SBV-10", form.Label16.Text)
                  Assert.False(form.Button3.Visible)
+                 Assert.False(form.Label21.Visible)
                  ' With access valve: one valve breaks its OPD limit and the notes column is added.
                  form.ComboBox3.SelectedItem = languages(68)
                  form.Calculate.PerformClick()
@@ -86,10 +87,8 @@ Public Class SelectionTests
     <Fact>
     Sub InputCheckShowsTheLimitAndResetsTheField()
         OnUi(Sub()
+                 ' The shipped setting has the check on; it is in effect without opening Options.
                  StartProgram()
-                 Forms.Form1.ToolStripButton2.PerformClick()
-                 Assert.True(Forms.F1_Options.CheckBox1.Checked)
-                 Forms.F1_Options.Button3.PerformClick()
                  Forms.Form1.Button3.PerformClick()
                  Dim form = Forms.Selection
                  form.TextBox1.Text = "-80"

@@ -66,6 +66,25 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Sub SavedUnitsAndRancoAreInEffectFromTheStart()
+        OnUi(Sub()
+                 StartProgram()
+                 Forms.Form1.ToolStripButton2.PerformClick()
+                 Forms.F1_Options.ComboBox2.SelectedItem = "US (TR)"
+                 Forms.F1_Options.CheckBox2.Checked = True
+                 Forms.F1_Options.Button1.PerformClick()
+
+                 StartProgram(keepData:=True)
+                 Assert.False(Forms.F1_Options.Visible)
+                 Forms.Form1.Button3.PerformClick()
+                 Assert.Equal("12.8", Forms.Selection.TextBox0.Text)
+                 Forms.Selection.Button2.PerformClick()
+                 Forms.Form1.Button4.PerformClick()
+                 Assert.Contains("RANCO", Forms.Form5.ComboBox5.Items.Cast(Of String))
+             End Sub)
+    End Sub
+
+    <Fact>
     Sub MenuShowsItsEightTexts()
         OnUi(Sub()
                  StartProgram()
