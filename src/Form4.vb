@@ -18,9 +18,15 @@ Public Class Form4
 
         ' INPUT_ERRORS takes the limits of the chosen refrigerant.
         fluid = ComboBox1.Text
-        INPUT_ERRORS()
-        READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
-        READDROPS()
+        ' Empty or non-numeric text is reported, and nothing is computed from it.
+        Try
+            INPUT_ERRORS()
+            READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
+            READDROPS()
+        Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is ArgumentNullException
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         READCOEFFICIENTS()
         FILLDATAPOINTS()
         READFAMILY()
@@ -45,7 +51,11 @@ Public Class Form4
 
     Private Sub TextBox1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.Leave
 
-        INPUT_TEMPERATURERANGE()
+        Try
+            INPUT_TEMPERATURERANGE()
+        Catch ex As InvalidCastException
+            MsgBox(ex.Message)
+        End Try
 
     End Sub
 
@@ -57,8 +67,13 @@ Public Class Form4
 
     Private Sub Cycle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cycle.Click
 
-        READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
-        READDROPS()
+        Try
+            READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
+            READDROPS()
+        Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is ArgumentNullException
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         SHOWCYCLE()
 
     End Sub

@@ -7,8 +7,14 @@ Public Class Form7
 
         ' INPUT_ERRORS takes the limits of the chosen refrigerant.
         fluid = ComboBox1.Text
-        INPUT_ERRORS()
-        READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
+        ' Empty or non-numeric text is reported, and nothing is computed from it.
+        Try
+            INPUT_ERRORS()
+            READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
+        Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is ArgumentNullException
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         READCOEFFICIENTS()
         FILLDATAPOINTS()
         READFAMILY()
@@ -20,7 +26,12 @@ Public Class Form7
 
     Private Sub Cycle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cycle.Click
 
-        READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
+        Try
+            READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
+        Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is ArgumentNullException
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         SHOWCYCLE()
 
     End Sub

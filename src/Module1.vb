@@ -192,7 +192,7 @@ Module Module1
             ' The same shared buffer is cleared here, which drops any family data loaded earlier.
             REF_POINTS.dataproducts.Clear()
             count = 0
-            righe = 0
+            righe_errors = 0
 
             table = "ERRORS"
 
@@ -337,6 +337,8 @@ Module Module1
             cmd.Parameters.AddWithValue("?", If(bufffunc, ""))
             rsp = cmd.ExecuteNonQuery()
         Catch exc As Exception
+            MsgBox(exc.Message)
+        Finally
             Con.Close()
         End Try
 

@@ -462,8 +462,9 @@ Module Module10
     ''' Accepts either a comma or a point as the decimal separator by turning commas into points
     ''' before parsing with en-US rules. Example: "2,5" becomes "2.5" and parses as 2.5. Without the
     ''' Replace, en-US would read the comma as a group separator and parse "2,5" as 25. Text that is
-    ''' still not numeric makes Double.Parse throw FormatException, which nothing in INPUT_ERRORS
-    ''' catches.
+    ''' still not numeric makes Double.Parse throw FormatException (ArgumentNullException for empty
+    ''' text, which Replace turns into Nothing); the selection forms' Calculate and Cycle buttons
+    ''' catch and report both.
     ''' </summary>
     Function DECIMAL_CONVERSION(ByVal stringToConvert) As Object
         Dim output As Double

@@ -504,7 +504,7 @@ Module Module12
         ' offset.
         Selection.TextBox3.Text = CStr(9)  'sc
         Selection.TextBox4.Text = CStr(9)  'sh
-        Selection.TextBox5.Text = CStr(2.9) 'dp_con
+        Selection.TextBox5.Text = CStr(4.35) 'dp_con
 
         '***********for RFKA / RFGB / EEV
         Form4.Label4.Text = units_US

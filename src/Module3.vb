@@ -66,7 +66,7 @@ Module Module3
 
         act_ind = 0
         found_flag = 0
-        For i = 0 To righe + 1
+        For i = 0 To righe - 1
             ' Catalogue text in the second language is mapped to the first-language entry, so the
             ' combo box comparisons below work in either language.
             If DATA_VALVE(i, 2) = languages(58 + lang_righe) Then 'COMPLETELY ACCORDANCE AMONG ENGLISH AND FOREIGN LANGUAGE
@@ -121,7 +121,7 @@ Module Module3
         KVS = KV_FORMULA(capacity, Fluid_Points(0, 3), Fluid_Points(9, 3), DP_suggested, Fluid_Points(CInt(temp_calculation), 2))
         '6==============================================================================================================================
 
-        FINDTHEBEST(act_ind + 1, KVS, ValveKV_FULL)
+        FINDTHEBEST(act_ind - 1, KVS, ValveKV_FULL)
         Selection.GroupBox5.Visible = True
         Selection.Label16.Text = DATI_RIGA(indice, 0)
         '============================================================================
@@ -221,7 +221,7 @@ Module Module3
 
             ' When the temperature cell holds the languages(115) text, the pressure cell shows the
             ' same text.
-            If str_interpolationpress(j) = languages(115) Then
+            If str_interpolationpress(j) = languages(54) Then
                 str_interpolationtemp(j) = str_interpolationpress(j)
 
             End If
@@ -237,7 +237,7 @@ Module Module3
                 Selection.DataGridView1.Rows.Add(New Object() {DATI_RIGA(j, 0), DATI_RIGA(j, 1), DATI_RIGA(j, found_flag + 3), METRICTOINCH(ValveKV_FULL(j), 5), str_interpolationtemp(j), str_interpolationpress(j), DATI_RIGA(j, 8), conformita(j)})
 
             End If
-            Selection.DataGridView1.Rows(1).ReadOnly = True
+            Selection.DataGridView1.Rows(j).ReadOnly = True
 
         Next j
 

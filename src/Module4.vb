@@ -137,7 +137,7 @@ For i = 0 To righe - 1
 
     End If
 
-    Form4.DataGridView1.Rows(1).ReadOnly = True
+    Form4.DataGridView1.Rows(i).ReadOnly = True
 Next
 
 Form4.DataGridView1.Columns(0).Width = 100

@@ -92,6 +92,10 @@ Module Module5
             If output(c, 8) = languages(58 + lang_righe) Then
                 output(c, 8) = languages(58)
             End If
+            ' Rows of an earlier run are cleared, so the search below stops at the listed rows.
+            KV3(c) = 0
+            DP3(c) = 0
+            output3(c, 0) = ""
             ' Matching rows are packed from index 0 into output2, DP2, DT2 and KV2, and e counts
             ' them.
             If Selection.ComboBox4.SelectedItem = output(c, 8) Then
@@ -170,7 +174,7 @@ Module Module5
         ' KVS is the flow factor needed to reach the suggested pressure drop under the same
         ' conditions.
         KVS = KV_FORMULA(capacity, Fluid_Points(0, 3), Fluid_Points(9, 3), DP_suggested, Fluid_Points(z, 2))
-        FINDTHEBEST(righe - 1, KVS, KV3)
+        FINDTHEBEST(Valid_Lines - 1, KVS, KV3)
 
         Selection.GroupBox5.Visible = True
 
@@ -231,7 +235,7 @@ Module Module5
                 DT_output(f) = languages(54)
             End If
 
-            If DT_output(f) = languages(115) Then
+            If DT_output(f) = languages(54) Then
                 DP_output(f) = DT_output(f)
             End If
 
@@ -244,7 +248,7 @@ Module Module5
                 Selection.DataGridView1.Rows.Add(output3(f, 0), output3(f, 1), output3(f, 2), output3(f, 3), KV_output(f), DP_output(f), DT_output(f), Check_Error(f))
             End If
 
-            Selection.DataGridView1.Rows(1).ReadOnly = True
+            Selection.DataGridView1.Rows(f).ReadOnly = True
         Next f
 
         Selection.DataGridView1.ClearSelection()
@@ -400,7 +404,7 @@ Module Module5
         Next d
 
         KVS = KV_FORMULA(capacity, Fluid_Points(0, 3), Fluid_Points(9, 3), DP_suggested, Fluid_Points(z, 2))
-        FINDTHEBEST(righe - 1, KVS, KV3)
+        FINDTHEBEST(Valid_Lines - 1, KVS, KV3)
 
         Selection.GroupBox5.Visible = True
 
@@ -473,7 +477,7 @@ Module Module5
                 Selection.DataGridView1.Rows.Add(output3(f, 0), output3(f, 1), output3(f, 2), output3(f, 3), KV_output(f), DP_output(f), DT_output(f), Check_Error(f))
             End If
 
-            Selection.DataGridView1.Rows(1).ReadOnly = True
+            Selection.DataGridView1.Rows(f).ReadOnly = True
 
         Next f
 
@@ -511,6 +515,8 @@ Module Module5
         'copy of table just related connections
 
         c = 0
+        ' The valve rows of FILLMDF are cleared, so none of them is shown when no coil matches.
+        Array.Clear(output2, 0, output2.Length)
 
         For b = 0 To righe + 1
             If Selection.ComboBox2.SelectedItem = output(b, 12) And Selection.ComboBox3.SelectedItem = output(b, 13) Then
@@ -539,7 +545,7 @@ Module Module5
             ' d is never assigned, so it stays 0 and only the first matching coil is shown.
             Selection.DataGridView2.Rows.Add(output2(d, 10), output2(d, 11), output2(d, 12), output2(d, 13), output2(d, 14), output2(d, 15))
 
-            Selection.DataGridView2.Rows(1).ReadOnly = True
+            Selection.DataGridView2.Rows(d).ReadOnly = True
         End If
 
         If Selection.ComboBox3.SelectedItem = "DC" Then
@@ -554,7 +560,7 @@ Module Module5
             Selection.DataGridView2.Columns(0).Width = 140
 
             Selection.DataGridView2.Rows.Add(output2(d, 10), output2(d, 11), output2(d, 12), output2(d, 13), output2(d, 16))
-            Selection.DataGridView2.Rows(1).ReadOnly = True
+            Selection.DataGridView2.Rows(d).ReadOnly = True
 
         End If
 
@@ -586,6 +592,8 @@ Module Module5
             NOh = Suggested_Model
         End If
 
+        ' The valve rows of FILLFDF are cleared, so none of them is shown when no coil matches.
+        Array.Clear(output2, 0, output2.Length)
         For b = 0 To righe + 1
 
             If Selection.ComboBox2.SelectedItem = output(b, 13) And Selection.ComboBox3.SelectedItem = output(b, 14) And NOh = output(b, 18) Then
@@ -620,7 +628,7 @@ Module Module5
             ' d is 0 here as well, so the first matching coil fills the row.
             Selection.DataGridView2.Rows.Add(output2(d, 11), output2(d, 12), output2(d, 13), output2(d, 14), output2(d, 15), output2(d, 16))
 
-            Selection.DataGridView2.Rows(1).ReadOnly = True
+            Selection.DataGridView2.Rows(d).ReadOnly = True
 
         End If
 
@@ -636,7 +644,7 @@ Module Module5
             Selection.DataGridView2.Columns(0).Width = 140
 
             Selection.DataGridView2.Rows.Add(output2(d, 11), output2(d, 12), output2(d, 13), output2(d, 14), output2(d, 17))
-            Selection.DataGridView2.Rows(1).ReadOnly = True
+            Selection.DataGridView2.Rows(d).ReadOnly = True
 
         End If
 

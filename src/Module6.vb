@@ -22,9 +22,11 @@ Module Module6
                 ' dataproducts is stored column by column: with righe = 20, row 3 of column 2 is
                 ' element 3 + 2 * 20 = 43.
                 output(i, j) = dataproducts(i + j * righe)
-                ' Clears KV2 so that the slots after the matching valves stay 0 when the whole
-                ' range is passed to FINDTHEBEST.
+                ' Clears the results of an earlier search or coil search, so nothing past the
+                ' matching valves can be proposed.
                 KV2(i) = 0
+                DP2(i) = 0
+                output2(i, j) = ""
             Next i
         Next j
 
@@ -79,7 +81,7 @@ Module Module6
             End If
         Next i
 
-        FINDTHEBEST(righe - 1, KVS, KV2)
+        FINDTHEBEST(ind - 1, KVS, KV2)
 
         '       error check
         OPD = Fluid_Points(3, 1) - Fluid_Points(2, 1)
@@ -157,14 +159,14 @@ Module Module6
             If warning = True Then
                 Form5.DataGridView1.Rows.Add(output2(i, 0), output2(i, 1), output2(i, 4), output2(i, 5), METRICTOINCH(KV2(i), 5), DPs2(i), DTs(i), output2(i, 9), check_error(i))
             End If
-            Form5.DataGridView1.Rows(1).ReadOnly = True
+            Form5.DataGridView1.Rows(i).ReadOnly = True
         Next i
 
         Form5.DataGridView1.ClearSelection()
 
         ' Starting from indice, this steps past valves whose drop is more than 1.2 times the
         ' suggested one; for a suggested 0.1, the limit is 0.12.
-        While DPs2(indice) > (1.2 * METRICTOINCH(DP_suggested, 4))
+        While METRICTOINCH(DP2(indice), 4) > (1.2 * METRICTOINCH(DP_suggested, 4))
             indice = indice + 1
         End While
 
@@ -238,7 +240,7 @@ Module Module6
             Form5.DataGridView2.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             For i = 0 To ind - 1
                 Form5.DataGridView2.Rows.Add(output2(i, 0), output2(i, 1), output2(i, 5), output2(i, 4), output2(i, 2), output2(i, 3), output2(i, 6), output2(i, 7))
-                Form5.DataGridView2.Rows(1).ReadOnly = True
+                Form5.DataGridView2.Rows(i).ReadOnly = True
             Next i
         End If
 
@@ -254,7 +256,7 @@ Module Module6
             Form5.DataGridView2.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             For i = 0 To ind - 1
                 Form5.DataGridView2.Rows.Add(output2(i, 0), output2(i, 1), output2(i, 5), output2(i, 4), output2(i, 2), output2(i, 3), output2(i, 8))
-                Form5.DataGridView2.Rows(1).ReadOnly = True
+                Form5.DataGridView2.Rows(i).ReadOnly = True
             Next i
         End If
 

@@ -103,7 +103,7 @@ Module Module7
 
         KVS = KV_FORMULA(capacity, Fluid_Points(0, 3), Fluid_Points(9, 3), DP_suggested, Fluid_Points(riga, 2))
 
-        FINDTHEBEST(righe - 1, KVS, ARRAY_KVS)
+        FINDTHEBEST(cont2 - 1, KVS, ARRAY_KVS)
 
         Selection.GroupBox5.Visible = True
         Selection.Label16.Text = output(indice, 0)
@@ -175,7 +175,7 @@ Module Module7
             ARRAY_KV4(i) = FormatNumber(METRICTOINCH(10 * (ASPETTO(i, 11)), 4), 2)
 
             If ARRAY_DT2(i) = 1000 Then ASPETTO1(i) = languages(54) ' VALUE NOT FEASIBLE =  -
-            If ASPETTO1(i) = languages(115) Then ARRAY_KV2(i) = ASPETTO1(i)
+            If ASPETTO1(i) = languages(54) Then ARRAY_KV2(i) = ASPETTO1(i)
             If ABC = False Then
 
                 Selection.DataGridView1.Rows.Add(ASPETTO(i, 0), ASPETTO(i, 1), ASPETTO(i, output2 + 3), ASPETTO(i, 4), _
@@ -190,7 +190,7 @@ Module Module7
                                                  METRICTOINCH(ARRAY_KVS(i), 5), ARRAY_KV2(i), ASPETTO1(i), _
                                                  ARRAY_KV4(i), ASPETTO(i, 9), ASPETTO4(i))
             End If
-            Selection.DataGridView1.Rows(1).ReadOnly = True
+            Selection.DataGridView1.Rows(i).ReadOnly = True
         Next
 
         Selection.Label16.Text = ASPETTO(indice, 0)

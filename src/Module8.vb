@@ -452,7 +452,7 @@ Module Module8
 
                 End If
 
-                Form6.DataGridView1.Rows(1).ReadOnly = True
+                Form6.DataGridView1.Rows(i).ReadOnly = True
 
 
             Next
@@ -488,7 +488,7 @@ Module Module8
 
                 End If
 
-                Form6.DataGridView1.Rows(1).ReadOnly = True
+                Form6.DataGridView1.Rows(i).ReadOnly = True
 
             Next i
 

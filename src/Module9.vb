@@ -109,7 +109,7 @@ Module Module9
 
         For i = 0 To contrj - 1
             ASPETTO4(i) = "-"
-            If POVD > 10 * DECIMAL_CONVERSION2(output(i, 9)) Then ASPETTO4(i) = "P cond. > MOP"
+            If POVD > 10 * DECIMAL_CONVERSION2(ASPETTO(i, 9)) Then ASPETTO4(i) = "P cond. > MOP"
             ' One flagged row adds the note column to the whole grid.
             If ASPETTO4(i) <> "-" Then
                 ABC = True
@@ -151,7 +151,7 @@ Module Module9
                 Form7.DataGridView1.Rows.Add(ASPETTO(i, 0), ASPETTO(i, 1), ASPETTO(i, riga), ASPETTO(i, riga + 3), ASPETTO2(i), ASPETTO3(i), ASPETTO(i, 8), ASPETTO4(i))
 
             End If
-            Form7.DataGridView1.Rows(1).ReadOnly = True
+            Form7.DataGridView1.Rows(i).ReadOnly = True
             Form7.DataGridView1.Item(4, i).Style.BackColor = Color.LightGreen
             Form7.DataGridView1.Item(5, i).Style.BackColor = Color.Yellow
         Next

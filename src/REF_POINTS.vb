@@ -454,7 +454,7 @@ Module REF_POINTS
         For j = 0 To 9
             With Form3.DataGridView1.Rows
                 .Add(j, FormatNumber(METRICTOINCH(Fluid_Points(j, 0), 2), 2), FormatNumber(METRICTOINCH(Fluid_Points(j, 1), 4), 2), FormatNumber(METRICTOINCH(Fluid_Points(j, 2), 6), 3), FormatNumber(METRICTOINCH(Fluid_Points(j, 3), 7), 3), FormatNumber(METRICTOINCH(Fluid_Points(j, 4), 8), 3))
-                Form3.DataGridView1.Rows.Item(1).ReadOnly = True
+                Form3.DataGridView1.Rows.Item(j).ReadOnly = True
             End With
         Next
     End Sub

@@ -336,7 +336,7 @@ Module TXV
                                          FormatNumber(output_list(j), 1), _
                                          Index(j, 1), _
                                          Index(j, 2))
-            Form4.DataGridView2.Rows.Item(1).ReadOnly = True
+            Form4.DataGridView2.Rows.Item(j).ReadOnly = True
         Next
 
         'fill output_extended
@@ -430,7 +430,7 @@ Module TXV
                                             output_extended(j, 5), _
                                             output_extended(j, 6), _
                                             output_extended(j, 7))
-                Form4.DataGridView1.Rows.Item(1).ReadOnly = True
+                Form4.DataGridView1.Rows.Item(j).ReadOnly = True
 
             Next
         End If
@@ -470,7 +470,7 @@ Module TXV
                                             output_extended(j, 7), _
                                             output_extended(j, 6), _
                                             output_extended(j, 3)) 'ED
-                Form4.DataGridView1.Rows.Item(1).ReadOnly = True
+                Form4.DataGridView1.Rows.Item(j).ReadOnly = True
 
             Next
         End If
@@ -946,7 +946,7 @@ Module TXV
                                              output_extended(j, 5), _
                                              output_extended(j, 6), _
                                              output_extended(j, 7))
-                Form4.DataGridView1.Rows.Item(1).ReadOnly = True
+                Form4.DataGridView1.Rows.Item(j).ReadOnly = True
 
             Next
         End If
@@ -989,7 +989,7 @@ Module TXV
                                              output_extended(j, 7), _
                                              output_extended(j, 6), _
                                              output_extended(j, 3)) 'ED
-                Form4.DataGridView1.Rows.Item(1).ReadOnly = True
+                Form4.DataGridView1.Rows.Item(j).ReadOnly = True
 
             Next
         End If
@@ -1018,7 +1018,7 @@ Module TXV
                                          FormatNumber(output_list(j), 1), _
                                          Column(2), _
                                          Index(j, 2))
-            Form4.DataGridView2.Rows.Item(1).ReadOnly = True
+            Form4.DataGridView2.Rows.Item(j).ReadOnly = True
         Next
         ' Highlights the chosen size among all sizes listed in DataGridView2.
         Form4.DataGridView2.Rows.Item(indice).Selected = True

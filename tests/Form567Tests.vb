@@ -13,6 +13,17 @@ Public Class Form567Tests
                  Assert.True(form.DataGridView2.Visible)
                  Dim coil = Rows(form.DataGridView2)(0)
                  Assert.Equal({"220 to 240", "AC", languages(63)}, coil.Skip(2).Take(3).ToArray())
+                 Assert.True(AllReadOnly(form.DataGridView1) And AllReadOnly(form.DataGridView2))
+
+                 ' No heat pump valve is large enough, and none of the standard ones is offered.
+                 form.ComboBox5.SelectedItem = languages(60)
+                 form.TextBox0.Text = "200"
+                 form.Calculate.PerformClick()
+                 Assert.Equal(languages(51), form.Label16.Text)
+                 ' Even the largest valve's drop exceeds the inlet pressure.
+                 form.TextBox0.Text = "5000"
+                 form.Calculate.PerformClick()
+                 Assert.Equal(languages(51), form.Label16.Text)
              End Sub)
     End Sub
 
@@ -37,6 +48,7 @@ Public Class Form567Tests
                  Assert.Equal(languages(158), form.DataGridView2.Columns(1).HeaderText)
                  Dim coils = Rows(form.DataGridView2)
                  Assert.NotEmpty(coils)
+                 Assert.True(AllReadOnly(form.DataGridView2))
                  Assert.All(coils, Sub(c) Assert.Equal({"24", "DC", languages(63)}, c.Skip(2).Take(3).ToArray()))
              End Sub)
     End Sub
@@ -130,6 +142,7 @@ Public Class Form567Tests
                  ' R134a with a 30 °C liquid: 50 + 30 * 5 / 15 and 200 + 25 * 5 / 15.
                  Assert.Equal({"< 60", "> 208"}, listed(0).Skip(4).Take(2).ToArray())
                  Assert.Equal("P cond. > MOP", listed(5)(7))
+                 Assert.True(AllReadOnly(form.DataGridView1))
                  form.ComboBox1.SelectedItem = "R22"
                  form.Calculate.PerformClick()
                  Assert.Equal({"< 35", "> 103"}, Rows(form.DataGridView1)(0).Skip(4).Take(2).ToArray())

@@ -48,6 +48,11 @@ Public Class SelectionTests
                  Assert.Equal("SBV-10", form.Label16.Text)
                  Assert.False(form.Button3.Visible)
                  Assert.False(form.Label21.Visible)
+                 ' A valve far larger than the need is still proposed.
+                 form.TextBox0.Text = "1"
+                 form.Calculate.PerformClick()
+                 Assert.Equal("SBV-6", form.Label16.Text)
+                 form.TextBox0.Text = "45"
                  ' With access valve: one valve breaks its OPD limit and the notes column is added.
                  form.ComboBox3.SelectedItem = languages(68)
                  form.Calculate.PerformClick()
@@ -79,6 +84,7 @@ Public Class SelectionTests
                  ' Evaporating 5 °C with 5 K superheat; condensing 45 °C with 5 K subcooling.
                  Assert.Equal(10.0, CDbl(points(0)(1)), 1)
                  Assert.Equal(40.0, CDbl(points(6)(1)), 1)
+                 Assert.True(AllReadOnly(Forms.Form3.DataGridView1))
                  Forms.Selection.Cycle.PerformClick()
                  Assert.Equal(10, Rows(Forms.Form3.DataGridView1).Count)
              End Sub)
@@ -104,6 +110,11 @@ Public Class SelectionTests
                  form.TextBox1.Text = "-80"
                  Assert.Equal(0, AnswerMessageBoxes(Sub() form.Calculate.PerformClick()))
                  Assert.Equal("-80", form.TextBox1.Text)
+
+                 ' An empty field is reported, and the program goes on.
+                 form.TextBox0.Text = ""
+                 Assert.Equal(1, AnswerMessageBoxes(Sub() form.Calculate.PerformClick()))
+                 Assert.Equal(1, AnswerMessageBoxes(Sub() form.Cycle.PerformClick()))
              End Sub)
     End Sub
 

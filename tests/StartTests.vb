@@ -62,6 +62,20 @@ Public Class StartTests
                  StartProgram(keepData:=True)
                  Forms.Form1.ToolStripButton2.PerformClick()
                  Assert.True(Forms.F1_Options.CheckBox1.Checked)
+
+             End Sub)
+    End Sub
+
+    <Fact>
+    Sub AFailedSaveIsReported()
+        OnUi(Sub()
+                 StartProgram()
+                 Using con As New System.Data.OleDb.OleDbConnection("Data source=sss1.mdb")
+                     con.Open()
+                     Dim cmd As New System.Data.OleDb.OleDbCommand("ALTER TABLE SETTING ADD COLUMN campo5 TEXT", con)
+                     cmd.ExecuteNonQuery()
+                 End Using
+                 Assert.Equal(1, AnswerMessageBoxes(Sub() SAVESETTINGS()))
              End Sub)
     End Sub
 

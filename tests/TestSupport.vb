@@ -79,6 +79,11 @@ Module TestSupport
         Return shown
     End Function
 
+    ''' <summary>Whether every row of the grid but the new-row line is read-only.</summary>
+    Function AllReadOnly(ByVal grid As DataGridView) As Boolean
+        Return grid.Rows.Cast(Of DataGridViewRow).All(Function(r) r.IsNewRow OrElse r.ReadOnly)
+    End Function
+
     ''' <summary>The grid's rows, without the new-row line, as text.</summary>
     Function Rows(ByVal grid As DataGridView) As List(Of String())
         Dim result As New List(Of String())
