@@ -310,8 +310,8 @@ Module TXV
             x = 9
         End If
         If units = languages(137) Then
-            min_unit = languages(123) + " (Btu/h)"
-            cap_unit = languages(20) + " (Btu/h)"
+            min_unit = languages(123) + " (" + units_US + ")"
+            cap_unit = languages(20) + " (" + units_US + ")"
             cop_unit = languages(101) + " (°F)"
             x = 13
         End If
@@ -854,8 +854,8 @@ Module TXV
             x = 9
         End If
         If units = languages(137) Then
-            min_unit = languages(123) + " (Btu/h)"
-            cap_unit = languages(20) + " (Btu/h)"
+            min_unit = languages(123) + " (" + units_US + ")"
+            cap_unit = languages(20) + " (" + units_US + ")"
             cop_unit = languages(101) + " (°F)"
             x = 13
         End If

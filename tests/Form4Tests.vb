@@ -98,6 +98,14 @@ Public Class Form4Tests
                  Assert.Equal("RFKA 22-IF_03", form.Label16.Text)
                  Assert.Equal("MOP (°F)", form.DataGridView1.Columns(5).HeaderText)
                  Assert.Equal("59", Rows(form.DataGridView1)(0)(5))
+                 ' In TR the capacity is headed in TR.
+                 form.Button2.PerformClick()
+                 Forms.Form1.ToolStripButton2.PerformClick()
+                 Forms.F1_Options.ComboBox2.SelectedItem = "US (TR)"
+                 Forms.F1_Options.Button1.PerformClick()
+                 Forms.Form1.Button2.PerformClick()
+                 form.Calculate.PerformClick()
+                 Assert.Equal(languages(20) + " (TR)", form.DataGridView1.Columns(3).HeaderText)
              End Sub)
     End Sub
 
