@@ -8,14 +8,11 @@ Public Class Form5
         ' INPUT_ERRORS takes the limits of the chosen refrigerant.
         fluid = ComboBox1.Text
         ' Empty or non-numeric text is reported, and nothing is computed from it.
-        Try
-            INPUT_ERRORS()
-            READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
-            DP_suggested = INCHTOMETRIC(DECIMAL_CONVERSION(TextBox5.Text), 4)
-        Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is ArgumentNullException
-            MsgBox(ex.Message)
-            Exit Sub
-        End Try
+        If Not READFIELDS(Sub()
+                              INPUT_ERRORS()
+                              READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
+                              DP_suggested = INCHTOMETRIC(DECIMAL_CONVERSION(TextBox5.Text), 4)
+                          End Sub) Then Exit Sub
         READCOEFFICIENTS()
         FILLDATAPOINTS()
         READFAMILY()
@@ -37,12 +34,7 @@ Public Class Form5
 
     Private Sub Cycle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cycle.Click
 
-        Try
-            READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)
-        Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is ArgumentNullException
-            MsgBox(ex.Message)
-            Exit Sub
-        End Try
+        If Not READFIELDS(Sub() READINPUTS(ComboBox1.Text, TextBox0.Text, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text)) Then Exit Sub
         SHOWCYCLE()
 
     End Sub

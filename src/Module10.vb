@@ -464,7 +464,7 @@ Module Module10
     ''' Replace, en-US would read the comma as a group separator and parse "2,5" as 25. Text that is
     ''' still not numeric makes Double.Parse throw FormatException (ArgumentNullException for empty
     ''' text, which Replace turns into Nothing); the selection forms' Calculate and Cycle buttons
-    ''' catch and report both.
+    ''' report both through READFIELDS.
     ''' </summary>
     Function DECIMAL_CONVERSION(ByVal stringToConvert) As Object
         Dim output As Double

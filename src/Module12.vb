@@ -657,6 +657,21 @@ Module Module12
     End Sub
 
     ''' <summary>
+    ''' Runs read, which parses a selection form's fields. Text that is not a number
+    ''' (FormatException, or ArgumentNullException for empty text) is reported, and False is
+    ''' returned, so the caller computes nothing from it.
+    ''' </summary>
+    Public Function READFIELDS(ByVal read As Action) As Boolean
+        Try
+            read()
+            Return True
+        Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is ArgumentNullException
+            MsgBox(ex.Message)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Computes the cycle of the values READINPUTS took and shows it in Form3.
     ''' </summary>
     Public Sub SHOWCYCLE()
