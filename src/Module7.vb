@@ -11,22 +11,22 @@ Module Module7
         Dim i As Integer
         Dim cont2 As Integer
         Dim ASPETTO(100, 100) As String
-        Dim ASPETTO1(100) As String
+        Dim DT_output(100) As String
         Dim ARRAY_DP(100) As Double
         Dim ARRAY_DT(100) As Double
         Dim ARRAY_DT2(100) As Double
         Dim riga As Double
-        Dim STRING4 As String
-        Dim ASPETTO4(100) As String
-        Dim output2 As Integer
+        Dim Title_KV As String
+        Dim check_error(100) As String
+        Dim found_flag As Integer
         Dim ARRAY_KVS(100) As Double
         Dim Title2(10) As String
-        Dim ARRAY_KV2(100) As String
-        Dim ARRAY_KV4(100) As String
-        Dim ARRAY_DT3(100) As Double
-        Dim massimo, POVD As Double
-        Dim ABC As Boolean
-        Dim contrj As Integer
+        Dim DP_output(100) As String
+        Dim MinOPD_output(100) As String
+        Dim ARRAY_DP2(100) As Double
+        Dim OPD, Pcond As Double
+        Dim warning As Boolean
+        Dim NC As Integer
 
         For w = 0 To cmax - 1
             For i = 0 To righe - 1
@@ -62,9 +62,9 @@ Module Module7
             End If
         Next i
 
-        ' Records whether column 2 or 3 matched last. Column output2 + 3 then supplies the size
+        ' Records whether column 2 or 3 matched last. Column found_flag + 3 then supplies the size
         ' for every row.
-        output2 = 0
+        found_flag = 0
 
         cont2 = 0
 
@@ -76,10 +76,10 @@ Module Module7
 
             ' The two tests are independent, so a row matching both is added twice.
             If (Selection.ComboBox3.SelectedItem = output(i, 8)) And (Selection.ComboBox4.SelectedItem = output(i, 2)) Then
-                output2 = 2
-                ' The pressure drop goes into ARRAY_DT3 and the temperature loss into ARRAY_DT2,
+                found_flag = 2
+                ' The pressure drop goes into ARRAY_DP2 and the temperature loss into ARRAY_DT2,
                 ' both at the packed index cont2.
-                ARRAY_DT3(cont2) = ARRAY_DP(i)
+                ARRAY_DP2(cont2) = ARRAY_DP(i)
                 ARRAY_DT2(cont2) = ARRAY_DT(i)
                 ARRAY_KVS(cont2) = KV(i)
                 For w = 0 To cmax - 1
@@ -89,8 +89,8 @@ Module Module7
             End If
 
             If (Selection.ComboBox3.SelectedItem = output(i, 8)) And (Selection.ComboBox4.SelectedItem = output(i, 3)) Then
-                output2 = 3
-                ARRAY_DT3(cont2) = ARRAY_DP(i)
+                found_flag = 3
+                ARRAY_DP2(cont2) = ARRAY_DP(i)
                 ARRAY_DT2(cont2) = ARRAY_DT(i)
                 ARRAY_KVS(cont2) = KV(i)
                 For w = 0 To cmax - 1
@@ -108,35 +108,35 @@ Module Module7
         Selection.GroupBox5.Visible = True
         Selection.Label16.Text = output(indice, 0)
 
-        massimo = Fluid_Points(3, 1) - Fluid_Points(2, 1)
-        POVD = Fluid_Points(3, 1)
-        ABC = False
+        OPD = Fluid_Points(3, 1) - Fluid_Points(2, 1)
+        Pcond = Fluid_Points(3, 1)
+        warning = False
 
-        contrj = 9
+        NC = 9
 
         ' Later tests overwrite earlier ones, so the MOP note wins over the OPD notes. Limits are
         ' scaled by 10 before comparing.
         For i = 0 To cont2 - 1
-            ASPETTO4(i) = "-"
-            If massimo < 10 * DECIMAL_CONVERSION2(ASPETTO(i, 11)) Then ASPETTO4(i) = "OPD < Min. OPD"
-            If massimo > 10 * DECIMAL_CONVERSION2(ASPETTO(i, 12)) Then ASPETTO4(i) = "OPD > Max. OPD"
-            If POVD > 10 * DECIMAL_CONVERSION2(ASPETTO(i, 10)) Then ASPETTO4(i) = "P cond. > MOP"
-            If ASPETTO4(i) <> "-" Then
-                ABC = True
-                contrj = 10
+            check_error(i) = "-"
+            If OPD < 10 * DECIMAL_CONVERSION2(ASPETTO(i, 11)) Then check_error(i) = "OPD < Min. OPD"
+            If OPD > 10 * DECIMAL_CONVERSION2(ASPETTO(i, 12)) Then check_error(i) = "OPD > Max. OPD"
+            If Pcond > 10 * DECIMAL_CONVERSION2(ASPETTO(i, 10)) Then check_error(i) = "P cond. > MOP"
+            If check_error(i) <> "-" Then
+                warning = True
+                NC = 10
             End If
         Next i
 
-        STRING4 = ""
+        Title_KV = ""
         ' Any other units value leaves these headers empty.
         If units = languages(136) Then
-            STRING4 = "Kv (m3/h)"
+            Title_KV = "Kv (m3/h)"
             Title2(1) = "DP (bar)"
             Title2(2) = "DT (°C)"
             Title2(3) = "Min OPD (bar)"
         End If
         If units = languages(137) Then
-            STRING4 = "Cv (gpm)"
+            Title_KV = "Cv (gpm)"
             Title2(1) = "DP (psi)"
             Title2(2) = "DT (°F)"
             Title2(3) = "Min OPD (psi)"
@@ -146,19 +146,19 @@ Module Module7
         If Selection.ComboBox4.SelectedItem = languages(58) Then Title2(4) = languages(152) + " (inch)"
 
         ' Must equal the number of values passed to Rows.Add, 9 or 10.
-        Selection.DataGridView1.ColumnCount = contrj
+        Selection.DataGridView1.ColumnCount = NC
 
         With Selection.DataGridView1
             .Columns(0).HeaderText = languages(75) 'componente
             .Columns(1).HeaderText = languages(76) 'aspetto
             .Columns(2).HeaderText = Title2(4) 'diametro
             .Columns(3).HeaderText = languages(93)  'SSHC
-            .Columns(4).HeaderText = STRING4 'KV
+            .Columns(4).HeaderText = Title_KV 'KV
             .Columns(5).HeaderText = Title2(1) 'DP
             .Columns(6).HeaderText = Title2(2) 'DT
             .Columns(7).HeaderText = Title2(3) 'Min OPD
             .Columns(8).HeaderText = languages(153) 'selezionato
-            If ABC = True Then
+            If warning = True Then
                 .Columns(9).HeaderText = languages(119) 'NOTE
                 .Columns(9).Width = 140
             End If
@@ -170,25 +170,25 @@ Module Module7
             If ASPETTO(i, 4) = languages(95 + lang_righe) Then ASPETTO(i, 4) = languages(95)
 
 
-            ASPETTO1(i) = FormatNumber(METRICTOINCH(ARRAY_DT2(i), 3), 2)
-            ARRAY_KV2(i) = FormatNumber(METRICTOINCH(ARRAY_DT3(i), 4), 2)
-            ARRAY_KV4(i) = FormatNumber(METRICTOINCH(10 * (ASPETTO(i, 11)), 4), 2)
+            DT_output(i) = FormatNumber(METRICTOINCH(ARRAY_DT2(i), 3), 2)
+            DP_output(i) = FormatNumber(METRICTOINCH(ARRAY_DP2(i), 4), 2)
+            MinOPD_output(i) = FormatNumber(METRICTOINCH(10 * (ASPETTO(i, 11)), 4), 2)
 
-            If ARRAY_DT2(i) = 1000 Then ASPETTO1(i) = languages(54) ' VALUE NOT FEASIBLE =  -
-            If ASPETTO1(i) = languages(54) Then ARRAY_KV2(i) = ASPETTO1(i)
-            If ABC = False Then
+            If ARRAY_DT2(i) = 1000 Then DT_output(i) = languages(54) ' VALUE NOT FEASIBLE =  -
+            If DT_output(i) = languages(54) Then DP_output(i) = DT_output(i)
+            If warning = False Then
 
-                Selection.DataGridView1.Rows.Add(ASPETTO(i, 0), ASPETTO(i, 1), ASPETTO(i, output2 + 3), ASPETTO(i, 4), _
-                                                 METRICTOINCH(ARRAY_KVS(i), 5), ARRAY_KV2(i), ASPETTO1(i), _
-                                                 ARRAY_KV4(i), ASPETTO(i, 9))
+                Selection.DataGridView1.Rows.Add(ASPETTO(i, 0), ASPETTO(i, 1), ASPETTO(i, found_flag + 3), ASPETTO(i, 4), _
+                                                 METRICTOINCH(ARRAY_KVS(i), 5), DP_output(i), DT_output(i), _
+                                                 MinOPD_output(i), ASPETTO(i, 9))
 
             End If
-            If ABC = True Then
+            If warning = True Then
 
 
-                Selection.DataGridView1.Rows.Add(ASPETTO(i, 0), ASPETTO(i, 1), ASPETTO(i, output2 + 3), ASPETTO(i, 4), _
-                                                 METRICTOINCH(ARRAY_KVS(i), 5), ARRAY_KV2(i), ASPETTO1(i), _
-                                                 ARRAY_KV4(i), ASPETTO(i, 9), ASPETTO4(i))
+                Selection.DataGridView1.Rows.Add(ASPETTO(i, 0), ASPETTO(i, 1), ASPETTO(i, found_flag + 3), ASPETTO(i, 4), _
+                                                 METRICTOINCH(ARRAY_KVS(i), 5), DP_output(i), DT_output(i), _
+                                                 MinOPD_output(i), ASPETTO(i, 9), check_error(i))
             End If
             Selection.DataGridView1.Rows(i).ReadOnly = True
         Next
@@ -198,7 +198,7 @@ Module Module7
 
         ' Advances while the pressure drop exceeds 1.2 * DP_suggested, so with 0.2 up to 0.24 is
         ' accepted. Slots past cont2 hold 0, so the loop stops there at the latest.
-        Do While ARRAY_DT3(indice) > (1.2 * DP_suggested)
+        Do While ARRAY_DP2(indice) > (1.2 * DP_suggested)
             indice += 1
         Loop
 
@@ -211,8 +211,8 @@ Module Module7
         Else
             ' A valve carrying a note is reported with that note and Button3 is hidden, instead of
             ' selecting the row.
-            If ASPETTO4(indice) <> "-" Then
-                Selection.Label16.Text = languages(51) + ": " + ASPETTO4(indice)
+            If check_error(indice) <> "-" Then
+                Selection.Label16.Text = languages(51) + ": " + check_error(indice)
                 Selection.Button3.Visible = False
             Else
                 Selection.Label16.Text = ASPETTO(indice, 0)
