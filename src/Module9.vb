@@ -7,22 +7,22 @@ Module Module9
     ''' </summary>
     Public Sub FILLSIGHTGLASS()
 
-        Dim POVD, RGD As Double
-        Dim massimo, massimo2 As Double
-        Dim contrj As Integer
+        Dim Pcond, velocita_liquido As Double
+        Dim OPD, delta_gas As Double
+        Dim cont2 As Integer
         Dim ASPETTO(100, 100) As String
         Dim ASPETTO1(100) As String
-        Dim ASPETTO2(50) As String
-        Dim ASPETTO3(50) As String
-        Dim ASPETTO4(100) As String
-        Dim riga As Integer
-        Dim cont As Integer
-        Dim dammi As Double
+        Dim limite_liquido(50) As String
+        Dim limite_gas(50) As String
+        Dim check_error(100) As String
+        Dim colonna As Integer
+        Dim NC As Integer
+        Dim delta_liquido As Double
         Dim TITLE As String
-        Dim ABC As Boolean
+        Dim warning As Boolean
         Dim velocita_gas As Double
+        Dim velocita_liquido2 As Double
         Dim velocita_gas2 As Double
-        Dim velocita_gas3 As Double
 
         ' dataproducts is flat, one column after another. Element (i, w) sits at i + w * righe, so
         ' with righe = 10, (2, 1) is index 12.
@@ -32,9 +32,9 @@ Module Module9
             Next i
         Next w
 
-        If Form7.ComboBox4.SelectedItem = languages(56) Then riga = 4 ' grandezza 4 pollici
-        If Form7.ComboBox4.SelectedItem = languages(57) Then riga = 3 ' grandezza 3 mm
-        If Form7.ComboBox4.SelectedItem = languages(58) Then riga = 2 ' grandezza 2 inch
+        If Form7.ComboBox4.SelectedItem = languages(56) Then colonna = 4 ' grandezza 4 pollici
+        If Form7.ComboBox4.SelectedItem = languages(57) Then colonna = 3 ' grandezza 3 mm
+        If Form7.ComboBox4.SelectedItem = languages(58) Then colonna = 2 ' grandezza 2 inch
 
 
         For i = 0 To righe - 1
@@ -46,78 +46,78 @@ Module Module9
             If output(i, 2) = languages(58 + lang_righe) Then output(i, 2) = languages(58)
 
 
-            ' Matching rows are packed into ASPETTO from index 0, and contrj counts them.
-            If output(i, riga) = Form7.ComboBox4.SelectedItem Then
+            ' Matching rows are packed into ASPETTO from index 0, and cont2 counts them.
+            If output(i, colonna) = Form7.ComboBox4.SelectedItem Then
                 For w = 0 To cmax - 1
-                    ASPETTO(contrj, w) = output(i, w)
+                    ASPETTO(cont2, w) = output(i, w)
                 Next w
-                contrj += 1
+                cont2 += 1
             End If
 
         Next i
         ' Any fluid not listed leaves all four values at 0, so both limits show as 0.
         If fluid = "R22" Then
-            RGD = 30
+            velocita_liquido = 30
             velocita_gas = 90
-            velocita_gas2 = 45
-            velocita_gas3 = 130
+            velocita_liquido2 = 45
+            velocita_gas2 = 130
         End If
         If fluid = "R134a" Then
-            RGD = 50
+            velocita_liquido = 50
             velocita_gas = 200
-            velocita_gas2 = 80
-            velocita_gas3 = 225
+            velocita_liquido2 = 80
+            velocita_gas2 = 225
         End If
         If fluid = "R404A" Or fluid = "R507" Then
-            RGD = 15
+            velocita_liquido = 15
             velocita_gas = 90
-            velocita_gas2 = 30
-            velocita_gas3 = 140
+            velocita_liquido2 = 30
+            velocita_gas2 = 140
         End If
         If fluid = "R407C" Then
-            RGD = 120
+            velocita_liquido = 120
             velocita_gas = 280
-            velocita_gas2 = 120
-            velocita_gas3 = 280
+            velocita_liquido2 = 120
+            velocita_gas2 = 280
         End If
         If fluid = "R410A" Then
-            RGD = 75
+            velocita_liquido = 75
             velocita_gas = 150
-            velocita_gas2 = 75
-            velocita_gas3 = 150
+            velocita_liquido2 = 75
+            velocita_gas2 = 150
         End If
 
-        For i = 0 To contrj + 1
-            ' Linear between 25 and 40 of Fluid_Points(6, 0): RGD at 25, velocita_gas2 at 40,
-            ' extrapolated outside. For R134a at 31: 0.4 * (80 - 50) + 50 = 62, gas 0.4 * (225 -
-            ' 200) + 200 = 210.
-            dammi = (Fluid_Points(6, 0) - 25) / 15
-            dammi *= velocita_gas2 - RGD
-            ASPETTO2(i) = dammi + RGD
-            massimo2 = (Fluid_Points(6, 0) - 25) / 15
-            massimo2 *= velocita_gas3 - velocita_gas
-            ASPETTO3(i) = massimo2 + velocita_gas
+        For i = 0 To cont2 + 1
+            ' Linear between 25 and 40 of Fluid_Points(6, 0): velocita_liquido at 25,
+            ' velocita_liquido2 at 40, extrapolated outside. For R134a at 31: 0.4 * (80 - 50) + 50
+            ' = 62, gas 0.4 * (225 - 200) + 200 = 210.
+            delta_liquido = (Fluid_Points(6, 0) - 25) / 15
+            delta_liquido *= velocita_liquido2 - velocita_liquido
+            limite_liquido(i) = delta_liquido + velocita_liquido
+            delta_gas = (Fluid_Points(6, 0) - 25) / 15
+            delta_gas *= velocita_gas2 - velocita_gas
+            limite_gas(i) = delta_gas + velocita_gas
         Next i
         TITLE = ""
         If Form7.ComboBox4.SelectedItem = languages(56) Then TITLE = languages(152) + " SAE (inch)"
         If Form7.ComboBox4.SelectedItem = languages(57) Then TITLE = languages(152) + " (mm)"
         If Form7.ComboBox4.SelectedItem = languages(58) Then TITLE = languages(152) + " (inch)"
-        massimo = Fluid_Points(3, 1) - Fluid_Points(2, 1)
-        POVD = Fluid_Points(3, 1)
-        ABC = False
-        cont = 7
+        OPD = Fluid_Points(3, 1) - Fluid_Points(2, 1)
+        Pcond = Fluid_Points(3, 1)
+        warning = False
+        NC = 7
 
-        For i = 0 To contrj - 1
-            ASPETTO4(i) = "-"
-            If POVD > 10 * DECIMAL_CONVERSION2(ASPETTO(i, 9)) Then ASPETTO4(i) = "P cond. > MOP"
+        For i = 0 To cont2 - 1
+            check_error(i) = "-"
+            If Pcond > 10 * DECIMAL_CONVERSION2(ASPETTO(i, 9)) Then check_error(i) = "P cond. > MOP"
             ' One flagged row adds the note column to the whole grid.
-            If ASPETTO4(i) <> "-" Then
-                ABC = True
-                cont = 8
+            If check_error(i) <> "-" Then
+                warning = True
+                NC = 8
             End If
         Next i
         ' Must equal the number of values passed to Rows.Add below, 7 without notes and 8 with.
-        Form7.DataGridView1.ColumnCount = cont
+        Form7.DataGridView1.ColumnCount = NC
 
         With Form7.DataGridView1
             .Columns(0).HeaderText = languages(75) 'componente
@@ -127,7 +127,7 @@ Module Module9
             .Columns(4).HeaderText = languages(96) 'liquid velocity
             .Columns(5).HeaderText = languages(97) 'gas velocity
             .Columns(6).HeaderText = languages(153) 'selezionato
-            If ABC = True Then
+            If warning = True Then
                 .Columns(7).HeaderText = languages(119) 'NOTE
                 .Columns(7).Width = 140
             End If
@@ -136,19 +136,19 @@ Module Module9
             .Columns(5).Width = 140
         End With
 
-        For i = 0 To contrj - 1
+        For i = 0 To cont2 - 1
 
-            ASPETTO2(i) = "< " & FormatNumber(ASPETTO2(i), 0)
-            ASPETTO3(i) = "> " & FormatNumber(ASPETTO3(i), 0)
-            If ABC = False Then
+            limite_liquido(i) = "< " & FormatNumber(limite_liquido(i), 0)
+            limite_gas(i) = "> " & FormatNumber(limite_gas(i), 0)
+            If warning = False Then
 
-                ' The size shown comes from column riga + 3, for example 4 becomes 7.
-                Form7.DataGridView1.Rows.Add(ASPETTO(i, 0), ASPETTO(i, 1), ASPETTO(i, riga), ASPETTO(i, riga + 3), ASPETTO2(i), ASPETTO3(i), ASPETTO(i, 8))
+                ' The size shown comes from column colonna + 3, for example 4 becomes 7.
+                Form7.DataGridView1.Rows.Add(ASPETTO(i, 0), ASPETTO(i, 1), ASPETTO(i, colonna), ASPETTO(i, colonna + 3), limite_liquido(i), limite_gas(i), ASPETTO(i, 8))
 
             End If
-            If ABC = True Then
+            If warning = True Then
 
-                Form7.DataGridView1.Rows.Add(ASPETTO(i, 0), ASPETTO(i, 1), ASPETTO(i, riga), ASPETTO(i, riga + 3), ASPETTO2(i), ASPETTO3(i), ASPETTO(i, 8), ASPETTO4(i))
+                Form7.DataGridView1.Rows.Add(ASPETTO(i, 0), ASPETTO(i, 1), ASPETTO(i, colonna), ASPETTO(i, colonna + 3), limite_liquido(i), limite_gas(i), ASPETTO(i, 8), check_error(i))
 
             End If
             Form7.DataGridView1.Rows(i).ReadOnly = True
