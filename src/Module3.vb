@@ -1,9 +1,9 @@
 Module Module3
     Sub FILLBALLVALVE()
         Dim i, j As Integer
-        Dim ValveDT, cmp_DT As Double
+        Dim alfa1, alfa2 As Double
 
-        Dim tenute As Double
+        Dim Pcond As Double
         Dim act_ind As Integer
 
         '6================MODIFICATION:
@@ -14,20 +14,20 @@ Module Module3
 
         Dim cmp_units(10) As String
 
-        Dim str_interpolationpress(100), str_interpolationtemp(100) As String
-        Dim capaz_a_pass(100), cmp_deltaT(100) As Double
+        Dim DT_output(100), DP_output(100) As String
+        Dim DP2(100), cmp_deltaT(100) As Double
 
-        Dim ValveDT_FULL(100), ValveDP_FULL(100), ValveKV_FULL(100) As Double
+        Dim DT2(100), ValveDP_FULL(100), KV2(100) As Double
         Dim found_flag As Integer
         '==================================================================================================
         For i = 0 To cmax - 1
             For j = 0 To righe - 1
                 ' The catalogue is one flat list stored column by column, righe entries per
                 ' column; with righe = 50, row 2 of column 3 is item 2 + 3*50 = 152.
-                DATA_VALVE(j, i) = CStr(dataproducts(j + i * righe))
+                DATA_VALVE(j, i) = dataproducts(j + i * righe)
             Next j
         Next i
-        Dim temp_calculation As Double
+        Dim temp_calculation As Integer
         ' Later checks overwrite earlier ones, so CheckBox4 wins over CheckBox3 and CheckBox1;
         ' with none checked the Fluid_Points row is 0.
         If Selection.CheckBox1.Checked = True Then
@@ -47,15 +47,15 @@ Module Module3
 
 
             KV(i) = DECIMAL_CONVERSION2(DATA_VALVE(i, 7)) 'DEL Kv
-            ValveDP_FULL(i) = DP_VALVE(capacity, Fluid_Points(0, 3), Fluid_Points(9, 3), KV(i), Fluid_Points(CInt(temp_calculation), 2))
+            ValveDP_FULL(i) = DP_VALVE(capacity, Fluid_Points(0, 3), Fluid_Points(9, 3), KV(i), Fluid_Points(temp_calculation, 2))
             ' The drop is only worked out while the valve's pressure drop stays below the chosen
             ' inlet pressure.
-            If Fluid_Points(CInt(temp_calculation), 1) - ValveDP_FULL(i) > 0 Then
+            If Fluid_Points(temp_calculation, 1) - ValveDP_FULL(i) > 0 Then
                 ' Temperature at the inlet pressure minus temperature after the valve's pressure
                 ' drop gives the valve's temperature drop.
-                ValveDT = (-273.15 + 100 * DT_VALVE(Fluid_Points(CInt(temp_calculation), 1)))
-                cmp_DT = (-273.15 + 100 * DT_VALVE(Fluid_Points(CInt(temp_calculation), 1) - ValveDP_FULL(i)))
-                cmp_deltaT(i) = ValveDT - cmp_DT
+                alfa1 = (-273.15 + 100 * DT_VALVE(Fluid_Points(temp_calculation, 1)))
+                alfa2 = (-273.15 + 100 * DT_VALVE(Fluid_Points(temp_calculation, 1) - ValveDP_FULL(i)))
+                cmp_deltaT(i) = alfa1 - alfa2
             Else
                 ' 1000 marks that no drop could be worked out; it is turned into text when the
                 ' table is filled.
@@ -74,21 +74,21 @@ Module Module3
             End If
 
             If DATA_VALVE(i, 3) = languages(57 + lang_righe) Then 'COMPLETELY ACCORDANCE AMONG ENGLISH AND FOREIGN LANGUAGE
-                DATA_VALVE(i, 3) = CStr(languages(57))
+                DATA_VALVE(i, 3) = languages(57)
             End If
             If DATA_VALVE(i, 4) = languages(67 + lang_righe) Then 'COMPLETELY ACCORDANCE AMONG ENGLISH AND FOREIGN LANGUAGE
-                DATA_VALVE(i, 4) = CStr(languages(67))
+                DATA_VALVE(i, 4) = languages(67)
             End If
             If DATA_VALVE(i, 4) = languages(68 + lang_righe) Then 'COMPLETELY ACCORDANCE AMONG ENGLISH AND FOREIGN LANGUAGE
-                DATA_VALVE(i, 4) = CStr(languages(68))
+                DATA_VALVE(i, 4) = languages(68)
             End If
             ' A valve is kept when its type and its connection match; found_flag records whether
             ' the connection matched column 2 or 3, and the size column is picked from it.
             If Selection.ComboBox3.SelectedItem = DATA_VALVE(i, 4) And Selection.ComboBox4.SelectedItem = DATA_VALVE(i, 2) Then
                 found_flag = 2
-                capaz_a_pass(act_ind) = ValveDP_FULL(i)
-                ValveDT_FULL(act_ind) = cmp_deltaT(i)
-                ValveKV_FULL(act_ind) = KV(i)
+                DP2(act_ind) = ValveDP_FULL(i)
+                DT2(act_ind) = cmp_deltaT(i)
+                KV2(act_ind) = KV(i)
 
                 For j = 0 To cmax - 1
                     DATI_RIGA(act_ind, j) = DATA_VALVE(i, j)
@@ -101,9 +101,9 @@ Module Module3
             ' A valve matching on both connection columns is added twice.
             If Selection.ComboBox3.SelectedItem = DATA_VALVE(i, 4) And Selection.ComboBox4.SelectedItem = DATA_VALVE(i, 3) Then
                 found_flag = 3
-                capaz_a_pass(act_ind) = ValveDP_FULL(i)
-                ValveDT_FULL(act_ind) = cmp_deltaT(i)
-                ValveKV_FULL(act_ind) = KV(i)
+                DP2(act_ind) = ValveDP_FULL(i)
+                DT2(act_ind) = cmp_deltaT(i)
+                KV2(act_ind) = KV(i)
 
                 For j = 0 To cmax - 1
                     DATI_RIGA(act_ind, j) = DATA_VALVE(i, j)
@@ -118,19 +118,19 @@ Module Module3
 
 
         '===================================================================================================================================================================
-        KVS = KV_FORMULA(capacity, Fluid_Points(0, 3), Fluid_Points(9, 3), DP_suggested, Fluid_Points(CInt(temp_calculation), 2))
+        KVS = KV_FORMULA(capacity, Fluid_Points(0, 3), Fluid_Points(9, 3), DP_suggested, Fluid_Points(temp_calculation, 2))
         '6==============================================================================================================================
 
-        FINDTHEBEST(act_ind - 1, KVS, ValveKV_FULL)
+        FINDTHEBEST(act_ind - 1, KVS, KV2)
         Selection.GroupBox5.Visible = True
         Selection.Label16.Text = DATI_RIGA(indice, 0)
         '============================================================================
 
-        Dim a As Double
+        Dim OPD As Double
         ' Catalogue limits are scaled by 10 before comparing; a catalogue 2.5 becomes 25.
-        a = Fluid_Points(3, 1) - Fluid_Points(2, 1)
-        tenute = Fluid_Points(3, 1)
-        Dim leakflag As Boolean = False
+        OPD = Fluid_Points(3, 1) - Fluid_Points(2, 1)
+        Pcond = Fluid_Points(3, 1)
+        Dim warning As Boolean = False
 
         Dim colonne As Integer = 7
 
@@ -139,24 +139,24 @@ Module Module3
 
             conformita(j) = "-"
 
-            If a < 10 * DECIMAL_CONVERSION2(DATI_RIGA(j, 10)) Then
+            If OPD < 10 * DECIMAL_CONVERSION2(DATI_RIGA(j, 10)) Then
                 conformita(j) = "OPD < Min. OPD"
             End If
 
-            If a > 10 * DECIMAL_CONVERSION2(DATI_RIGA(j, 11)) Then
+            If OPD > 10 * DECIMAL_CONVERSION2(DATI_RIGA(j, 11)) Then
                 conformita(j) = "OPD > Max. OPD"
             End If
 
             ' Each failed check overwrites the earlier one, so the MOP message takes priority over
             ' the OPD messages.
-            If tenute > 10 * DECIMAL_CONVERSION2(DATI_RIGA(j, 9)) Then
+            If Pcond > 10 * DECIMAL_CONVERSION2(DATI_RIGA(j, 9)) Then
                 conformita(j) = "P cond. > MOP"
             End If
 
             ' One failing valve is enough to add the extra conformity column for the whole table.
             If conformita(j) <> "-" Then
 
-                leakflag = True
+                warning = True
                 colonne = 8
 
             End If
@@ -179,9 +179,9 @@ Module Module3
 
         cmp_units(3) = ""
 
-        If Selection.ComboBox4.SelectedItem = languages(56) Then cmp_units(3) = CStr(languages(152) + " (inch)")
-        If Selection.ComboBox4.SelectedItem = languages(57) Then cmp_units(3) = CStr(languages(152) + " (mm)")
-        If Selection.ComboBox4.SelectedItem = languages(58) Then cmp_units(3) = CStr(languages(152) + " (inch)")
+        If Selection.ComboBox4.SelectedItem = languages(56) Then cmp_units(3) = languages(152) + " (inch)"
+        If Selection.ComboBox4.SelectedItem = languages(57) Then cmp_units(3) = languages(152) + " (mm)"
+        If Selection.ComboBox4.SelectedItem = languages(58) Then cmp_units(3) = languages(152) + " (inch)"
 
 
         '***********************************************************************************************************************
@@ -189,16 +189,16 @@ Module Module3
         '***********************************************************************************************************************
 
         Selection.DataGridView1.ColumnCount = colonne
-        Selection.DataGridView1.Columns(0).HeaderText = CStr(languages(75))
-        Selection.DataGridView1.Columns(1).HeaderText = CStr(languages(76))
+        Selection.DataGridView1.Columns(0).HeaderText = languages(75)
+        Selection.DataGridView1.Columns(1).HeaderText = languages(76)
         Selection.DataGridView1.Columns(2).HeaderText = cmp_units(3)
         Selection.DataGridView1.Columns(3).HeaderText = str_kvcvkv
         Selection.DataGridView1.Columns(4).HeaderText = cmp_units(1)
         Selection.DataGridView1.Columns(5).HeaderText = cmp_units(2)
-        Selection.DataGridView1.Columns(6).HeaderText = CStr(languages(153))
+        Selection.DataGridView1.Columns(6).HeaderText = languages(153)
 
-        If leakflag = True Then
-            Selection.DataGridView1.Columns(7).HeaderText = CStr(languages(119))
+        If warning = True Then
+            Selection.DataGridView1.Columns(7).HeaderText = languages(119)
             Selection.DataGridView1.Columns(7).Width = 140
 
 
@@ -211,30 +211,30 @@ Module Module3
 
 
             '==========================================================================================================================
-            str_interpolationpress(j) = FormatNumber(METRICTOINCH(ValveDT_FULL(j), 3), 2)
-            str_interpolationtemp(j) = FormatNumber(METRICTOINCH(capaz_a_pass(j), 4), 2)
+            DT_output(j) = FormatNumber(METRICTOINCH(DT2(j), 3), 2)
+            DP_output(j) = FormatNumber(METRICTOINCH(DP2(j), 4), 2)
 
-            If ValveDT_FULL(j) = 1000 Then
-                str_interpolationpress(j) = CStr(languages(54))
+            If DT2(j) = 1000 Then
+                DT_output(j) = languages(54)
 
             End If
 
-            ' When the temperature cell holds the languages(115) text, the pressure cell shows the
+            ' When the temperature cell holds the languages(54) text, the pressure cell shows the
             ' same text.
-            If str_interpolationpress(j) = languages(54) Then
-                str_interpolationtemp(j) = str_interpolationpress(j)
+            If DT_output(j) = languages(54) Then
+                DP_output(j) = DT_output(j)
 
             End If
 
-            If leakflag = False Then
+            If warning = False Then
 
-                Selection.DataGridView1.Rows.Add(New Object() {DATI_RIGA(j, 0), DATI_RIGA(j, 1), DATI_RIGA(j, found_flag + 3), METRICTOINCH(ValveKV_FULL(j), 5), str_interpolationtemp(j), str_interpolationpress(j), DATI_RIGA(j, 8)})
+                Selection.DataGridView1.Rows.Add(New Object() {DATI_RIGA(j, 0), DATI_RIGA(j, 1), DATI_RIGA(j, found_flag + 3), METRICTOINCH(KV2(j), 5), DP_output(j), DT_output(j), DATI_RIGA(j, 8)})
 
             End If
 
-            If leakflag = True Then
+            If warning = True Then
 
-                Selection.DataGridView1.Rows.Add(New Object() {DATI_RIGA(j, 0), DATI_RIGA(j, 1), DATI_RIGA(j, found_flag + 3), METRICTOINCH(ValveKV_FULL(j), 5), str_interpolationtemp(j), str_interpolationpress(j), DATI_RIGA(j, 8), conformita(j)})
+                Selection.DataGridView1.Rows.Add(New Object() {DATI_RIGA(j, 0), DATI_RIGA(j, 1), DATI_RIGA(j, found_flag + 3), METRICTOINCH(KV2(j), 5), DP_output(j), DT_output(j), DATI_RIGA(j, 8), conformita(j)})
 
             End If
             Selection.DataGridView1.Rows(j).ReadOnly = True
@@ -246,7 +246,7 @@ Module Module3
         ' Valves whose drop is above 120% of the suggested drop are skipped; with DP_suggested 0.1
         ' any drop above 0.12 is passed over. Unfilled entries are 0, so the loop stops at the
         ' first empty slot at the latest.
-        While capaz_a_pass(indice) > 1.2 * DP_suggested
+        While DP2(indice) > 1.2 * DP_suggested
             indice = indice + 1
         End While
 
@@ -255,14 +255,14 @@ Module Module3
 
         ' An unfilled row compares equal to "", meaning no matching valve was left to propose.
         If DATI_RIGA(indice, 0) = "" Then
-            Selection.Label16.Text = CStr(languages(51)) ' "Non ci sono prodotti adeguati"
+            Selection.Label16.Text = languages(51) ' "Non ci sono prodotti adeguati"
             Selection.Button3.Visible = False
         Else
 
             ' A valve that fails a pressure limit check is not proposed and the button stays
             ' hidden.
             If conformita(indice) <> "-" Then
-                Selection.Label16.Text = CStr(languages(51) + ": " + conformita(indice)) ' "Non ci sono prodotti adeguati"
+                Selection.Label16.Text = languages(51) + ": " + conformita(indice) ' "Non ci sono prodotti adeguati"
                 Selection.Button3.Visible = False
             Else
 
