@@ -2,15 +2,9 @@ Module Module4
 
 Sub FILLEEV()
 Dim i, ii As Integer
-Dim ricevo() As String
-Dim dat As String
-Dim MOP() As Double
-Dim point As Integer
 
-Dim message As String
-Dim message2 As String
-Dim Max_Inlet_Pressure(50) As Double
-Dim current(100) As String
+Dim EEV_Capacity(50) As Double
+Dim check_error(100) As String
 
 Dim EEV_Load(50) As Double
 
@@ -44,28 +38,28 @@ If REF_POINTS.indice = righe Then
     Form4.Label16.Text = REF_POINTS.languages(51)
 End If
 
-Dim current_limit As Double = REF_POINTS.Fluid_Points(3, 1) - REF_POINTS.Fluid_Points(2, 1) 'Difference of pressure
-Dim Inlet_Pressure As Double = REF_POINTS.Fluid_Points(3, 1)
-Dim trovato As Boolean = False
+Dim OPD As Double = REF_POINTS.Fluid_Points(3, 1) - REF_POINTS.Fluid_Points(2, 1) 'Difference of pressure
+Dim Pcond As Double = REF_POINTS.Fluid_Points(3, 1)
+Dim warning As Boolean = False
 Dim num_column As Integer = 11
 
-For ii = 0 To ii - 1
-    current(ii) = "-"
+For ii = 0 To righe - 1
+    check_error(ii) = "-"
 
     ' Ratings in columns 4 and 5 are multiplied by 10 before comparing. The MOP check runs second,
     ' so its message wins when both limits fail.
-    If current_limit > (10 * DECIMAL_CONVERSION2(REF_POINTS.output(ii, 5))) Then
-        current(ii) = "OPD > Max. OPD"
+    If OPD > (10 * DECIMAL_CONVERSION2(REF_POINTS.output(ii, 5))) Then
+        check_error(ii) = "OPD > Max. OPD"
     End If
 
-    If Inlet_Pressure > (10 * DECIMAL_CONVERSION2(REF_POINTS.output(ii, 4))) Then
-        current(ii) = "P cond. > MOP"
+    If Pcond > (10 * DECIMAL_CONVERSION2(REF_POINTS.output(ii, 4))) Then
+        check_error(ii) = "P cond. > MOP"
     End If
 
-    ' One flagged row adds a twelfth column for every row. trovato then picks the row layout
+    ' One flagged row adds a twelfth column for every row. warning then picks the row layout
     ' below, which must match ColumnCount.
-    If current(ii) <> "-" Then
-        trovato = True
+    If check_error(ii) <> "-" Then
+        warning = True
         num_column = 12
     End If
 Next
@@ -106,7 +100,7 @@ Form4.DataGridView1.Columns(8).HeaderText = unita_DP
 Form4.DataGridView1.Columns(9).HeaderText = REF_POINTS.languages(138)
 Form4.DataGridView1.Columns(10).HeaderText = REF_POINTS.languages(100)
 
-If trovato Then
+If warning Then
 
     Form4.DataGridView1.Columns(11).HeaderText = REF_POINTS.languages(119)
     Form4.DataGridView1.Columns(11).Width = 140
@@ -116,24 +110,24 @@ End If
 For i = 0 To righe - 1
 
     ' The capacity column is filled from Nominal_Capacity, rounded to one decimal.
-    Max_Inlet_Pressure(i) = METRICTOINCH(FormatNumber(Nominal_Capacity(i), 1), 0)
+    EEV_Capacity(i) = METRICTOINCH(FormatNumber(Nominal_Capacity(i), 1), 0)
     EEV_Load(i) = FormatNumber(EEV_Load_Percentage(i), 1)
 
-    If trovato = False Then
+    If warning = False Then
 
         Form4.DataGridView1.Rows.Add(REF_POINTS.output(i, 0), REF_POINTS.output(i, 1), REF_POINTS.output(i, 2), _
-                                     METRICTOINCH(Kv_EEV(i), 5), Max_Inlet_Pressure(i), EEV_Load(i), FormatNumber(METRICTOINCH(10 * DECIMAL_CONVERSION(REF_POINTS.output(i, 4)), 4), 0), _
+                                     METRICTOINCH(Kv_EEV(i), 5), EEV_Capacity(i), EEV_Load(i), FormatNumber(METRICTOINCH(10 * DECIMAL_CONVERSION(REF_POINTS.output(i, 4)), 4), 0), _
                                      FormatNumber(METRICTOINCH(10 * DECIMAL_CONVERSION(REF_POINTS.output(i, 5)), 4), 0), FormatNumber(METRICTOINCH(10 * DECIMAL_CONVERSION(REF_POINTS.output(i, 6)), 4), 0), _
                                      REF_POINTS.output(i, 7), REF_POINTS.output(i, 8))
 
     End If
 
-    If trovato = True Then
+    If warning = True Then
 
         Form4.DataGridView1.Rows.Add(REF_POINTS.output(i, 0), REF_POINTS.output(i, 1), REF_POINTS.output(i, 2), _
-                                     METRICTOINCH(Kv_EEV(i), 5), Max_Inlet_Pressure(i), EEV_Load(i), FormatNumber(METRICTOINCH(10 * DECIMAL_CONVERSION(REF_POINTS.output(i, 4)), 4), 0), _
+                                     METRICTOINCH(Kv_EEV(i), 5), EEV_Capacity(i), EEV_Load(i), FormatNumber(METRICTOINCH(10 * DECIMAL_CONVERSION(REF_POINTS.output(i, 4)), 4), 0), _
                                      FormatNumber(METRICTOINCH(10 * DECIMAL_CONVERSION(REF_POINTS.output(i, 5)), 4), 0), FormatNumber(METRICTOINCH(10 * DECIMAL_CONVERSION(REF_POINTS.output(i, 6)), 4), 0), _
-                                     REF_POINTS.output(i, 7), REF_POINTS.output(i, 8), current(i))
+                                     REF_POINTS.output(i, 7), REF_POINTS.output(i, 8), check_error(i))
 
     End If
 
@@ -150,8 +144,8 @@ Form4.GroupBox5.Visible = True
 Form4.Label16.Text = REF_POINTS.output(REF_POINTS.indice, 0)
 
 ' If the chosen valve breaks a limit, the reason replaces its name and Button3 is hidden.
-If current(REF_POINTS.indice) <> "-" Then
-    Form4.Label16.Text = REF_POINTS.languages(51) + ": " + current(REF_POINTS.indice)
+If check_error(REF_POINTS.indice) <> "-" Then
+    Form4.Label16.Text = REF_POINTS.languages(51) + ": " + check_error(REF_POINTS.indice)
     Form4.Button3.Visible = False
 End If
 
