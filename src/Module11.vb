@@ -6,24 +6,21 @@ Module Module11
 
     Public Sub EEV_KVS()
         Dim I As Integer
-        Dim kv_min, Cap_EEV, kvh, kvo, Hx, ht, Dhx As Double
+        Dim DP_gas, Flow_EEV, H_out, H_evap_in, H_evap_out, P_in, DP_EEV As Double
         Dim KVS_Nominal_Capacity(50) As Double
 
-        Hx = Fluid_Points(0, 3) 'condensation enthalpy
-        kvh = Fluid_Points(8, 3)
-        kvo = Fluid_Points(9, 3)
+        H_evap_out = Fluid_Points(0, 3)
+        H_out = Fluid_Points(8, 3)
+        H_evap_in = Fluid_Points(9, 3)
 
-        Dim Tt, Hsatg, Hsatl, Hsatl3, P3 As Double
-        ht = Fluid_Points(7, 1)
-        P3 = Fluid_Points(8, 1)
-        Tt = Fluid_Points(7, 0)
-        Tt += 273.15
-        Hsatl3 = Fluid_Points(8, 2)
+        Dim Rho_liquid, Rho_gas, P_out As Double
+        P_in = Fluid_Points(7, 1)
+        P_out = Fluid_Points(8, 1)
 
-        Dhx = ht - P3
+        DP_EEV = P_in - P_out
         ' Converts to an hourly flow: capacity 10 over an enthalpy difference of 200 gives 180.
-        Cap_EEV = capacity / (Hx - kvo)
-        Cap_EEV *= 3600
+        Flow_EEV = capacity / (H_evap_out - H_evap_in)
+        Flow_EEV *= 3600
 
         Dim Fluid_Coefficient As Double
 
@@ -47,55 +44,53 @@ Module Module11
             Fluid_Coefficient = 4.510396
         End If
 
-        Dim T3Tt, T3, hsat34, hsatl34 As Double
-        T3Tt = 1 / POLY(Math.Log10(P3 / 10) / Math.Log10(10), 0)
-        T3 = T3Tt * 100 - 273.15
+        Dim T_liquid, H_liquid, H_gas As Double
+        T_liquid = 1 / POLY(Math.Log10(P_out / 10) / Math.Log10(10), 0)
 
-        hsat34 = POLY(T3Tt, 18)
-        Hsatg = POLY(T3Tt, 12)
+        H_liquid = POLY(T_liquid, 18)
+        Rho_liquid = POLY(T_liquid, 12)
 
-        Dim Tt34, T4 As Double
-        Tt34 = 1 / POLY(Math.Log10(P3 / 10) / Math.Log10(10), 30)
+        Dim T_gas As Double
+        T_gas = 1 / POLY(Math.Log10(P_out / 10) / Math.Log10(10), 30)
 
-        T4 = Tt34 * 100 - 273.15
+        H_gas = POLY(T_gas, 48)
 
-        hsatl34 = POLY(Tt34, 48) 'saturated liquid enthalpy at the outlet pressure
+        Rho_gas = POLY((P_out / 10) / T_gas, 42)
 
-        Hsatl = POLY((P3 / 10) / Tt34, 42)
-
-        ' kv_min ends up as the smaller of ht - P3 and ht / 2.
-        If P3 > ht / 2 Then
-            kv_min = Dhx
+        ' DP_gas ends up as the smaller of the drop and half the inlet pressure.
+        If P_out > P_in / 2 Then
+            DP_gas = DP_EEV
         End If
 
-        If P3 <= ht / 2 Then
-            kv_min = (ht / 2)
+        If P_out <= P_in / 2 Then
+            DP_gas = (P_in / 2)
         End If
 
-        Dim Quality3, Flow_Cm3s3_Min, Kv3_min, Quality4, Flow_Cm3s4_Max, Kv4_max As Double
+        Dim Liquid_fraction, Flow_liquid, Kv_liquid, Gas_fraction, Flow_gas, Kv_gas As Double
 
-        ' Quality3 and Quality4 sum to 1, splitting Cap_EEV between the vapour and liquid terms.
-        Quality3 = (kvh - hsatl34) / (hsat34 - hsatl34)
-        Flow_Cm3s3_Min = (Cap_EEV * Quality3)
+        ' Liquid_fraction and Gas_fraction sum to 1, splitting Flow_EEV between the liquid and
+        ' vapour terms.
+        Liquid_fraction = (H_out - H_gas) / (H_liquid - H_gas)
+        Flow_liquid = (Flow_EEV * Liquid_fraction)
 
-        Kv3_min = Flow_Cm3s3_Min / ((1000 * Hsatg * Dhx) ^ 0.5)
+        Kv_liquid = Flow_liquid / ((1000 * Rho_liquid * DP_EEV) ^ 0.5)
 
-        Quality4 = (hsat34 - kvh) / (hsat34 - hsatl34)
-        Flow_Cm3s4_Max = (Cap_EEV * Quality4)
+        Gas_fraction = (H_liquid - H_out) / (H_liquid - H_gas)
+        Flow_gas = (Flow_EEV * Gas_fraction)
 
-        Kv4_max = Flow_Cm3s4_Max / ((1000 * Hsatl * kv_min) ^ 0.5)
+        Kv_gas = Flow_gas / ((1000 * Rho_gas * DP_gas) ^ 0.5)
 
-        KVS = Kv3_min + Kv4_max
+        KVS = Kv_liquid + Kv_gas
 
         ' The arrays hold 51 entries, so righe must not exceed 51.
         For I = 0 To righe - 1
 
             Kv_EEV(I) = DECIMAL_CONVERSION2(output(I, 3))
 
-            ' The bracket is KVS per unit of Cap_EEV, so the load percentage equals KVS / Kv_EEV *
+            ' The bracket is KVS per unit of Flow_EEV, so the load percentage equals KVS / Kv_EEV *
             ' 100; 0.5 over 1.0 gives 50. A zero Kv_EEV gives an infinite load.
-            KVS_Nominal_Capacity(I) = Kv_EEV(I) / (Quality3 / ((1000 * Hsatg * Dhx) ^ 0.5) + (Quality4 / ((1000 * Hsatl * kv_min) ^ 0.5)))
-            Nominal_Capacity(I) = KVS_Nominal_Capacity(I) * (Hx - kvo) / 3600
+            KVS_Nominal_Capacity(I) = Kv_EEV(I) / (Liquid_fraction / ((1000 * Rho_liquid * DP_EEV) ^ 0.5) + (Gas_fraction / ((1000 * Rho_gas * DP_gas) ^ 0.5)))
+            Nominal_Capacity(I) = KVS_Nominal_Capacity(I) * (H_evap_out - H_evap_in) / 3600
             EEV_Load_Percentage(I) = capacity / Nominal_Capacity(I) * 100
         Next
 
