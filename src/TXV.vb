@@ -6,7 +6,7 @@ Module TXV
 
 
     ''' <summary>
-    ''' Upper condensing temperature of the chosen range, set only by READ_TEMPERAURERANGE: 55 for
+    ''' Upper condensing temperature of the chosen range, set only by READ_TEMPERATURERANGE: 55 for
     ''' the -40 ranges and 50 for the -60 range.
     ''' </summary>
     Dim Tcond_max As Double
@@ -18,7 +18,7 @@ Module TXV
     Dim RFKA_range(2) As String
 
     ''' <summary>
-    ''' Sizes an RFKA valve. It builds a superheat factor and a pressure drop factor, interpolates
+    ''' Sizes an RFKA valve. It builds a subcooling factor and a pressure drop factor, interpolates
     ''' every orifice size's capacity at the user's Tevap and Tcond, and picks the first size that
     ''' covers the required capacity. Both grids are then filled.
     ''' </summary>
@@ -26,12 +26,11 @@ Module TXV
 
         Dim i, j, k As Integer
         Dim count As Integer
-        Dim Tevap, Tevap1000, Tcond, Tcond1000 As Double
-        Dim CAP_max, TCO_kw_user, SH_user As Double
-        Dim fluid As String
-        Dim n_step As String
+        Dim Tevap, Tcond, Tcond1000 As Double
+        Dim CAP_max, TCO_kw_user, SC_user As Double
+        Dim product_fluid As String
+        Dim n_step As Integer
         Dim Tres As Integer
-        Dim riga_max As Integer
         Dim x As Integer
 
         Dim Capacity1000(1000, 1000) As String
@@ -47,16 +46,16 @@ Module TXV
         Dim TC_out3_SH(10, 10) As Double
         Dim TC_out3(10, 1) As Double
         Dim linee(10) As Integer
-        Dim collonna(10) As Integer
+        Dim colonna(10) As Integer
         Dim Index_col(10) As Integer
-        Dim Small_number As Boolean
+        Dim Tcond_on_block As Boolean
         Dim Sub_inf(10) As Integer
 
         'plug reset
         Form4.Button3.Visible = True
         Form4.Button3.Text = REF_POINTS.languages(38)
         ' This must run before anything below reads RFKA_range or Tcond_max.
-        READ_TEMPERAURERANGE()
+        READ_TEMPERATURERANGE()
         ' No tables exist for R410A, so only the message is shown and both grids keep their
         ' previous content.
         If REF_POINTS.fluid = "R410A" Then
@@ -73,10 +72,10 @@ Module TXV
         Next
         'output RFKA_CAPACITY
         READ_RFKADATA("RFKA_CAPACITY")
-        ' linee and collonna record the size of each table. Slot 0 is capacity, 1 is superheat and
+        ' linee and colonna record the size of each table. Slot 0 is capacity, 1 is subcooling and
         ' 2 is pressure drop.
         linee(0) = RFKA_maxlines
-        collonna(0) = RFKA_maxcolumns
+        colonna(0) = RFKA_maxcolumns
         For k = 0 To RFKA_maxcolumns - 1
             For i = 0 To RFKA_maxlines - 1
                 Capacity1000(i, k) = dataRFKA(i + k * RFKA_maxlines)
@@ -85,7 +84,7 @@ Module TXV
         'output RFKA_F_SUB
         READ_RFKADATA("RFKA_F_SUB")
         linee(1) = RFKA_maxlines
-        collonna(1) = RFKA_maxcolumns
+        colonna(1) = RFKA_maxcolumns
         For k = 0 To RFKA_maxcolumns - 1
             For i = 0 To RFKA_maxlines - 1
                 Subcooling(i, k) = dataRFKA(i + k * RFKA_maxlines)
@@ -94,7 +93,7 @@ Module TXV
         'output RFKA_F_DP
         READ_RFKADATA("RFKA_F_DP")
         linee(2) = RFKA_maxlines
-        collonna(2) = RFKA_maxcolumns
+        colonna(2) = RFKA_maxcolumns
         For k = 0 To RFKA_maxcolumns - 1
             For i = 0 To RFKA_maxlines - 1
                 Pressure_drop(i, k) = dataRFKA(i + k * RFKA_maxlines)
@@ -104,18 +103,17 @@ Module TXV
 
         Tevap = Indata(0)
         Tcond = Indata(1)
-        SH_user = Indata(3)
+        SC_user = Indata(3)
         TCO_kw_user = Indata(10)
         ' Number of orifice sizes per condensing temperature block in the capacity table: 8 here
-        ' and 5 for RFGB. Rows are read in blocks of this length. n_step is a String, and VB
-        ' converts it implicitly wherever it is used as a loop bound or row offset.
+        ' and 5 for RFGB. Rows are read in blocks of this length.
         n_step = 8
         ' Keeps Tevap just under 20, so the half-open interval tests on the Tevap headers can
         ' still find a column pair.
         If Tevap > 20 Then Tevap = 19.999
 
-        ' Picks the superheat table column for the fluid and range pair. R507 shares R404A's
-        ' columns 5 and 6. Any other pair leaves Index_col(0) at 0, which is the superheat key
+        ' Picks the subcooling table column for the fluid and range pair. R507 shares R404A's
+        ' columns 5 and 6. Any other pair leaves Index_col(0) at 0, which is the subcooling key
         ' column itself.
         If REF_POINTS.fluid = "R22" And RFKA_range(0) = "-40" Then
             Index_col(0) = 1
@@ -141,16 +139,16 @@ Module TXV
         If REF_POINTS.fluid = "R507" And RFKA_range(0) = "-60" Then
             Index_col(0) = 6
         End If
-        'estimate the superheat factor
+        'estimate the subcooling factor
         For i = 0 To linee(1) - 1
             'find the corresponding refrigerant
-            If (SH_user >= DECIMAL_CONVERSION2(Subcooling(i, 0)) And SH_user < DECIMAL_CONVERSION2(Subcooling(i + 1, 0))) Then
+            If (SC_user >= DECIMAL_CONVERSION2(Subcooling(i, 0)) And SC_user < DECIMAL_CONVERSION2(Subcooling(i + 1, 0))) Then
                 ' Linear interpolation between two table rows. Example: keys 4 and 6 with factors
-                ' 1.00 and 0.90 give, for SH_user = 5, F_SUB(2) = 1.00 + (0.90 - 1.00) * (1 / 2) =
-                ' 0.95. If SH_user lies outside the key column's span, F_SUB(2) stays 0.
+                ' 1.00 and 0.90 give, for SC_user = 5, F_SUB(2) = 1.00 + (0.90 - 1.00) * (1 / 2) =
+                ' 0.95. If SC_user lies outside the key column's span, F_SUB(2) stays 0.
                 F_SUB(0) = DECIMAL_CONVERSION2(Subcooling(i, Index_col(0)))
                 F_SUB(1) = DECIMAL_CONVERSION2(Subcooling(i + 1, Index_col(0)))
-                F_SUB(2) = F_SUB(0) + ((F_SUB(1) - F_SUB(0)) * ((SH_user - DECIMAL_CONVERSION2(Subcooling(i, 0))) / (DECIMAL_CONVERSION2(Subcooling(i + 1, 0)) - DECIMAL_CONVERSION2(Subcooling(i, 0)))))
+                F_SUB(2) = F_SUB(0) + ((F_SUB(1) - F_SUB(0)) * ((SC_user - DECIMAL_CONVERSION2(Subcooling(i, 0))) / (DECIMAL_CONVERSION2(Subcooling(i + 1, 0)) - DECIMAL_CONVERSION2(Subcooling(i, 0)))))
                 ' Setting the loop variable to its end value makes this the last pass, so only the
                 ' first matching interval is used.
                 i = linee(1) - 1
@@ -158,11 +156,10 @@ Module TXV
         Next
 
         'fill the pressure drop factor
-        Tevap1000 = DECIMAL_CONVERSION2(Pressure_drop(0, 3))
         ' Row 0 of the pressure drop table holds Tevap headers from column 3 onward. Column 0 is
         ' the fluid, column 1 the range and column 2 the capacity key. This overwrites Index_col,
-        ' so the superheat factor above has to be computed first.
-        For k = 3 To collonna(2) - 1
+        ' so the subcooling factor above has to be computed first.
+        For k = 3 To colonna(2) - 1
             If (Tevap >= CDbl(Pressure_drop(0, k)) And Tevap < CDbl(Pressure_drop(0, k + 1))) Then
                 Index_col(0) = k
                 Index_col(1) = k + 1
@@ -183,7 +180,6 @@ Module TXV
                     DP(2) = DP(0) + ((DP(1) - DP(0)) * ((Tevap - DECIMAL_CONVERSION2(Pressure_drop(0, Index_col(0)))) / _
                           (DECIMAL_CONVERSION2(Pressure_drop(0, Index_col(1))) - DECIMAL_CONVERSION2(Pressure_drop(0, Index_col(0))))))
 
-                    riga_max = i
                     DP(3) = DECIMAL_CONVERSION2(Pressure_drop(i + 1, Index_col(0)))
                     DP(4) = DECIMAL_CONVERSION2(Pressure_drop(i + 1, Index_col(1)))
                     DP(5) = DP(3) + ((DP(4) - DP(3)) * ((Tevap - DECIMAL_CONVERSION2(Pressure_drop(0, Index_col(0)))) / _
@@ -197,11 +193,10 @@ Module TXV
         '
         CAP_max = capacity / (F_SUB(2) * DP(6))
         'evaluate the Tevap index
-        Tevap1000 = DECIMAL_CONVERSION2(Capacity1000(0, 6))
         ' CAP_max, computed just above, is the table capacity a size must exceed once both factors
         ' are applied. Example: capacity 10 with factors 0.95 and 0.88 gives 10 / 0.836 = 11.96.
         ' In the capacity table, row 0 holds Tevap headers from column 6 onward.
-        For k = 6 To collonna(0) - 1
+        For k = 6 To colonna(0) - 1
             If (Tevap >= CDbl(Capacity1000(0, k)) And Tevap < CDbl(Capacity1000(0, k + 1))) Then
                 'collect the index and eveluate the corresponding evap index
                 Index_col(0) = k  'col
@@ -224,7 +219,7 @@ Module TXV
                 ' needed. This also avoids reading the next block, which may not exist for the
                 ' last temperature.
                 If Tcond1000 = DECIMAL_CONVERSION2(Capacity1000(i, 5)) Then
-                    Small_number = True
+                    Tcond_on_block = True
                 End If
                 If Tcond1000 >= Tcond_max Then
                     Tres = 0
@@ -253,7 +248,7 @@ Module TXV
 
                         TC_out3(j, 0) = TC_out3_sub(j, 2)
                         'measured tcond
-                        If Small_number = False Then
+                        If Tcond_on_block = False Then
                             ' Row i + j + n_step is the same size in the next block up. Its
                             ' Tevap-interpolated value is then blended by Tcond1000's position
                             ' between the two block temperatures.
@@ -349,11 +344,11 @@ Module TXV
             If output(i, 6) = languages(106 + lang_righe) Then output(i, 6) = languages(106)
             If output(i, 6) = languages(57 + lang_righe) Then output(i, 6) = languages(57)
             If output(i, 6) = languages(58 + lang_righe) Then output(i, 6) = languages(58)
-            fluid = REF_POINTS.fluid
+            product_fluid = REF_POINTS.fluid
             ' Products are listed under R404A only, so R507 matches R404A products.
-            If REF_POINTS.fluid = "R507" Then fluid = "R404A"
+            If REF_POINTS.fluid = "R507" Then product_fluid = "R404A"
             'select the variables 1: Technology 2: min_range 3: max_range
-            If Form4.ComboBox3.SelectedItem = output(i, 6) And Form4.ComboBox4.SelectedItem = output(i, 2) And output(i, 1) = fluid And output(i, 11) = RFKA_range(0) And output(i, 12) = RFKA_range(1) Then
+            If Form4.ComboBox3.SelectedItem = output(i, 6) And Form4.ComboBox4.SelectedItem = output(i, 2) And output(i, 1) = product_fluid And output(i, 11) = RFKA_range(0) And output(i, 12) = RFKA_range(1) Then
                 For k = 0 To cmax - 1
                     ' output_extended keeps only the products that match the connection option,
                     ' product type, fluid and both range limits, packed from row 0. count is their
@@ -532,7 +527,7 @@ Module TXV
     ''' Translates the ComboBox2 selection into RFKA_range and Tcond_max. If the selection matches
     ''' none of the four labels, both keep their previous values.
     ''' </summary>
-    Public Sub READ_TEMPERAURERANGE()
+    Public Sub READ_TEMPERATURERANGE()
         Dim string_temp As String
 
         string_temp = Form4.ComboBox2.SelectedItem
@@ -628,12 +623,11 @@ Module TXV
 
         Dim i, j, k As Integer
         Dim count As Integer
-        Dim Tevap, Tevap1000, Tcond, Tcond1000 As Double
-        Dim CAP_max, TCO_kw_user, SH_user As Double
-        Dim fluid As String
-        Dim n_step As String
+        Dim Tevap, Tcond, Tcond1000 As Double
+        Dim CAP_max, TCO_kw_user, SC_user As Double
+        Dim product_fluid As String
+        Dim n_step As Integer
         Dim Tres As Integer
-        Dim riga_max As Integer
         Dim x As Integer
 
         Dim Capacity1000(1000, 1000) As String
@@ -650,16 +644,16 @@ Module TXV
         Dim TC_out3_SH(10, 10) As Double
         Dim TC_out3(10, 1) As Double
         Dim linee(10) As Integer
-        Dim collonna(10) As Integer
+        Dim colonna(10) As Integer
         Dim Index_col(10) As Integer
-        Dim Small_number As Boolean
+        Dim Tcond_on_block As Boolean
         Dim Sub_inf(10) As Integer
 
 
         'plug reset
         Form4.Button3.Visible = True
 
-        READ_TEMPERAURERANGE()
+        READ_TEMPERATURERANGE()
         If REF_POINTS.fluid = "R410A" Then
             Form4.GroupBox5.Visible = True
             Form4.Label16.Text = REF_POINTS.languages(51)
@@ -670,11 +664,11 @@ Module TXV
                 output(i, k) = dataproducts(i + k * righe)
             Next
         Next
-        ' RFGB has its own capacity table but reuses the RFKA superheat and pressure drop factor
+        ' RFGB has its own capacity table but reuses the RFKA subcooling and pressure drop factor
         ' tables.
         READ_RFKADATA("RFGB_CAPACITY")
         linee(0) = RFKA_maxlines
-        collonna(0) = RFKA_maxcolumns
+        colonna(0) = RFKA_maxcolumns
         For k = 0 To RFKA_maxcolumns - 1
             For i = 0 To RFKA_maxlines - 1
                 Capacity1000(i, k) = dataRFKA(i + k * RFKA_maxlines)
@@ -682,7 +676,7 @@ Module TXV
         Next
         READ_RFKADATA("RFKA_F_SUB")
         linee(1) = RFKA_maxlines
-        collonna(1) = RFKA_maxcolumns
+        colonna(1) = RFKA_maxcolumns
         For k = 0 To RFKA_maxcolumns - 1
             For i = 0 To RFKA_maxlines - 1
                 Subcooling(i, k) = dataRFKA(i + k * RFKA_maxlines)
@@ -691,7 +685,7 @@ Module TXV
         'output RFKA_F_DP
         READ_RFKADATA("RFKA_F_DP")
         linee(2) = RFKA_maxlines
-        collonna(2) = RFKA_maxcolumns
+        colonna(2) = RFKA_maxcolumns
         For k = 0 To RFKA_maxcolumns - 1
             For i = 0 To RFKA_maxlines - 1
                 Pressure_drop(i, k) = dataRFKA(i + k * RFKA_maxlines)
@@ -701,7 +695,7 @@ Module TXV
 
         Tevap = Indata(0)
         Tcond = Indata(1)
-        SH_user = Indata(3)
+        SC_user = Indata(3)
         TCO_kw_user = Indata(10)
         ' Five orifice sizes per condensing temperature block in the RFGB capacity table.
         n_step = 5
@@ -731,20 +725,19 @@ Module TXV
         If REF_POINTS.fluid = "R507" And RFKA_range(0) = "-60" Then
             Index_col(0) = 6
         End If
-        'estimate the superheat factor
+        'estimate the subcooling factor
         For i = 0 To linee(1) - 1
             'find the corresponding refrigerant
-            If (SH_user >= DECIMAL_CONVERSION2(Subcooling(i, 0)) And SH_user < DECIMAL_CONVERSION2(Subcooling(i + 1, 0))) Then
+            If (SC_user >= DECIMAL_CONVERSION2(Subcooling(i, 0)) And SC_user < DECIMAL_CONVERSION2(Subcooling(i + 1, 0))) Then
                 F_SUB(0) = DECIMAL_CONVERSION2(Subcooling(i, Index_col(0)))
                 F_SUB(1) = DECIMAL_CONVERSION2(Subcooling(i + 1, Index_col(0)))
-                F_SUB(2) = F_SUB(0) + ((F_SUB(1) - F_SUB(0)) * ((SH_user - DECIMAL_CONVERSION2(Subcooling(i, 0))) / (DECIMAL_CONVERSION2(Subcooling(i + 1, 0)) - DECIMAL_CONVERSION2(Subcooling(i, 0)))))
+                F_SUB(2) = F_SUB(0) + ((F_SUB(1) - F_SUB(0)) * ((SC_user - DECIMAL_CONVERSION2(Subcooling(i, 0))) / (DECIMAL_CONVERSION2(Subcooling(i + 1, 0)) - DECIMAL_CONVERSION2(Subcooling(i, 0)))))
                 i = linee(1) - 1
             End If
         Next
 
         'fill the pressure drop factor
-        Tevap1000 = DECIMAL_CONVERSION2(Pressure_drop(0, 3))
-        For k = 3 To collonna(2) - 1
+        For k = 3 To colonna(2) - 1
             If (Tevap >= CDbl(Pressure_drop(0, k)) And Tevap < CDbl(Pressure_drop(0, k + 1))) Then
                 Index_col(0) = k
                 Index_col(1) = k + 1
@@ -758,7 +751,6 @@ Module TXV
                     DP(2) = DP(0) + ((DP(1) - DP(0)) * ((Tevap - DECIMAL_CONVERSION2(Pressure_drop(0, Index_col(0)))) / _
                           (DECIMAL_CONVERSION2(Pressure_drop(0, Index_col(1))) - DECIMAL_CONVERSION2(Pressure_drop(0, Index_col(0))))))
 
-                    riga_max = i
                     DP(3) = DECIMAL_CONVERSION2(Pressure_drop(i + 1, Index_col(0)))
                     DP(4) = DECIMAL_CONVERSION2(Pressure_drop(i + 1, Index_col(1)))
                     DP(5) = DP(3) + ((DP(4) - DP(3)) * ((Tevap - DECIMAL_CONVERSION2(Pressure_drop(0, Index_col(0)))) / _
@@ -772,8 +764,7 @@ Module TXV
         '
         CAP_max = capacity / (F_SUB(2) * DP(6))
         'evaluate the Tevap index
-        Tevap1000 = DECIMAL_CONVERSION2(Capacity1000(0, 6))
-        For k = 6 To collonna(0) - 1
+        For k = 6 To colonna(0) - 1
             If (Tevap >= CDbl(Capacity1000(0, k)) And Tevap < CDbl(Capacity1000(0, k + 1))) Then
                 'collect the index and eveluate the corresponding evap index
                 Index_col(0) = k  'col
@@ -788,7 +779,7 @@ Module TXV
         For i = 0 To linee(0) - 1
             If (Capacity1000(i, 3) = REF_POINTS.fluid And Capacity1000(i, 4) = RFKA_range(0)) Then
                 If Tcond1000 = DECIMAL_CONVERSION2(Capacity1000(i, 5)) Then
-                    Small_number = True
+                    Tcond_on_block = True
                 End If
                 If Tcond1000 >= Tcond_max Then
                     Tres = 0
@@ -809,7 +800,7 @@ Module TXV
 
                         TC_out3(j, 0) = TC_out3_sub(j, 2)
                         'measured tcond
-                        If Small_number = False Then
+                        If Tcond_on_block = False Then
                             TC_out3_SH(j, 0) = DECIMAL_CONVERSION(Capacity1000(i + j + n_step, Index_col(0)))
                             TC_out3_SH(j, 1) = DECIMAL_CONVERSION(Capacity1000(i + j + n_step, Index_col(1)))
                             TC_out3_SH(j, 2) = TC_out3_SH(j, 0) + (TC_out3_SH(j, 1) - TC_out3_SH(j, 0)) * ((Tevap - DECIMAL_CONVERSION(Capacity1000(0, Index_col(0)))) / _
@@ -870,10 +861,10 @@ Module TXV
             If output(i, 6) = languages(106 + lang_righe) Then output(i, 6) = languages(106)
             If output(i, 6) = languages(57 + lang_righe) Then output(i, 6) = languages(57)
             If output(i, 6) = languages(58 + lang_righe) Then output(i, 6) = languages(58)
-            fluid = REF_POINTS.fluid
-            If REF_POINTS.fluid = "R507" Then fluid = "R404A"
+            product_fluid = REF_POINTS.fluid
+            If REF_POINTS.fluid = "R507" Then product_fluid = "R404A"
             'select the variables 1: Technology 2: min_range 3: max_range
-            If Form4.ComboBox3.SelectedItem = output(i, 6) And Form4.ComboBox4.SelectedItem = output(i, 2) And output(i, 1) = fluid And output(i, 11) = RFKA_range(0) And output(i, 12) = RFKA_range(1) Then
+            If Form4.ComboBox3.SelectedItem = output(i, 6) And Form4.ComboBox4.SelectedItem = output(i, 2) And output(i, 1) = product_fluid And output(i, 11) = RFKA_range(0) And output(i, 12) = RFKA_range(1) Then
                 For k = 0 To cmax - 1
                     output_extended(count, k) = output(i, k)
                 Next
