@@ -19,18 +19,12 @@ Module Module8
 
     Sub FILLFILTER()
         Dim k As Integer
-        Dim jj, P_cond_filter, P_suggested, P_suggested_1, P_suggested_transf, flow_ref As Double
-        Dim myrow, verify, n, coeff_temp As Integer
+        Dim jj, OPD, Pcond As Double
+        Dim myrow, verify, coeff_temp As Integer
         Dim i As Integer
-        Dim MF(0 To 100), TF(0 To 100), PC1(0 To 100), PF(0 To 100), P_cond_diff(0 To 100) As Double
         Dim MF_converted(0 To 200) As String
         Dim P_cond_ref, delta_T_cond As Double
-        Dim output3(0 To 200), output4(0 To 200), output5(0 To 200) As String
-        ReDim MF(0 To 100)
-        ReDim TF(0 To 100)
-        ReDim PC1(0 To 100)
-        ReDim PF(0 To 100)
-        ReDim P_cond_diff(0 To 100)
+        Dim output3(0 To 200), output4(0 To 200) As String
 
 
         ' output is filled column by column from the flat dataproducts list: row k of column i
@@ -236,15 +230,15 @@ Module Module8
 
     Next
 
-    P_cond_filter = (Fluid_Points(3, 1) - Fluid_Points(2, 1))
-    P_suggested_1 = Fluid_Points(3, 1)
+    OPD = (Fluid_Points(3, 1) - Fluid_Points(2, 1))
+    Pcond = Fluid_Points(3, 1)
     warning = False
 
     For k = 0 To bb - 1
         check_error(k) = "-"
-            ' A row is flagged when P_suggested_1 exceeds ten times column 5. If column 5 is 28,
+            ' A row is flagged when Pcond exceeds ten times column 5. If column 5 is 28,
             ' the flag is set above 280.
-            If P_suggested_1 > 10 * DECIMAL_CONVERSION2(output2(k, 5)) Then
+            If Pcond > 10 * DECIMAL_CONVERSION2(output2(k, 5)) Then
                 check_error(k) = "P cond. > MOP"
             End If
 
