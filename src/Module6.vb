@@ -202,15 +202,11 @@ Module Module6
         Dim ind As Integer = 0
 
         For i = 0 To righe - 1
-            ' Fluid names in the second language block are mapped back to the first, so they
-            ' compare equal to the ComboBox4 item.
+            ' Coil connection names in the second language block are mapped back to the first, so
+            ' they compare equal to the ComboBox4 item.
             If output(i, 2) = languages(63 + lang_righe) Then output(i, 2) = languages(63)
             If output(i, 2) = languages(64 + lang_righe) Then output(i, 2) = languages(64)
             If output(i, 2) = languages(65 + lang_righe) Then output(i, 2) = languages(65)
-            Dim SYSTEM As String = Form5.ComboBox2.SelectedItem
-            Dim INSULCLASS As String = Form5.ComboBox3.SelectedItem
-            Dim FLUID As String = Form5.ComboBox4.SelectedItem
-            Dim VERSION2 As String = Form5.ComboBox5.SelectedItem
             ' Version comes from the last FILL4WAYSVALVE run, so that must run first.
             If Form5.ComboBox2.SelectedItem = output(i, 4) And Form5.ComboBox3.SelectedItem = output(i, 5) And Form5.ComboBox4.SelectedItem = output(i, 2) And Version = output(i, 12) Then
                 For j = 0 To cmax - 1
