@@ -92,7 +92,7 @@ Module Module2
     Public Sub FINDTHEBEST(y, KVS, KV_aux)
 
         Dim i As Integer
-        Dim scarto, ind As Double
+        Dim scarto, scarto_i As Double
 
         indice = 0
 
@@ -101,9 +101,9 @@ Module Module2
         scarto = Math.Abs(KVS - KV_aux(i))
 
         For i = 0 To y
-            ind = Math.Abs(KVS - KV_aux(i))
-            If ind < scarto Then
-                scarto = ind
+            scarto_i = Math.Abs(KVS - KV_aux(i))
+            If scarto_i < scarto Then
+                scarto = scarto_i
                 indice = i
             End If
         Next

@@ -65,21 +65,18 @@ Module REF_POINTS
     Sub READCOEFFICIENTS()
         Dim commandoconstant As OleDbCommand
         Dim readerconstant As OleDbDataReader
-        Dim field, json As String
-        Dim cp As Double
-        Dim o As Integer = 0
+        Dim field, comando As String
 
         Using databaseconnector As OleDbConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data source=sss1.mdb; Jet OLEDB:Database Password=" & password)
             coeff.Clear()
-            o = 0
             ' Values are appended column by column, campo1 first, so the coeff offsets used by
             ' POLY depend on this order and on the row count of each column.
             For j = 1 To 15
                 field = "campo" & j
                 ' Doubles any ] in the fluid name so that names with spaces or brackets still form
                 ' a valid bracketed Jet table name.
-                json = "SELECT " & field & " FROM [" & Replace(fluid, "]", "]]") & "]"
-                commandoconstant = New OleDbCommand(json, databaseconnector)
+                comando = "SELECT " & field & " FROM [" & Replace(fluid, "]", "]]") & "]"
+                commandoconstant = New OleDbCommand(comando, databaseconnector)
 
                 ' Opening an already open connection throws, which is why it is closed at the end
                 ' of each pass before the next Open.
@@ -87,14 +84,12 @@ Module REF_POINTS
                 readerconstant = commandoconstant.ExecuteReader()
                 Do While readerconstant.Read() = True
                     coeff.Add(readerconstant.GetDouble(0))
-                    o += 1
                 Loop
 
                 readerconstant.Close()
                 databaseconnector.Close()
             Next
         End Using
-        cp = coeff(16)
     End Sub
 
 
