@@ -12,55 +12,52 @@ Module Module10
         Dim controllo1, controllo2, controllo3, controllo4, controllo5, controllo6 As String
         Dim limits(40) As Integer
         Dim maxmin(10, 10) As Double
-        Dim p As Integer
-        Dim testodaversare As String
+        Dim chiave_errori As String
         Dim riga As Integer
-        Dim prova As String
-        Dim l As String
-        prova = F1_Options.CheckBox1.Text
+        Dim controllo0 As String
 
         ' The option checkbox turns every check in this routine on or off.
         If F1_Options.CheckBox1.Checked = False Then
             Exit Sub
         End If
-        testodaversare = ""
+        chiave_errori = ""
 
         If REF_POINTS.family = "" Then
             Exit Sub
         End If
         '*******   SETTAGGI VARI   ********'
         If REF_POINTS.family = "EEV" Then
-            testodaversare = REF_POINTS.family
+            chiave_errori = REF_POINTS.family
         End If
         If REF_POINTS.family = "RFKA" Then
-            testodaversare = REF_POINTS.family
+            chiave_errori = REF_POINTS.family
         End If
         If REF_POINTS.family = "RFGB" Then
-            testodaversare = REF_POINTS.family
+            chiave_errori = REF_POINTS.family
         End If
         If REF_POINTS.family = "BALLVALVE" Then
-            testodaversare = "SBV"
+            chiave_errori = "SBV"
         End If
         If REF_POINTS.family = "MDF" Then
-            testodaversare = REF_POINTS.family
+            chiave_errori = REF_POINTS.family
         End If
         If REF_POINTS.family = "FDF" Then
-            testodaversare = REF_POINTS.family
+            chiave_errori = REF_POINTS.family
         End If
         If REF_POINTS.family = "4WAYSVALVE" Then
-            testodaversare = "SHF"
+            chiave_errori = "SHF"
         End If
         If REF_POINTS.family = "CHECKVALVE" Then
-            testodaversare = "YCV"
+            chiave_errori = "YCV"
         End If
         If REF_POINTS.family = "FILTER" Then
-            testodaversare = REF_POINTS.family
+            chiave_errori = REF_POINTS.family
         End If
         If REF_POINTS.family = "SIGHTGLASS" Then
-            testodaversare = "SYJ"
+            chiave_errori = "SYJ"
         End If
         If REF_POINTS.family = "HTG" Then
-            testodaversare = "HTG"
+            chiave_errori = "HTG"
         End If
         '******************************************************************
 
@@ -71,7 +68,7 @@ Module Module10
         For b = 0 To Module1.righe_errors - 1
             ' If the key appears more than once, the last match wins. If it never appears, riga
             ' stays 0 and the first rows of the table are used.
-            If REF_POINTS.output_errors(b, 0) = (testodaversare & "_1") Then
+            If REF_POINTS.output_errors(b, 0) = (chiave_errori & "_1") Then
                 riga = b
             End If
         Next
@@ -112,7 +109,6 @@ Module Module10
         For a = 0 To 4
             For b = 0 To 1
                 maxmin(a, b) = REF_POINTS.output_errors(a + riga, b + c)
-                p = maxmin(0, 0)
             Next
         Next
         ' Column 2 holds the label shown in each message. A label equal to language entry 121 +
@@ -139,7 +135,7 @@ Module Module10
         controllo6 = REF_POINTS.output_errors(riga + 0, 2) + " " + CStr(limits(8)) + " °C / " + CStr(limits(9)) + " °C"
 
         ' The Dn check below only rejects values below 0, so an entry of exactly 0 passes.
-        l = REF_POINTS.output_errors(riga + 0, 2) + " > 0 kW "
+        controllo0 = REF_POINTS.output_errors(riga + 0, 2) + " > 0 kW "
 
         '****************************************************************************************************
         '****************************************************************************************************
@@ -153,7 +149,7 @@ Module Module10
 
         '***************************    INPUT ERRORS SU Dn       ************************************************
             If (INCHTOMETRIC(DECIMAL_CONVERSION(Selection.TextBox0.Text), 0) < 0) Then
-                MsgBox(l)
+                MsgBox(controllo0)
                 ' The reset value depends on the form: 25 here, 5 on Form4.
                 Selection.TextBox0.Text = 25
             End If
@@ -214,7 +210,7 @@ Module Module10
 
         If REF_POINTS.family = "EEV" Or REF_POINTS.family = "RFKA" Or REF_POINTS.family = "RFGB" Then
             If (INCHTOMETRIC(DECIMAL_CONVERSION(Form4.TextBox0.Text), 0) < 0) Then
-                MsgBox(l)
+                MsgBox(controllo0)
                 Form4.TextBox0.Text = 5
             End If
             '***************************    Pressure ranges     ************************************************
@@ -309,7 +305,7 @@ Module Module10
 
         '***************************    INPUT ERRORS SU Dn       ************************************************
             If (INCHTOMETRIC(DECIMAL_CONVERSION(Form5.TextBox0.Text), 0) < 0) Then
-                MsgBox(l)
+                MsgBox(controllo0)
                 Form5.TextBox0.Text = 25
             End If
             '***************************    Pressure ranges     ************************************************
@@ -363,7 +359,7 @@ Module Module10
 
         '***************************    INPUT ERRORS SU Dn       ************************************************
             If (INCHTOMETRIC(DECIMAL_CONVERSION(Form6.TextBox0.Text), 0) < 0) Then
-                MsgBox(l)
+                MsgBox(controllo0)
                 Form6.TextBox0.Text = 25
             End If
             '***************************    Pressure ranges     ************************************************
@@ -416,7 +412,7 @@ Module Module10
         '***************************    INPUT ERRORS SU Dn       ************************************************
 
             If (INCHTOMETRIC(DECIMAL_CONVERSION(Form7.TextBox0.Text), 0) < 0) Then
-                MsgBox(l)
+                MsgBox(controllo0)
                 Form7.TextBox0.Text = 25
             End If
             '***************************    Pressure ranges     ************************************************
