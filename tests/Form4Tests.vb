@@ -1,4 +1,4 @@
-''' <summary>J6 to J8 and J19: Form4's expansion valves and the rules they rest on.</summary>
+''' <summary>Form4's expansion valves, in metric and US units, and the rules they rest on.</summary>
 Public Class Form4Tests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>J13 to J16: reversing valves, filter driers, sight glasses and their rules.</summary>
+''' <summary>Reversing valves, filter driers, sight glasses and their rules.</summary>
 Public Class Form567Tests
 
     <Fact>

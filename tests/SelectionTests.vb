@@ -1,4 +1,4 @@
-''' <summary>J9 to J12, J17, J18, J20: the Selection form, the cycle and the rules they rest on.</summary>
+''' <summary>The Selection form's valves, the cycle, the input check and Back, and the rules they rest on.</summary>
 Public Class SelectionTests
 
     ''' <summary>Opens the Selection form with a Form1 product button and presses Calculate.</summary>

@@ -1,4 +1,4 @@
-''' <summary>J1 to J5: the start window.</summary>
+''' <summary>The start window: texts, languages, saved options, menu and exit.</summary>
 Public Class StartTests
 
     <Fact>
