@@ -1,8 +1,3 @@
-Imports System.Collections.Concurrent
-Imports System.IO
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
-
 ''' <summary>
 ''' Runs the program's forms for the tests: all of them on one UI thread, started as the program
 ''' starts (Form1 shown, so its Load runs), from a database made anew from sss1.sql.

@@ -2,9 +2,6 @@
 ' Windows. Only the members the program calls are here. The SQL goes to SQLite through
 ' Mono.Data.Sqlite; the file named by "Data source" is made from the SQL script of the same name
 ' (sss1.mdb from sss1.sql) when it is missing.
-Imports System.IO
-Imports System.Text.RegularExpressions
-Imports Mono.Data.Sqlite
 
 Namespace System.Data.OleDb
 
