@@ -290,7 +290,7 @@ Module Module1
                 reader.Close()
                 connection.Close()
 
-                BuffLang = CStr(2)
+                BuffLang = "2"
             Next
 
         End Using
@@ -349,13 +349,11 @@ Module Module1
         Dim Con As System.Data.OleDb.OleDbConnection
         Dim rsp As Integer
 
-        Dim i As Integer = 1
-
         Con = New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data source=sss1.mdb; Jet OLEDB:Database Password=" & password)
         Con.Open()
         Dim SQL As String
         ' This removes every row of SETTING, not only the row for the current user.
-        SQL = (String.Format("DELETE FROM SETTING"))
+        SQL = "DELETE FROM SETTING"
         cmd = New System.Data.OleDb.OleDbCommand(SQL, Con)
         rsp = cmd.ExecuteNonQuery()
         Con.Close()

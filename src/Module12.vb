@@ -9,19 +9,19 @@ Module Module12
 
         ' Metric is the fallback. If the options combo matches none of the three entries below,
         ' UNITS stays on the metric label.
-        UNITS = CStr(languages(136)) 'SI uni
+        UNITS = languages(136) 'SI uni
 
         If F1_Options.ComboBox2.SelectedItem = languages(136) Then
-            UNITS = CStr(languages(136))
+            UNITS = languages(136)
         End If
         ' Both US entries set UNITS to the same label. Only units_US tells Btu/h from TR, and the
         ' capacity defaults and conversions branch on it.
         If F1_Options.ComboBox2.SelectedItem = languages(137) + " (Btu/h)" Then
-            UNITS = CStr(languages(137))
+            UNITS = languages(137)
             units_US = "Btu/h"
         End If
         If F1_Options.ComboBox2.SelectedItem = languages(137) + " (TR)" Then
-            UNITS = CStr(languages(137))
+            UNITS = languages(137)
             units_US = "TR"
         End If
 
@@ -153,7 +153,7 @@ Module Module12
             Form4.Label14.Visible = False
             Form4.Label17.Visible = False
 
-            Form4.Label1.Text = CStr(languages(155))
+            Form4.Label1.Text = languages(155)
 
             Form4.ComboBox5.SelectedItem = "DPF T/S"
             Form4.PictureBox1.Image = My.Resources.DPF_T
@@ -164,7 +164,7 @@ Module Module12
         If FAMILY = "MDF" Then
 
             Selection.GroupBox4.Visible = True
-            Selection.Label18.Text = CStr(languages(118))
+            Selection.Label18.Text = languages(118)
             With Selection.ComboBox3
                 .Items.Add("AC")
                 .Items.Add("DC")
@@ -191,7 +191,7 @@ Module Module12
         If FAMILY = "FDF" Then
 
             Selection.GroupBox4.Visible = True
-            Selection.Label18.Text = CStr(languages(118))
+            Selection.Label18.Text = languages(118)
             With Selection.ComboBox3
                 .Items.Add("AC")
             End With
@@ -200,7 +200,7 @@ Module Module12
                 .Items.Add("110 to 120")
                 .Items.Add("220 to 240")
             End With
-            Selection.Label19.Text = CStr(languages(72))
+            Selection.Label19.Text = languages(72)
             With Selection.ComboBox4
                 .Items.Add(languages(73))
                 .Items.Add(languages(74))
@@ -213,7 +213,7 @@ Module Module12
 
         If FAMILY = "BALLVALVE" Then
             Selection.GroupBox4.Visible = True
-            Selection.Label18.Text = CStr(languages(66))
+            Selection.Label18.Text = languages(66)
             Selection.Label17.Visible = False
             Selection.ComboBox2.Visible = False
             With Selection.ComboBox3
@@ -255,7 +255,7 @@ Module Module12
                 .Items.Add(languages(116))
             End With
             Selection.ComboBox3.SelectedItem = languages(115)
-            Selection.Label18.Text = CStr(languages(117))
+            Selection.Label18.Text = languages(117)
             If UNITS = languages(136) Then
                 Selection.ComboBox4.SelectedItem = languages(57)
             End If
