@@ -88,7 +88,7 @@ Module Module6
         Pmax = Fluid_Points(3, 1)
         warning = False
         ' Eight columns, with a ninth added below only if some valve breaks a limit.
-        NC = 9 - 1
+        NC = 8
         For i = 0 To ind - 1
             check_error(i) = "-"
 
